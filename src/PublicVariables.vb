@@ -52,3 +52,8 @@ Module PublicVariables
     Friend pblAllot As Boolean
 
 End Module
+
+''' <summary>Levels of the settings file records (see PublicRoutines.ReadSettingsFile).</summary>
+Enum SettingsTypeConstant
+    POSTCOUNTER = 3
+End Enum
