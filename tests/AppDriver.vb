@@ -1,0 +1,276 @@
+Imports System.Diagnostics
+Imports System.Reflection
+Imports System.Runtime.CompilerServices
+Imports System.Threading
+
+''' <summary>
+''' Runs the program through its own start (My.MyApplication.Main, as the executable does) on an STA
+''' thread, and drives its windows from the test's thread: waits for forms and message boxes, clicks,
+''' types, reads. A fault inside the program fails the waiting test. Each test runs in a process of its
+''' own, since the program ends the process on some paths (End) and keeps its state in shared fields.
+''' </summary>
+Public NotInheritable Class AppDriver
+    Implements IDisposable
+
+    Public Const SettingsFolder As String = "3DBudget"
+    Public Shared ReadOnly AppDir As String = FindAppDir()
+    Public Shared ReadOnly WorkDir As String = Path.Combine(Path.GetTempPath(), "tellevia-tests")
+    Public Shared ReadOnly ConfigHome As String = Path.Combine(WorkDir, "config")
+    Public Shared ReadOnly AppConfigDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), SettingsFolder)
+    Public Shared ReadOnly UserConfigDir As String = Path.Combine(ConfigHome, SettingsFolder)
+
+    Private Const ChildVariable As String = "TELLEVIA_TEST_CHILD"
+    Private Const PassMark As String = "<<passed>>", FailMark As String = "<<failed>>", EndMark As String = "<<end expected>>"
+    Private Shared ReadOnly ChildTimeout As TimeSpan = TimeSpan.FromMinutes(4)
+
+    Private ReadOnly UiThread As Thread
+    Private Failure As Exception
+    Public Timeout As TimeSpan = TimeSpan.FromSeconds(30)
+
+    Shared Sub New()
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", ConfigHome)
+        Environment.SetEnvironmentVariable("MONO_IOMAP", "all")
+        Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+    End Sub
+
+    Private Shared Function FindAppDir() As String
+        Dim Dir As String = AppDomain.CurrentDomain.BaseDirectory
+        If Directory.Exists(Path.Combine(Dir, "Reference")) Then Return Dir
+        Return Path.GetFullPath(Path.Combine(Dir, "..", "..", "..", "..", "src", "bin", "Debug", "net48"))
+    End Function
+
+    ''' <summary>Removes both settings folders and the test budgets: the next start is a first start.</summary>
+    Public Shared Sub FreshInstall()
+        If Directory.Exists(WorkDir) Then Directory.Delete(WorkDir, True)
+        If Directory.Exists(AppConfigDir) Then
+            For Each Entry As String In Directory.GetFileSystemEntries(AppConfigDir)
+                If Directory.Exists(Entry) Then Directory.Delete(Entry, True) Else File.Delete(Entry)
+            Next
+        End If
+        Directory.CreateDirectory(UserConfigDir)
+    End Sub
+
+    ''' <summary>
+    ''' In the test runner: runs the calling test in a child process, fails when it fails, and returns
+    ''' True. In the child: returns False, and the test goes on.
+    ''' </summary>
+    <MethodImpl(MethodImplOptions.NoInlining)>
+    Public Shared Function InParent() As Boolean
+        If Environment.GetEnvironmentVariable(ChildVariable) = "1" Then Return False
+        Dim Caller As MethodBase = New StackFrame(1).GetMethod
+        RunChild(Caller.DeclaringType, Caller.Name)
+        Return True
+    End Function
+
+    ''' <summary>Runs a test method in a child process; returns True when it expected the program to end and it did.</summary>
+    Public Shared Function RunChild(ByVal TestType As Type, ByVal Method As String) As Boolean
+        Dim Info As New ProcessStartInfo("mono", "--debug """ & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Path.GetFileName(GetType(AppDriver).Assembly.Location)) & """ " & TestType.FullName & " " & Method)
+        Info.UseShellExecute = False
+        Info.RedirectStandardOutput = True
+        Info.EnvironmentVariables(ChildVariable) = "1"
+        Info.EnvironmentVariables("MONO_IOMAP") = "all"
+        Info.EnvironmentVariables("LANG") = "en_US.UTF-8"
+        Using Child As Process = Process.Start(Info)
+            Dim Output As Task(Of String) = Child.StandardOutput.ReadToEndAsync
+            If Not Child.WaitForExit(CInt(ChildTimeout.TotalMilliseconds)) Then
+                Child.Kill()
+                Throw New TimeoutException(Method & " did not finish")
+            End If
+            Dim Log As String = Output.Result
+            If Log.Contains(FailMark) Then Throw New Xunit.Sdk.XunitException(Log.Substring(Log.IndexOf(FailMark) + FailMark.Length))
+            If Log.Contains(PassMark) Then Return False
+            If Log.Contains(EndMark) Then Return True
+            Throw New Xunit.Sdk.XunitException(Method & ": the process ended (exit code " & Child.ExitCode & ") " & Log)
+        End Using
+    End Function
+
+    ''' <summary>The child process's entry: runs one test method, then ends the process with its result.</summary>
+    Public Shared Sub Main(ByVal Args As String())
+        Try
+            Dim TestType As Type = GetType(AppDriver).Assembly.GetType(Args(0), True)
+            TestType.GetMethod(Args(1)).Invoke(Activator.CreateInstance(TestType), Nothing)
+            Console.WriteLine(PassMark)
+            Console.Out.Flush()
+            Environment.Exit(0)
+        Catch ex As Exception
+            Dim Inner As Exception = If(TypeOf ex Is TargetInvocationException AndAlso ex.InnerException IsNot Nothing, ex.InnerException, ex)
+            Console.WriteLine(FailMark & Inner.ToString)
+            Console.Out.Flush()
+            Environment.Exit(1)
+        End Try
+    End Sub
+
+    ''' <summary>The test expects the program to end its process now (End); fails when it does not.</summary>
+    Public Sub WaitEnd()
+        Console.WriteLine(EndMark)
+        Console.Out.Flush()
+        Thread.Sleep(Timeout)
+        Throw New TimeoutException("The program did not end")
+    End Sub
+
+    ''' <summary>Starts the program as its executable does, from the folder that holds Reference and Support.</summary>
+    Public Sub New()
+        Environment.CurrentDirectory = AppDir
+        AddHandler Application.ThreadException, AddressOf OnFault
+        UiThread = New Thread(AddressOf Run)
+        UiThread.SetApartmentState(ApartmentState.STA)
+        UiThread.IsBackground = True
+        UiThread.Start()
+    End Sub
+
+    Private Sub Run()
+        Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            Global.TelleVia.My.MyApplication.Main(New String() {})
+        Catch ex As Exception
+            Failure = ex
+        End Try
+    End Sub
+
+    Private Sub OnFault(ByVal sender As Object, ByVal e As ThreadExceptionEventArgs)
+        If Thread.CurrentThread Is UiThread AndAlso Failure Is Nothing Then Failure = e.Exception
+    End Sub
+
+    Private Sub CheckFailure()
+        If Failure IsNot Nothing Then Throw New Exception("The program failed: " & Failure.ToString, Failure)
+    End Sub
+
+    Public ReadOnly Property Running As Boolean
+        Get
+            Return UiThread.IsAlive
+        End Get
+    End Property
+
+    ''' <summary>The program's open windows that are shown.</summary>
+    Public Function Forms() As List(Of Form)
+        For Attempt As Integer = 1 To 10
+            Try
+                Return Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso Not f.IsDisposed).ToList
+            Catch ex As InvalidOperationException
+                Thread.Sleep(20)
+            End Try
+        Next
+        Return New List(Of Form)
+    End Function
+
+    ''' <summary>Waits until a shown form matches, and returns it.</summary>
+    Public Function WaitFor(ByVal Match As Func(Of Form, Boolean), ByVal What As String) As Form
+        Dim Until As Date = Now + Timeout
+        Do
+            CheckFailure()
+            Dim Found As Form = Forms.FirstOrDefault(Match)
+            If Found IsNot Nothing AndAlso Found.IsHandleCreated Then
+                Idle(Found)
+                Return Found
+            End If
+            If Not Running Then Throw New Exception("The program ended while waiting for " & What)
+            Thread.Sleep(50)
+        Loop While Now < Until
+        Throw New TimeoutException("No " & What & "; open: " & String.Join(", ", Forms.Select(Function(f) f.Name & " '" & f.Text & "'")))
+    End Function
+
+    Public Function WaitForm(Of T As Form)() As T
+        Return DirectCast(WaitFor(Function(f) TypeOf f Is T, GetType(T).Name), T)
+    End Function
+
+    ''' <summary>Waits until no shown form matches.</summary>
+    Public Sub WaitGone(ByVal Match As Func(Of Form, Boolean), ByVal What As String)
+        Dim Until As Date = Now + Timeout
+        While Forms.Any(Match)
+            CheckFailure()
+            If Now > Until Then Throw New TimeoutException(What & " is still open")
+            Thread.Sleep(50)
+        End While
+        CheckFailure()
+    End Sub
+
+    Public Sub WaitGone(Of T As Form)()
+        WaitGone(Function(f) TypeOf f Is T, GetType(T).Name)
+    End Sub
+
+    Public Function IsOpen(Of T As Form)() As Boolean
+        Return Forms.Any(Function(f) TypeOf f Is T)
+    End Function
+
+    Private Shared Function IsMessageBox(ByVal f As Form) As Boolean
+        Return f.GetType.Name = "MessageBoxForm"
+    End Function
+
+    ''' <summary>Waits for a message box and returns its text.</summary>
+    Public Function WaitMessage() As String
+        Return MessageText(WaitFor(AddressOf IsMessageBox, "message box"))
+    End Function
+
+    Private Shared Function MessageText(ByVal Box As Form) As String
+        Return CStr(Box.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box))
+    End Function
+
+    ''' <summary>Waits for a message box, clicks the button with that caption, and returns its text.</summary>
+    Public Function Answer(ByVal ButtonText As String) As String
+        Dim Box As Form = WaitFor(AddressOf IsMessageBox, "message box")
+        Dim Text As String = MessageText(Box)
+        Dim Btn As Button = Box.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = ButtonText)
+        If Btn Is Nothing Then Throw New Exception("No button " & ButtonText & " in message: " & Text)
+        Post(Box, Sub() Btn.PerformClick())
+        WaitGone(Function(f) f Is Box, "Message '" & Text & "'")
+        Return Text
+    End Function
+
+    ''' <summary>Answers OK to a message box and returns its text.</summary>
+    Public Function Ok() As String
+        Return Answer("OK")
+    End Function
+
+    ''' <summary>Runs code on the program's thread and waits for it.</summary>
+    Public Sub Ui(ByVal Target As Form, ByVal Action As Action)
+        Target.Invoke(Action)
+        CheckFailure()
+    End Sub
+
+    Public Function Ui(Of TResult)(ByVal Target As Form, ByVal Getter As Func(Of TResult)) As TResult
+        Dim Result As TResult = CType(Target.Invoke(Getter), TResult)
+        CheckFailure()
+        Return Result
+    End Function
+
+    ''' <summary>Queues code on the program's thread without waiting: for actions that open a modal window.</summary>
+    Public Sub Post(ByVal Target As Form, ByVal Action As Action)
+        Target.BeginInvoke(Action)
+    End Sub
+
+    ''' <summary>Clicks a button, menu item or tool-strip item of a form without waiting for what it opens.</summary>
+    Public Sub Click(ByVal Target As Form, ByVal Item As Object)
+        Post(Target, Sub()
+                         If TypeOf Item Is ToolStripItem Then
+                             DirectCast(Item, ToolStripItem).PerformClick()
+                         Else
+                             DirectCast(Item, Button).PerformClick()
+                         End If
+                     End Sub)
+    End Sub
+
+    ''' <summary>Sets a control's text on the program's thread.</summary>
+    Public Sub Type(ByVal Target As Form, ByVal Box As Control, ByVal Text As String)
+        Ui(Target, Sub() Box.Text = Text)
+    End Sub
+
+    Public Function Text(ByVal Target As Form, ByVal Box As Control) As String
+        Return Ui(Target, Function() Box.Text)
+    End Function
+
+    ''' <summary>Lets the program's thread finish what is queued.</summary>
+    Public Sub Idle(ByVal Target As Form)
+        Try
+            Target.Invoke(New Action(Sub() Application.DoEvents()))
+        Catch ex As ObjectDisposedException
+        Catch ex As InvalidOperationException
+        End Try
+        CheckFailure()
+    End Sub
+
+    ''' <summary>Reports a fault that no wait saw. The process ends with the test, and the program with it.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CheckFailure()
+    End Sub
+
+End Class
