@@ -375,16 +375,19 @@ Public Class AcctManager
         dgvChecking.DataSource = CheckingTB
         colChkAccount.DataPropertyName = "DspName"
         colChkBalance.DataPropertyName = "ActBal"
+        colChkSync.DataPropertyName = "AutoSync"
 
         dgvCredit.AutoGenerateColumns = False
         dgvCredit.DataSource = CreditTB
         colCrdAccount.DataPropertyName = "DspName"
         colCrdBalance.DataPropertyName = "ActBal"
+        colCrdSync.DataPropertyName = "AutoSync"
 
         dgvSpecial.AutoGenerateColumns = False
         dgvSpecial.DataSource = SpecialTB
         colSpcAccount.DataPropertyName = "DspName"
         colSpcBalance.DataPropertyName = "ActBal"
+        cbtSync.Visible = NumberOfSyncAct
 
         If CheckingTB.Rows.Count > 0 Then dgvChecking.CurrentCell = dgvChecking(0, 0)
         If CreditTB.Rows.Count > 0 Then dgvCredit.CurrentCell = dgvCredit(0, 0)

@@ -1003,7 +1003,7 @@ Partial Public Class BudgetManager
             Me.HScrollInc.Enabled = True
         Else
             Me.HScrollExp.Enabled = False
-            Me.HScrollInc.Enabled = True
+            Me.HScrollInc.Enabled = False
         End If
 
         ' ResumeLayout comes after every control is added and every scrollbar is set, so the

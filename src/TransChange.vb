@@ -1027,6 +1027,7 @@ Public Class TransChange
         pblConnectionObject.Open()
         UpdateAc.ExecuteNonQuery()
         pblConnectionObject.Close()
+        MainScreen.UpdateBalances()
         Me.Close()
     End Sub
 
@@ -1398,7 +1399,7 @@ Public Class TransChange
         newEntries = True
     End Sub
     Private Sub OtherChanges(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txbDocDate.TextChanged, _
-        cmbAccount.SelectedIndexChanged, txbTracking.TextChanged, cmbCategory.SelectedIndexChanged
+        cmbAccount.SelectedIndexChanged, txbTracking.TextChanged, cmbCategory.SelectedIndexChanged, lblTracking.TextChanged
         newEntries = True
     End Sub
 

@@ -582,7 +582,7 @@ Public Class TransLedger
             ' Zero is passed when no row is selected.
             CurrRow = 0
 
-            If Not dgvLedger.CurrentCell Is Nothing Then
+            If Not dgvLedger.CurrentCell Is Nothing AndAlso Not dgvLedger("TrID", dgvLedger.CurrentCell.RowIndex).Value Is DBNull.Value Then
                CurrRow = dgvLedger("TrID", dgvLedger.CurrentCell.RowIndex).Value
             End If
 
@@ -635,7 +635,7 @@ Public Class TransLedger
       Dim ChanTran As TransChange
 
       ' Double-click is ignored when the last refresh found nothing.
-      If TransTable.Rows.Count > 0 Then
+      If TransTable.Rows.Count > 0 AndAlso Not dgvLedger("TrID", dgvLedger.CurrentCell.RowIndex).Value Is DBNull.Value Then
 
          TID = dgvLedger("TrID", dgvLedger.CurrentCell.RowIndex).Value
          ChanTran = New TransChange
