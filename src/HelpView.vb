@@ -28,11 +28,11 @@ Public Class HelpView
                 ' which the click handler tests for.
                 rtbDocView.SelectAll()
                 rtbDocView.SelectionColor = Color.Black
-                rtbDocView.Find("Contents")
+                rtbDocView.Select(rtbDocView.Find("Contents"), 0)
                 ' The contents start on the line after the heading.
                 ContBeg = rtbDocView.GetFirstCharIndexFromLine( _
                     rtbDocView.GetLineFromCharIndex(rtbDocView.SelectionStart) + 1)
-                rtbDocView.Find("----------------------------------------")
+                rtbDocView.Select(rtbDocView.Find("----------------------------------------"), 0)
                 ' The contents end one character before the dashed rule.
                 ContEnd = rtbDocView.SelectionStart - 1
                 rtbDocView.Select(ContBeg, ContEnd - ContBeg)
@@ -42,7 +42,7 @@ Public Class HelpView
                 Else
                     ' The search starts past the contents block, so it finds the chapter heading
                     ' rather than its own contents entry.
-                    rtbDocView.Find(Chapter, ContEnd + 1, RichTextBoxFinds.None)
+                    rtbDocView.Select(rtbDocView.Find(Chapter, ContEnd + 1, RichTextBoxFinds.None), 0)
                     rtbDocView.Select(rtbDocView.SelectionStart, 0)
                     rtbDocView.ScrollToCaret()
                 End If
@@ -51,17 +51,17 @@ Public Class HelpView
                 rtbDocView.LoadFile(pblSupportPath + "\FAQs.rtf", RichTextBoxStreamType.RichText)
                 rtbDocView.SelectAll()
                 rtbDocView.SelectionColor = Color.Black
-                rtbDocView.Find("FAQs:")
+                rtbDocView.Select(rtbDocView.Find("FAQs:"), 0)
                 ContBeg = rtbDocView.GetFirstCharIndexFromLine( _
                     rtbDocView.GetLineFromCharIndex(rtbDocView.SelectionStart) + 1)
-                rtbDocView.Find("----------------------------------------")
+                rtbDocView.Select(rtbDocView.Find("----------------------------------------"), 0)
                 ContEnd = rtbDocView.SelectionStart - 1
                 rtbDocView.Select(ContBeg, ContEnd - ContBeg)
                 rtbDocView.SelectionColor = Color.Blue
                 If Chapter = "" Then
                     rtbDocView.Select(0, 0)
                 Else
-                    rtbDocView.Find(Chapter, ContEnd + 1, RichTextBoxFinds.None)
+                    rtbDocView.Select(rtbDocView.Find(Chapter, ContEnd + 1, RichTextBoxFinds.None), 0)
                     rtbDocView.Select(rtbDocView.SelectionStart, 0)
                     rtbDocView.ScrollToCaret()
                 End If
@@ -76,7 +76,7 @@ Public Class HelpView
                 If Chapter = "" Then
                     rtbDocView.Select(0, 0)
                 Else
-                    rtbDocView.Find(Chapter, ContEnd + 1, RichTextBoxFinds.None)
+                    rtbDocView.Select(rtbDocView.Find(Chapter, ContEnd + 1, RichTextBoxFinds.None), 0)
                     rtbDocView.Select(rtbDocView.SelectionStart, 0)
                     rtbDocView.ScrollToCaret()
                 End If
@@ -89,7 +89,7 @@ Public Class HelpView
                 If Chapter = "" Then
                     rtbDocView.Select(0, 0)
                 Else
-                    rtbDocView.Find(Chapter, ContEnd + 1, RichTextBoxFinds.None)
+                    rtbDocView.Select(rtbDocView.Find(Chapter, ContEnd + 1, RichTextBoxFinds.None), 0)
                     rtbDocView.Select(rtbDocView.SelectionStart, 0)
                     rtbDocView.ScrollToCaret()
                 End If
@@ -109,8 +109,8 @@ Public Class HelpView
                 rtbDocView.GetFirstCharIndexFromLine(I + 1) - 1 - rtbDocView.GetFirstCharIndexFromLine(I))
             ' The search starts on the following line, so it lands on the heading later in the
             ' text, not on the entry itself.
-            rtbDocView.Find(rtbDocView.SelectedText, _
-                rtbDocView.GetFirstCharIndexFromLine(I + 1), RichTextBoxFinds.None)
+            rtbDocView.Select(rtbDocView.Find(rtbDocView.SelectedText, _
+                rtbDocView.GetFirstCharIndexFromLine(I + 1), RichTextBoxFinds.None), 0)
             rtbDocView.Select(rtbDocView.SelectionStart, 0)
             rtbDocView.ScrollToCaret()
         End If

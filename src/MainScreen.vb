@@ -318,7 +318,7 @@ Public Class MainScreen
         ' SRName is the file name with its extension removed. At most four characters are taken
         ' from the last dot on. For example, "C:\Budgets\Home.mdb" gives "Home", which must equal
         ' DesiredVers exactly.
-        SRName = ActiveBudg.Substring(ActiveBudg.LastIndexOf("\") + 1)
+        SRName = ActiveBudg.Substring(ActiveBudg.LastIndexOfAny({"\"c, "/"c}) + 1)
         Dim DotPos As Integer = SRName.LastIndexOf(".")
         If DotPos >= 0 Then SRName = SRName.Remove(DotPos, Math.Min(4, SRName.Length - DotPos))
         'If not found or file name doesn't match version name, get version and try again.

@@ -86,7 +86,7 @@ Partial Public Class SelectVers
         Dim Ret As DialogResult = OpenFileDialog1.ShowDialog()
         If Ret = DialogResult.OK Then
             CurrentPath = OpenFileDialog1.FileName()
-            SelectedVers = CurrentPath.Substring(CurrentPath.LastIndexOf("\") + 1)
+            SelectedVers = CurrentPath.Substring(CurrentPath.LastIndexOfAny({"\"c, "/"c}) + 1)
             ' Strips a four-character extension such as ".mdb", so "C:\Budgets\Plan.mdb" gives
             ' the version name "Plan". The file name must have such an extension.
             SelectedVers = SelectedVers.Remove(SelectedVers.LastIndexOf("."), 4)
@@ -110,7 +110,7 @@ Partial Public Class SelectVers
             Else
                 VersPath = PublicRoutines.ReadSettingsFile("BudgetVersion", SelectedVers, 3, pblUsrConfigFile)
                 ' Do an integrity check to make sure that we're not about to delete a different versions DB
-                CurVersName = VersPath.Substring(VersPath.LastIndexOf("\") + 1)
+                CurVersName = VersPath.Substring(VersPath.LastIndexOfAny({"\"c, "/"c}) + 1)
                 CurVersName = CurVersName.Remove(CurVersName.LastIndexOf("."), 4)
                 ' The file name must match the version name. Otherwise the stored path may
                 ' point at another version's database, so nothing is deleted.
