@@ -57,7 +57,7 @@ Public NotInheritable Class AppDriver
     <MethodImpl(MethodImplOptions.NoInlining)>
     Public Shared Function InParent() As Boolean
         If Environment.GetEnvironmentVariable(ChildVariable) = "1" Then Return False
-        Dim Caller As MethodBase = New StackFrame(1).GetMethod
+        Dim Caller As MethodBase = New System.Diagnostics.StackFrame(1).GetMethod
         RunChild(Caller.DeclaringType, Caller.Name)
         Return True
     End Function
@@ -70,17 +70,19 @@ Public NotInheritable Class AppDriver
         Info.EnvironmentVariables(ChildVariable) = "1"
         Info.EnvironmentVariables("MONO_IOMAP") = "all"
         Info.EnvironmentVariables("LANG") = "en_US.UTF-8"
-        Using Child As Process = Process.Start(Info)
-            Dim Output As Task(Of String) = Child.StandardOutput.ReadToEndAsync
-            If Not Child.WaitForExit(CInt(ChildTimeout.TotalMilliseconds)) Then
-                Child.Kill()
+        ' The program declares its own System.Diagnostics.Process (stubs/Process.vb), so the runtime's is looked up.
+        Dim Runtime As Type = GetType(ProcessStartInfo).Assembly.GetType("System.Diagnostics.Process")
+        Using Child As IDisposable = DirectCast(Runtime.GetMethod("Start", {GetType(ProcessStartInfo)}).Invoke(Nothing, {Info}), IDisposable)
+            Dim Output As Task(Of String) = CType(Child, Object).StandardOutput.ReadToEndAsync
+            If Not CType(Child, Object).WaitForExit(CInt(ChildTimeout.TotalMilliseconds)) Then
+                CType(Child, Object).Kill()
                 Throw New TimeoutException(Method & " did not finish")
             End If
             Dim Log As String = Output.Result
             If Log.Contains(FailMark) Then Throw New Xunit.Sdk.XunitException(Log.Substring(Log.IndexOf(FailMark) + FailMark.Length))
             If Log.Contains(PassMark) Then Return False
             If Log.Contains(EndMark) Then Return True
-            Throw New Xunit.Sdk.XunitException(Method & ": the process ended (exit code " & Child.ExitCode & ") " & Log)
+            Throw New Xunit.Sdk.XunitException(Method & ": the process ended (exit code " & CType(Child, Object).ExitCode & ") " & Log)
         End Using
     End Function
 
