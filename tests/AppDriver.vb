@@ -22,6 +22,8 @@ Public NotInheritable Class AppDriver
     Private Const ChildVariable As String = "TELLEVIA_TEST_CHILD"
     Private Const PassMark As String = "<<passed>>", FailMark As String = "<<failed>>", EndMark As String = "<<end expected>>"
     Private Shared ReadOnly ChildTimeout As TimeSpan = TimeSpan.FromMinutes(4)
+    ' Names this test run for its child processes, which keep the budget of the run (Budget).
+    Public Shared ReadOnly RunId As String = StartRun()
 
     Private ReadOnly UiThread As Thread
     Private Failure As Exception
@@ -32,6 +34,16 @@ Public NotInheritable Class AppDriver
         Environment.SetEnvironmentVariable("MONO_IOMAP", "all")
         Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
     End Sub
+
+    Private Shared Function StartRun() As String
+        Dim Id As String = Environment.GetEnvironmentVariable("TELLEVIA_TEST_RUN")
+        If String.IsNullOrEmpty(Id) Then
+            Id = Guid.NewGuid.ToString("N")
+            Environment.SetEnvironmentVariable("TELLEVIA_TEST_RUN", Id)
+            If Directory.Exists(Budget.Snapshots) Then Directory.Delete(Budget.Snapshots, True)
+        End If
+        Return Id
+    End Function
 
     Private Shared Function FindAppDir() As String
         Dim Dir As String = AppDomain.CurrentDomain.BaseDirectory
