@@ -361,8 +361,8 @@ Module VersionMgmt
                 SetVitals.ExecuteNonQuery()
                 ChangeReconFields()
                 MovePassword()
-                MakeOneIncome()
                 Add_LowBalandOFXFields(DBPath)
+                MakeOneIncome()
                 PublicVariables.pblConnectionObject.Close()
 
             Case "2.0"
@@ -384,8 +384,8 @@ Module VersionMgmt
                 AddVitals.ExecuteNonQuery()
                 ChangeReconFields()
                 MovePassword()
-                MakeOneIncome()
                 Add_LowBalandOFXFields(DBPath)
+                MakeOneIncome()
                 PublicVariables.pblConnectionObject.Close()
 
         End Select

@@ -11,10 +11,7 @@ Namespace ADODB
         Friend DataSource As String
 
         Public Sub Open(ByVal ConnectionString As String)
-            For Each Part As String In ConnectionString.Split(";"c)
-                Dim Pair() As String = Part.Split(New Char() {"="c}, 2)
-                If Pair.Length = 2 AndAlso Pair(0).Trim.Equals("Data Source", StringComparison.OrdinalIgnoreCase) Then DataSource = Pair(1).Trim
-            Next
+            DataSource = System.Data.OleDb.OleDbConnection.DataSourcePath(ConnectionString)
             If Not IO.File.Exists(DataSource) Then Throw New IO.FileNotFoundException("Database not found", DataSource)
         End Sub
 
