@@ -1,6 +1,7 @@
 Imports System.Diagnostics
 Imports System.Reflection
 Imports System.Runtime.CompilerServices
+Imports System.Runtime.InteropServices
 Imports System.Threading
 
 ''' <summary>
@@ -23,6 +24,7 @@ Public NotInheritable Class AppDriver
     Private Const PassMark As String = "<<passed>>", FailMark As String = "<<failed>>", EndMark As String = "<<end expected>>"
     Private Shared ReadOnly ChildTimeout As TimeSpan = TimeSpan.FromMinutes(4)
     ' Names this test run for its child processes, which keep the budget of the run (Budget).
+    Public Shared ReadOnly SnapshotRoot As String = Path.Combine(Path.GetTempPath(), "tellevia-snapshot")
     Public Shared ReadOnly RunId As String = StartRun()
 
     Private ReadOnly UiThread As Thread
@@ -40,7 +42,7 @@ Public NotInheritable Class AppDriver
         If String.IsNullOrEmpty(Id) Then
             Id = Guid.NewGuid.ToString("N")
             Environment.SetEnvironmentVariable("TELLEVIA_TEST_RUN", Id)
-            If Directory.Exists(Budget.Snapshots) Then Directory.Delete(Budget.Snapshots, True)
+            If Directory.Exists(SnapshotRoot) Then Directory.Delete(SnapshotRoot, True)
         End If
         Return Id
     End Function
@@ -187,6 +189,16 @@ Public NotInheritable Class AppDriver
         Return DirectCast(WaitFor(Function(f) TypeOf f Is T, GetType(T).Name), T)
     End Function
 
+    ''' <summary>Waits until a condition on the program's state holds.</summary>
+    Public Sub WaitUntil(ByVal Condition As Func(Of Boolean), ByVal What As String)
+        Dim Until As Date = Now + Timeout
+        While Not Condition()
+            CheckFailure()
+            If Now > Until Then Throw New TimeoutException("Not reached: " & What)
+            Thread.Sleep(50)
+        End While
+    End Sub
+
     ''' <summary>Waits until no shown form matches.</summary>
     Public Sub WaitGone(ByVal Match As Func(Of Form, Boolean), ByVal What As String)
         Dim Until As Date = Now + Timeout
@@ -252,8 +264,44 @@ Public NotInheritable Class AppDriver
         Target.BeginInvoke(Action)
     End Sub
 
+    <DllImport("libX11.so.6")> Private Shared Function XOpenDisplay(ByVal Name As IntPtr) As IntPtr
+    End Function
+    <DllImport("libX11.so.6")> Private Shared Function XSetInputFocus(ByVal Display As IntPtr, ByVal Window As IntPtr, ByVal RevertTo As Integer, ByVal Time As IntPtr) As Integer
+    End Function
+    <DllImport("libX11.so.6")> Private Shared Function XFlush(ByVal Display As IntPtr) As Integer
+    End Function
+    Private Shared Display As IntPtr
+
+    ''' <summary>
+    ''' Gives a window the input focus, as a window manager does when the user clicks on it. With no window
+    ''' manager (Xvfb) no window is active, and the program's code relies on Form.ActiveForm.
+    ''' </summary>
+    Public Sub Activate(ByVal Target As Form)
+        Dim Top As Form = Ui(Target, Function() If(Target.MdiParent, Target))
+        Dim Handle As IntPtr = Ui(Top, Function() Top.Handle)
+        If Display = IntPtr.Zero Then Display = XOpenDisplay(IntPtr.Zero)
+        XSetInputFocus(Display, Handle, 2, IntPtr.Zero)
+        XFlush(Display)
+        Dim Until As Date = Now.AddSeconds(5)
+        While Form.ActiveForm IsNot Top AndAlso Now < Until
+            Idle(Top)
+            Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>Moves the focus away from a control, as the Tab key does: its Leave and Validating/Validated handlers run.</summary>
+    Public Sub Blur(ByVal Target As Form, ByVal Box As Control)
+        Ui(Target, Sub()
+                       For Each Handler As String In {"OnLeave", "OnValidating", "OnValidated"}
+                           Dim Args As EventArgs = If(Handler = "OnValidating", New ComponentModel.CancelEventArgs, EventArgs.Empty)
+                           GetType(Control).GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Box, {Args})
+                       Next
+                   End Sub)
+    End Sub
+
     ''' <summary>Clicks a button, menu item or tool-strip item of a form without waiting for what it opens.</summary>
     Public Sub Click(ByVal Target As Form, ByVal Item As Object)
+        Activate(Target)
         Post(Target, Sub()
                          If TypeOf Item Is ToolStripItem Then
                              DirectCast(Item, ToolStripItem).PerformClick()

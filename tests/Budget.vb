@@ -10,9 +10,9 @@ Public NotInheritable Class Budget
     Public Const Owner As String = "Pat Tester", Name As String = "Family", Password As String = "pw123"
     ' What the wizard is given, and the totals the main window shows for it.
     Public Const Checking1 As Decimal = 1500, Checking2 As Decimal = 2500, Credit As Decimal = 300, Cash As Decimal = 100
+    Public Const CheckingTotal As String = "$4,000.00", CreditTotal As String = "$300.00", BudgetTotal As String = "$450.00"
 
-    Public Shared ReadOnly Snapshots As String = Path.Combine(Path.GetTempPath(), "tellevia-snapshot")
-    Private Shared ReadOnly Snapshot As String = Path.Combine(Snapshots, AppDriver.RunId)
+    Private Shared ReadOnly Snapshot As String = Path.Combine(AppDriver.SnapshotRoot, AppDriver.RunId)
 
     Public Shared ReadOnly Property FilePath As String
         Get
@@ -54,8 +54,14 @@ Public NotInheritable Class Budget
         AddCategory(App, Step7, "Rent", 800, "Monthly")
         AddCategory(App, Step7, "Fun", 50, "Weekly")
         Dim Step8 As InitAllocate = NextStep(Of InitAllocate)(App, Setup, Step7)
+        Dim Boxes As List(Of TextBox) = App.Ui(Step8, Function() Step8.pnlCategories.Controls.OfType(Of TextBox).ToList)
+        For Each Entry In {"500", "0", "150", "300", "0"}.Zip(Boxes, Function(Amount, Box) New With {Amount, Box})
+            App.Type(Step8, Entry.Box, Entry.Amount)
+            App.Blur(Step8, Entry.Box)
+        Next
         Dim Step9 As InitName = NextStep(Of InitName)(App, Setup, Step8)
         App.Type(Step9, Step9.txbName, BudgetName)
+        App.Blur(Step9, Step9.txbName)
         App.Type(Step9, Step9.txbPassword, Password)
         App.Type(Step9, Step9.txbPasswordRpt, Password)
         App.Click(Setup, Setup.cbtNext)
@@ -110,7 +116,8 @@ Public NotInheritable Class Budget
         Dim Entry As PasswordEntry = App.WaitForm(Of PasswordEntry)()
         App.Type(Entry, Entry.txbPassword, Password)
         App.Click(Entry, Entry.cbtOK)
-        App.WaitGone(Of PasswordEntry)()
+        Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+        App.WaitUntil(Function() App.Text(Main, Main).EndsWith(Name) AndAlso App.Text(Main, Main.lblBudgBal) <> "", "the budget opened")
         Return App
     End Function
 
