@@ -110,7 +110,14 @@ Public NotInheritable Class AppDriver
             Environment.Exit(0)
         Catch ex As Exception
             Dim Inner As Exception = If(TypeOf ex Is TargetInvocationException AndAlso ex.InnerException IsNot Nothing, ex.InnerException, ex)
-            Console.WriteLine(FailMark & Inner.ToString)
+            Dim Report As String
+            Try
+                Report = Inner.ToString
+            Catch Unprintable As Exception
+                ' Mono sometimes fails to print a stack trace: the message still tells what failed.
+                Report = Inner.GetType.Name & ": " & Inner.Message & If(Inner.InnerException Is Nothing, "", " ---> " & Inner.InnerException.Message)
+            End Try
+            Console.WriteLine(FailMark & Report)
             Console.Out.Flush()
             Environment.Exit(1)
         End Try
@@ -127,19 +134,26 @@ Public NotInheritable Class AppDriver
     ''' <summary>Starts the program as its executable does, from the folder that holds Reference and Support.</summary>
     Public Sub New()
         Environment.CurrentDirectory = AppDir
-        AddHandler Application.ThreadException, AddressOf OnFault
         UiThread = New Thread(AddressOf Run)
         UiThread.SetApartmentState(ApartmentState.STA)
         UiThread.IsBackground = True
         UiThread.Start()
+        ' Windows Forms starts up on the program's thread before this thread touches it.
+        Started.WaitOne()
     End Sub
+
+    Private ReadOnly Started As New ManualResetEvent(False)
 
     Private Sub Run()
         Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
         Try
+            AddHandler Application.ThreadException, AddressOf OnFault
+            Dim Unused As Integer = SystemInformation.DoubleClickTime
+            Started.Set()
             Global.TelleVia.My.MyApplication.Main(New String() {})
         Catch ex As Exception
             Failure = ex
+            Started.Set()
         End Try
     End Sub
 
