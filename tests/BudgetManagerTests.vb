@@ -12,20 +12,20 @@ Public Class BudgetManagerTests
     Public Sub ManagerListsCategoriesAndPostsWeeklyAllotmentsForEachPeriodicity()
         If AppDriver.InParent() Then Return
         Using App As AppDriver = Budget.Open()
-            ' One category of each periodicity, as the program stores them; the last allotment three weeks ago.
-            Dim Plan = {New With {.Name = "Groceries", .Period = "Daily", .Allot = 10D, .Rate = 10D * 7},
-                        New With {.Name = "Fun", .Period = "Weekly", .Allot = 50D, .Rate = 50D},
-                        New With {.Name = "Gifts", .Period = "Biweekly", .Allot = 300D, .Rate = 300D / 2},
-                        New With {.Name = "Rent", .Period = "Semi-monthly", .Allot = 400D, .Rate = CDec(400D * 24 / 365.25 * 7)},
-                        New With {.Name = "Salary", .Period = "Monthly", .Allot = 2000D, .Rate = CDec(2000D * 12 / 365.25 * 7)},
-                        New With {.Name = "Insurance", .Period = "Yearly", .Allot = 520D, .Rate = CDec(520D / 365.25 * 7)}}
+            ' One category of each periodicity, as the program stores them, with the weekly rate BudgetControl gives it
+            ' and the allocation made at set-up; the last allotment three weeks ago, so three Mondays have passed.
+            Dim Plan = {New With {.Name = "Groceries", .Period = "Daily", .Allot = 10D, .Rate = 10D * 7, .Had = 150D},
+                        New With {.Name = "Fun", .Period = "Weekly", .Allot = 50D, .Rate = 50D, .Had = 0D},
+                        New With {.Name = "Gifts", .Period = "Biweekly", .Allot = 300D, .Rate = 300D / 2, .Had = 0D},
+                        New With {.Name = "Rent", .Period = "Semi-monthly", .Allot = 400D, .Rate = CDec(400D * 24 / 365.25 * 7), .Had = 300D},
+                        New With {.Name = "Salary", .Period = "Monthly", .Allot = 2000D, .Rate = CDec(2000D * 12 / 365.25 * 7), .Had = 500D},
+                        New With {.Name = "Insurance", .Period = "Yearly", .Allot = 520D, .Rate = CDec(520D / 365.25 * 7), .Had = 0D}}
             Sql("INSERT INTO Categories (CatInc_ID, Type, Name, Description, Notes, Per_Allotment, Periodicity, Per_Start, List_Position, IsPreferred, IsArchived, Created, Modified, LowBal_Alert, LowBal) " &
                 "SELECT MAX(CatInc_ID) + 1, 'Expense', @p0, '', '', 0, 'Monthly', MAX(Per_Start), MAX(List_Position) + 1, 0, 0, MAX(Created), MAX(Modified), 0, 0 FROM Categories WHERE Type = 'Expense'", "Insurance")
             For Each Cat In Plan
                 Sql("UPDATE Categories SET Periodicity = @p0, Per_Allotment = @p1 WHERE Name = @p2", Cat.Period, Cat.Allot, Cat.Name)
             Next
             Sql("UPDATE Allotments SET AlDate = @p0", Today.AddDays(-21).ToString("yyyy-MM-dd HH:mm:ss"))
-            Dim Before As Dictionary(Of String, Decimal) = Plan.ToDictionary(Function(c) c.Name, Function(c) CategoryTotal(c.Name))
 
             Dim Mgr As BudgetManager = OpenManager(App)
             For Each Cat In Plan
@@ -36,10 +36,10 @@ Public Class BudgetManagerTests
                     Assert.Equal(DayOfWeek.Monday, CDate(Row(0)).DayOfWeek)
                     Assert.Equal(Rate, Math.Round(Convert.ToDecimal(Row(1)), 4))
                 Next
-                Dim Shown As String() = Cells(App, Mgr, Cat.Name).Select(Function(l) l.Text).ToArray
-                Dim Listed As String() = {Format(Cat.Allot, "n"), Cat.Period, Format(Cat.Rate, "n")}
-                Assert.Equal(Listed, Shown.Skip(Shown.Length - 4).Take(3).ToArray)
-                If Shown.Length = 5 Then Assert.Equal(Format(Before(Cat.Name) + 3 * Rate, "n"), Shown(0))
+                ' The row: (balance for expenses,) allotment, period, weekly amount, note.
+                Dim Shown As String() = Texts(App, Mgr, Cat.Name)
+                Assert.Equal({Format(Cat.Allot, "n"), Cat.Period, Format(Cat.Rate, "n")}, Shown.Skip(Shown.Length - 4).Take(3))
+                If Shown.Length = 5 Then Assert.Equal(Format(Cat.Had + 3 * Rate, "n"), Shown(0))
             Next
         End Using
     End Sub
@@ -93,16 +93,216 @@ Public Class BudgetManagerTests
     End Sub
 
     <Fact>
+    Public Sub CategoriesMadeAndChangedThroughTheirDialogs()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Mgr As BudgetManager = OpenManager(App)
+            ' New: a name in use is refused with the form's message.
+            App.Click(Mgr, Mgr.tmuNewCat)
+            Dim Made As CategNew = App.WaitForm(Of CategNew)()
+            App.Type(Made, Made.txbCatName, "Gifts")
+            App.Click(Made, Made.cbtSave)
+            Assert.Equal("Name already exists.  Please choose a new Name.", App.Ok())
+            App.Ui(Made, Sub()
+                             Made.txbCatName.Text = "Insurance"
+                             Made.txbCatNotes.Text = "car and home"
+                             Made.cmbPeriodicity.SelectedItem = "Yearly"
+                             Made.txbLowBalance.Text = "20"
+                         End Sub)
+            App.Type(Made, Made.txbPerAllot, "520")
+            App.Blur(Made, Made.txbPerAllot)
+            App.Click(Made, Made.cbtSave)
+            WaitBuilt(App, Mgr, Function() CategoryButton(Mgr, "Insurance") IsNot Nothing, "Insurance listed")
+            Assert.Equal({"0.00", "520.00", "Yearly", "9.97", "car and home"}, Texts(App, Mgr, "Insurance"))
+            Assert.Equal({"Expense", "True", "20"}, Sql("SELECT Type, LowBal_Alert, LowBal FROM Categories WHERE Name = 'Insurance'").Single.Select(Function(v) Convert.ToString(v)))
+
+            ' Change from the menu: a name in use is refused; then name, notes, allotment, period, and no alert.
+            App.Ui(Mgr, Sub() CategoryButton(Mgr, "Insurance").Checked = True)
+            App.Click(Mgr, Mgr.tmuChangeCat)
+            Dim Change As CategChange = App.WaitForm(Of CategChange)()
+            App.Type(Change, Change.txbCatName, "Rent")
+            App.Click(Change, Change.cbtSave)
+            Assert.Equal("Name already exists.  Please choose a new Name.", App.Ok())
+            App.Ui(Change, Sub()
+                               Change.txbCatName.Text = "Home Insurance"
+                               Change.txbCatNotes.Text = "home only"
+                               Change.cmbPeriodicity.SelectedItem = "Monthly"
+                               Change.txbLowBalance.Text = ""
+                           End Sub)
+            App.Type(Change, Change.txbPerAllot, "45")
+            App.Blur(Change, Change.txbPerAllot)
+            App.Click(Change, Change.cbtSave)
+            WaitBuilt(App, Mgr, Function() CategoryButton(Mgr, "Home Insurance") IsNot Nothing, "Home Insurance listed")
+            Assert.Equal({"0.00", "45.00", "Monthly", "10.35", "home only"}, Texts(App, Mgr, "Home Insurance"))
+            Assert.Equal("False", Convert.ToString(Sql("SELECT LowBal_Alert FROM Categories WHERE Name = 'Home Insurance'").Single()(0)))
+
+            ' A double-click on a note, allotment or period opens the dialog at that field.
+            For Each Field In {New With {.Cell = 4, .Box = "txbCatNotes"}, New With {.Cell = 1, .Box = "txbPerAllot"}, New With {.Cell = 2, .Box = "cmbPeriodicity"}}
+                DoubleClick(App, Mgr, Cells(App, Mgr, "Rent")(Field.Cell))
+                Dim Dialog As CategChange = App.WaitForm(Of CategChange)()
+                Assert.Equal(Field.Box, App.Ui(Dialog, Function() Dialog.ActiveControl.Name))
+                Assert.Equal("Rent", App.Text(Dialog, Dialog.txbCatName))
+                App.Click(Dialog, Dialog.cbtCancel)
+                App.WaitGone(Of CategChange)()
+            Next
+            ' The period of biweekly income has a cycle start: next week's Monday here.
+            App.Ui(Mgr, Sub() Mgr.tabMain.SelectedTab = Mgr.tabIncome)
+            DoubleClick(App, Mgr, Cells(App, Mgr, "Gifts")(1))
+            Change = App.WaitForm(Of CategChange)()
+            App.Ui(Change, Sub() Change.cmbPeriodicity.SelectedItem = "Biweekly")
+            Assert.True(App.Ui(Change, Function() Change.cmbCycle.Visible))
+            App.Ui(Change, Sub() Change.cmbCycle.SelectedItem = "Next week")
+            App.Click(Change, Change.cbtSave)
+            WaitBuilt(App, Mgr, Function() Cells(App, Mgr, "Gifts")(1).Text = "Biweekly", "Gifts biweekly")
+            Dim NextMonday As Date = Today.AddDays(8 - Weekday(Today, FirstDayOfWeek.Monday))
+            Assert.Equal(NextMonday, CDate(Sql("SELECT Per_Start FROM Categories WHERE Name = 'Gifts'").Single()(0)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CategoriesSortedArchivedAndDeleted()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Mgr As BudgetManager = OpenManager(App)
+            ' Sort: Fun to the top (and no further).
+            App.Click(Mgr, Mgr.tmuSortCat)
+            Dim Sorter As CategorySort = App.WaitForm(Of CategorySort)()
+            App.Ui(Sorter, Sub() Sorter.lsbCategories.SelectedIndex = 2)
+            For Each Move As String In {"", "", "First item cannot be moved up."}
+                App.Click(Sorter, Sorter.cbtUpCat)
+                If Move <> "" Then Assert.Equal(Move, App.Ok())
+            Next
+            App.Click(Sorter, Sorter.cbtSave)
+            WaitBuilt(App, Mgr, Function() ExpenseNames(Mgr).First = "Fun", "Fun first")
+            Assert.Equal({"Fun", "Groceries", "Rent"}, App.Ui(Mgr, Function() ExpenseNames(Mgr)))
+            Assert.Equal({"Fun", "Groceries", "Rent"}, Sql("SELECT Name FROM Categories WHERE Type = 'Expense' ORDER BY List_Position").Select(Function(r) CStr(r(0))))
+
+            ' Archive Groceries, then take it out of the archive in the change dialog.
+            Delete(App, Mgr, "Groceries", Nothing)
+            WaitBuilt(App, Mgr, Function() CategoryButton(Mgr, "Groceries").Text.EndsWith("(archived)"), "Groceries archived")
+            Assert.Equal("0.00", Texts(App, Mgr, "Groceries")(1))
+            App.Ui(Mgr, Sub() CategoryButton(Mgr, "Groceries").Checked = True)
+            App.Click(Mgr, Mgr.tmuChangeCat)
+            Dim Change As CategChange = App.WaitForm(Of CategChange)()
+            Assert.True(App.Ui(Change, Function() Change.chbArchived.Checked AndAlso Change.chbArchived.Enabled AndAlso Change.txbCatName.ReadOnly))
+            App.Ui(Change, Sub() Change.chbArchived.Checked = False)
+            App.Click(Change, Change.cbtSave)
+            WaitBuilt(App, Mgr, Function() CategoryButton(Mgr, "Groceries").Text.Trim = "Groceries", "Groceries back")
+            Assert.Equal("100.00", Texts(App, Mgr, "Groceries")(1))
+
+            ' Delete Fun (given an allocation first): its history moves to the replacement, not to itself.
+            Enter(App, Mgr, Mgr.dyntxbAvlAdj, "Fun", "30")
+            Rebuild(App, Mgr, Mgr.tsbSave, Function() True, "the rows after saving")
+            Dim Rent As Decimal = Balance(App, Mgr, "Rent")
+            Delete(App, Mgr, "Fun", "Fun")
+            Assert.Equal("Replacement category cannot be the same as the deleted category", App.Ok())
+            Dim Dialog As DelOrArchCat = App.WaitForm(Of DelOrArchCat)()
+            App.Ui(Dialog, Sub() Dialog.cmbReplCat.SelectedItem = "Rent")
+            App.Click(Dialog, Dialog.cbtContinue)
+            WaitBuilt(App, Mgr, Function() CategoryButton(Mgr, "Fun") Is Nothing, "Fun deleted")
+            Assert.Equal(Rent + 30, Balance(App, Mgr, "Rent"))
+            Assert.Empty(Sql("SELECT * FROM Categories WHERE Name = 'Fun'"))
+            ' Two expense categories are the least.
+            App.Ui(Mgr, Sub() CategoryButton(Mgr, "Rent").Checked = True)
+            App.Click(Mgr, Mgr.tmuDeleteCat)
+            Assert.Equal("You must have at least 2 expense categories.", App.Ok())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CategoryHistoryStatisticsAndPrintableForm()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Mgr As BudgetManager = Spend(App, "Groceries", "40")
+            Dim Left As Decimal = Balance(App, Mgr, "Groceries")
+            ' View History: the allocation and the spending, with the running balance.
+            App.Ui(Mgr, Sub() CategoryButton(Mgr, "Groceries").Checked = True)
+            App.Click(Mgr, Mgr.tsbHistory)
+            Dim Ledger As CategoryLedger = App.WaitForm(Of CategoryLedger)()
+            App.WaitUntil(Function() App.Ui(Ledger, Function() Ledger.dgvLedger.Rows.Count >= 2), "the ledger's rows")
+            Dim Rows As String()() = App.Ui(Ledger, Function() Ledger.dgvLedger.Rows.Cast(Of DataGridViewRow).Select(Function(r) {CStr(r.Cells("TrDesc").FormattedValue), CStr(r.Cells("Balance").FormattedValue)}).ToArray)
+            Assert.Equal("Budget Category Ledger - Groceries", App.Text(Ledger, Ledger))
+            Assert.Contains(Rows, Function(r) r(0) = "Budget Allocation (manual)")
+            Assert.Contains(Rows, Function(r) r(0) = "Adjustment for: Groceries")
+            Assert.Equal(Left, CDec(Rows.Last()(1)))
+
+            ' Statistics from a month back: whole weeks only, so the start moves to four weeks back.
+            App.Ui(Mgr, Sub() CategoryButton(Mgr, "Groceries").Checked = True)
+            App.Click(Mgr, Mgr.tsbStat)
+            Dim From As CategoryStatsDate = App.WaitForm(Of CategoryStatsDate)()
+            App.Type(From, From.txbDate, Today.AddDays(1).ToShortDateString)
+            App.Click(From, From.cbtOK)
+            Assert.Equal("Date must be in the past", App.Ok())
+            App.Type(From, From.txbDate, Today.AddDays(-30).ToShortDateString)
+            App.Click(From, From.cbtOK)
+            Dim Stats As CategoryStats = App.WaitForm(Of CategoryStats)()
+            Assert.Equal({"Groceries", "$100.00 / Weekly", Format(Today.AddDays(-28), "M/d/yyyy"), "4", "$40.00", "$10.00", Format(Left, "c")},
+                         App.Ui(Stats, Function() {Stats.lblCatInfo.Text, Stats.lblCurAmtInfo.Text, Stats.lblSDateInfo.Text, Stats.lblPeriodsInfo.Text, Stats.lblTotExpInfo.Text, Stats.lblAvgExpInfo.Text, Stats.lblCurAvlInfo.Text}))
+            Assert.StartsWith("Start date adjusted", App.Text(Stats, Stats.lblSpNote))
+            ' Income has none.
+            App.Ui(Mgr, Sub() CategoryButton(Mgr, "Salary").Checked = True)
+            App.Click(Mgr, Mgr.tsbStat)
+            Assert.Equal("Statistics are not valid for income", App.Ok())
+
+            ' Print/Copy: the preview, and the rows on the clipboard.
+            App.Click(Mgr, Mgr.tsbPrintCopy)
+            Dim Printable As PrintableFormat = WaitPrintable(App)
+            Assert.Equal("Printable Budget Manager", App.Text(Printable, Printable))
+            App.Click(Printable, Printable.cbtPPreview)
+            Dim Preview As PrintPreviewDialog = App.WaitForm(Of PrintPreviewDialog)()
+            App.Ui(Preview, Sub() Preview.Close())
+            App.WaitGone(Of PrintPreviewDialog)()
+            App.Click(Printable, App.Ui(Printable, Function() Printable.pnlToolbar.Controls.OfType(Of Button).Single(Function(b) b.Text = "Copy")))
+            Assert.Contains("copied to your system clipboard", App.Ok())
+            Dim Copied As String = App.Ui(Printable, Function() Clipboard.GetText())
+            Assert.Contains(vbCr & "Groceries" & vbTab & "0.00" & vbTab & "0.00" & vbTab & Format(Left, "n") & vbTab & "100.00" & vbTab & "Weekly" & vbTab & "100.00", Copied)
+            Assert.Contains(vbCr & "Salary" & vbTab & vbTab & "0.00" & vbTab & vbTab & "2,000.00" & vbTab & "Monthly", Copied)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HistoryAnalysisShowsSpendingByCategoryWithItsPie()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Spend(App, "Groceries", "30", "Rent", "10")
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            App.Click(Main, Main.mnuHistory)
+            Dim Dates As HistoryDates = App.WaitForm(Of HistoryDates)()
+            ' Not a date, or a date to come, is refused.
+            For Each Refused In {New With {.From = "someday", .Message = "You must enter a valid date."},
+                                 New With {.From = Today.AddDays(1).ToShortDateString, .Message = "Dates must be in the past"}}
+                App.Type(Dates, Dates.txbDateFrom, Refused.From)
+                App.Click(Dates, Dates.cbtOK)
+                Assert.Equal(Refused.Message, App.Ok())
+            Next
+            App.Type(Dates, Dates.txbDateFrom, Today.AddDays(-7).ToShortDateString)
+            App.Click(Dates, Dates.cbtOK)
+            Dim Report As PrintableFormat = WaitPrintable(App)
+            Assert.Equal("Printable History Analysis", App.Text(Report, Report))
+            ' The pie starts at the top and goes clockwise, largest first: Groceries (30 of 40) takes three quarters,
+            ' Rent the top-left quarter. Its box is 150, 300, 1800 wide on the 300 dpi page.
+            Dim Pie As Drawing.Color() = App.Ui(Report, Function()
+                                                    Dim Page As Drawing.Bitmap = CType(Report.pcbPrintout.Image, Drawing.Bitmap)
+                                                    Return {Page.GetPixel(1500, 1500), Page.GetPixel(600, 1500), Page.GetPixel(600, 750)}
+                                                End Function)
+            Assert.Equal({Drawing.Color.Aqua.ToArgb, Drawing.Color.Aqua.ToArgb, Drawing.Color.Green.ToArgb}, Pie.Select(Function(c) c.ToArgb))
+            App.Click(Report, App.Ui(Report, Function() Report.pnlToolbar.Controls.OfType(Of Button).Single(Function(b) b.Text = "Copy Table")))
+            Assert.Contains("copied to your system clipboard", App.Ok())
+            Assert.Equal("Category" & vbTab & "Total Expenses" & vbCr & "Groceries" & vbTab & "$30.00" & vbCr & "Rent" & vbTab & "$10.00" & vbCr & "Fun" & vbTab & "$0.00",
+                         App.Ui(Report, Function() Clipboard.GetText()))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ScrollBarsDisabledWhenTheColumnsFit()
         If AppDriver.InParent() Then Return
         Using App As AppDriver = Budget.Open()
             Dim Mgr As BudgetManager = OpenManager(App)
             ' At its first size the columns are wider than the window: both horizontal bars scroll.
             Assert.True(App.Ui(Mgr, Function() Mgr.HScrollExp.Enabled AndAlso Mgr.HScrollInc.Enabled))
-            ' Widened past its columns and refreshed, neither does.
+            ' Widened past its columns and refreshed (Refresh_BudgetManager, not the resize handler), neither does.
             App.Ui(Mgr, Sub() Mgr.Width = 1150)
             Rebuild(App, Mgr, Mgr.tsbRefresh, Function() True, "the refreshed list")
-
             Assert.Equal({False, False}, App.Ui(Mgr, Function() New Boolean() {Mgr.HScrollExp.Enabled, Mgr.HScrollInc.Enabled}))
         End Using
     End Sub
@@ -113,6 +313,24 @@ Public Class BudgetManagerTests
         App.Click(Main, Main.mnuBudMgr)
         Dim Mgr As BudgetManager = App.WaitForm(Of BudgetManager)()
         WaitBuilt(App, Mgr, Function() True, "the categories listed")
+        Return Mgr
+    End Function
+
+    ''' <summary>The printable form once its page is drawn (its Load lets messages through).</summary>
+    Private Shared Function WaitPrintable(ByVal App As AppDriver) As PrintableFormat
+        Dim Printable As PrintableFormat = App.WaitForm(Of PrintableFormat)()
+        App.WaitUntil(Function() App.Ui(Printable, Function() Printable.pcbPrintout.Image IsNot Nothing), "the page drawn")
+        Return Printable
+    End Function
+
+    ''' <summary>Opens the Budget Manager and saves expense adjustments (name, amount, ...): spending from those categories.</summary>
+    Private Shared Function Spend(ByVal App As AppDriver, ByVal ParamArray Amounts As String()) As BudgetManager
+        Dim Mgr As BudgetManager = OpenManager(App)
+        Rebuild(App, Mgr, Mgr.cbtShowExpAdj, Function() Mgr.dyntxbExpAdj(0) IsNot Nothing, "the expense adjustment boxes")
+        For i As Integer = 0 To Amounts.Length - 1 Step 2
+            Enter(App, Mgr, Mgr.dyntxbExpAdj, Amounts(i), Amounts(i + 1))
+        Next
+        Rebuild(App, Mgr, Mgr.tsbSave, Function() True, "the rows after saving")
         Return Mgr
     End Function
 
@@ -151,6 +369,32 @@ Public Class BudgetManagerTests
                            End Function)
     End Function
 
+    Private Shared Function Texts(ByVal App As AppDriver, ByVal Mgr As BudgetManager, ByVal Name As String) As String()
+        Return Cells(App, Mgr, Name).Select(Function(l) l.Text).ToArray
+    End Function
+
+    Private Shared Function ExpenseNames(ByVal Mgr As BudgetManager) As String()
+        Return Mgr.pnlExpCat.Controls.OfType(Of RadioButton).OrderBy(Function(r) r.Top).Select(Function(r) r.Text.Trim).ToArray
+    End Function
+
+    ''' <summary>Categories > Delete on a category: archives it (Replacement Nothing) or deletes it for the replacement.</summary>
+    Private Shared Sub Delete(ByVal App As AppDriver, ByVal Mgr As BudgetManager, ByVal Name As String, ByVal Replacement As String)
+        App.Ui(Mgr, Sub() CategoryButton(Mgr, Name).Checked = True)
+        App.Click(Mgr, Mgr.tmuDeleteCat)
+        Dim Dialog As DelOrArchCat = App.WaitForm(Of DelOrArchCat)()
+        If Replacement IsNot Nothing Then App.Ui(Dialog, Sub()
+                                                             Dialog.rbtDelete.Checked = True
+                                                             Dialog.cmbReplCat.SelectedItem = Replacement
+                                                         End Sub)
+        App.Click(Dialog, Dialog.cbtContinue)
+    End Sub
+
+    ''' <summary>Double-clicks a control (the user's double-click on a label of a row).</summary>
+    Private Shared Sub DoubleClick(ByVal App As AppDriver, ByVal Target As Form, ByVal Item As Control)
+        App.Activate(Target)
+        App.Post(Target, Sub() GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Item, {EventArgs.Empty}))
+    End Sub
+
     ''' <summary>Types an amount into a category's box of an adjustment column and leaves it, as Tab does.</summary>
     Private Shared Sub Enter(ByVal App As AppDriver, ByVal Mgr As BudgetManager, ByVal Column As TextBox(), ByVal Name As String, ByVal Amount As String)
         Dim Box As TextBox = App.Ui(Mgr, Function() Column.First(Function(b) b.Top = CategoryButton(Mgr, Name).Top))
@@ -172,14 +416,6 @@ Public Class BudgetManagerTests
     Private Shared Function CategoryButton(ByVal Mgr As BudgetManager, ByVal Name As String) As RadioButton
         Return Mgr.pnlExpCat.Controls.OfType(Of RadioButton).Concat(Mgr.pnlIncCat.Controls.OfType(Of RadioButton)) _
             .FirstOrDefault(Function(r) r.Text.Trim.Replace(" **", "").Replace(" (archived)", "") = Name)
-    End Function
-
-    ''' <summary>Allotments less spending of a category, read from the budget file.</summary>
-    Private Shared Function CategoryTotal(ByVal Name As String) As Decimal
-        Dim Row As Object() = Sql("SELECT (SELECT IFNULL(SUM(Amount), 0) FROM Allotments WHERE CatInc_ID = c.CatInc_ID) - " &
-            "(SELECT IFNULL(SUM(t.Amount), 0) FROM Trans_Category t JOIN Transactions x ON x.Trans_ID = t.Trans_ID WHERE t.CatInc_ID = c.CatInc_ID AND x.IsDeleted = 0) " &
-            "FROM Categories c WHERE Name = @p0", Name)(0)
-        Return Math.Round(Convert.ToDecimal(Row(0)), 4)
     End Function
 
     ''' <summary>Runs SQL on the budget file (values as @p0, @p1, ...) and returns the rows.</summary>
