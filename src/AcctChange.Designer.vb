@@ -172,7 +172,7 @@ Partial Class AcctChange
         Me.cbtAutoSync.Size = New System.Drawing.Size(150, 24)
         Me.cbtAutoSync.TabIndex = 5
         Me.cbtAutoSync.Text = "Add AutoSync"
-        Me.cbtAutoSync.Visible = False
+        Me.cbtAutoSync.Visible = True
         '
         'txbLowBalance
         '

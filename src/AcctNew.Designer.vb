@@ -171,7 +171,7 @@ Partial Public Class AcctNew
         Me.cbtAutoSync.Size = New System.Drawing.Size(150, 24)
         Me.cbtAutoSync.TabIndex = 6
         Me.cbtAutoSync.Text = "Add AutoSync"
-        Me.cbtAutoSync.Visible = False
+        Me.cbtAutoSync.Visible = True
         '
         'txbLowBalance
         '

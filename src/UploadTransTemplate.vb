@@ -278,7 +278,6 @@ Public Class UploadTransTemplate
             ' Must be False before DataSource is set, or the grid adds its own columns beside the
             ' designer ones.
             dgvTemplate.AutoGenerateColumns = False
-            dgvTemplate.DataSource = UploadTB
 
             colNum.DataPropertyName = "TNum"
             colSkip.DataPropertyName = "TSkip"
@@ -293,6 +292,8 @@ Public Class UploadTransTemplate
             colReimburse.DataPropertyName = "TRemb"
             colAllocation.DataPropertyName = "TAllc"
             colIncome.DataPropertyName = "TIncNm"
+            ' Mono binds columns when DataSource is set (a later DataPropertyName is not rebound).
+            dgvTemplate.DataSource = UploadTB
 
             ' TypeCapture writes into UploadTB. The CellValueChanged handler is attached only
             ' after this pass, so these writes do not run it.

@@ -10,9 +10,11 @@
 #   STUB_REPORT_LOG  ($STUB_STATE_DIR/bank-requests.log) one line per missing-bank report
 #   STUB_BROWSER_LOG ($STUB_STATE_DIR/browser.log) one line per page the program opened
 #   STUB_SERVER_EXE  (stubs/server/bin/Release/net48/StubServer.exe)
-# The certificate goes into Mono's user trust store under ${XDG_CONFIG_HOME:-~/.config}, so it is trusted by
-# programs run with the same XDG_CONFIG_HOME. BROWSER is read by xdg-open and holds the server's path, which must have
-# no spaces. (Mono 6.8's Process.Start(url) fails before it would call xdg-open; Process.Start("xdg-open", url) works.)
+# Run as root, it puts the certificate into Mono's machine trust store (/usr/share/.mono), so that it is trusted
+# whatever XDG_CONFIG_HOME a program runs with (the tests change it); otherwise into Mono's user trust store under
+# ${XDG_CONFIG_HOME:-~/.config}, so it is trusted by programs run with the same XDG_CONFIG_HOME. BROWSER is read by
+# xdg-open and holds the server's path, which must have no spaces. (Mono 6.8's Process.Start(url) fails before it
+# would call xdg-open; Process.Start("xdg-open", url) works.)
 stub_root=$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)
 : "${STUB_HTTP_PORT:=18080}" "${STUB_OFX_PORT:=18443}" "${STUB_STATE_DIR:=$stub_root/stubs/server/run}"
 : "${STUB_BANK_DATA:=$STUB_STATE_DIR/bank.txt}" "${STUB_BANK_LIST:=$stub_root/stubs/server/banks.txt}"
@@ -29,10 +31,16 @@ if [ ! -f "$STUB_CERT_P12" ]; then
   openssl pkcs12 -export -in "$STUB_STATE_DIR/localhost.pem" -inkey "$STUB_STATE_DIR/localhost.key" -passout pass: \
     -keypbe PBE-SHA1-3DES -certpbe PBE-SHA1-3DES -macalg sha1 -out "$STUB_CERT_P12"
 fi
-# cert-sync leaves in the store only the certificates it is given, so give it those already there too.
-{ cat "$STUB_STATE_DIR/localhost.pem"
-  find "${XDG_CONFIG_HOME:-$HOME/.config}/.mono/new-certs/Trust" -type f -exec cat {} + 2>/dev/null || :; } > "$STUB_STATE_DIR/trust.pem"
-cert-sync --quiet --user "$STUB_STATE_DIR/trust.pem" >/dev/null
+# cert-sync leaves in the store only the certificates it is given, so give it the system's (machine store) or those
+# already there (user store) too.
+if [ "$(id -u)" = 0 ]; then
+  cat /etc/ssl/certs/ca-certificates.crt "$STUB_STATE_DIR/localhost.pem" > "$STUB_STATE_DIR/trust.pem"
+  cert-sync --quiet "$STUB_STATE_DIR/trust.pem" >/dev/null
+else
+  { cat "$STUB_STATE_DIR/localhost.pem"
+    find "${XDG_CONFIG_HOME:-$HOME/.config}/.mono/new-certs/Trust" -type f -exec cat {} + 2>/dev/null || :; } > "$STUB_STATE_DIR/trust.pem"
+  cert-sync --quiet --user "$STUB_STATE_DIR/trust.pem" >/dev/null
+fi
 : > "$STUB_STATE_DIR/server.log"
 mono "$STUB_SERVER_EXE" >> "$STUB_STATE_DIR/server.log" 2>&1 &
 STUB_PID=$!
