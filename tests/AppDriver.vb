@@ -149,6 +149,7 @@ Public NotInheritable Class AppDriver
         Try
             AddHandler Application.ThreadException, AddressOf OnFault
             Dim Unused As Integer = SystemInformation.DoubleClickTime
+            SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
             Started.Set()
             Global.TelleVia.My.MyApplication.Main(New String() {})
         Catch ex As Exception
