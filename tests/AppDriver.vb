@@ -78,6 +78,8 @@ Public NotInheritable Class AppDriver
 
     ''' <summary>Runs a test method in a child process; returns True when it expected the program to end and it did.</summary>
     Public Shared Function RunChild(ByVal TestType As Type, ByVal Method As String) As Boolean
+        ' Xvfb resets when its last client leaves and refuses connections meanwhile: keep one open between children.
+        If Display = IntPtr.Zero Then Display = XOpenDisplay(IntPtr.Zero)
         Dim Info As New ProcessStartInfo("mono", "--debug """ & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Path.GetFileName(GetType(AppDriver).Assembly.Location)) & """ " & TestType.FullName & " " & Method)
         Info.UseShellExecute = False
         Info.RedirectStandardOutput = True
