@@ -371,22 +371,24 @@ Public Class AcctManager
 
         ' With AutoGenerateColumns off, only the designer columns appear. The other table columns
         ' stay available to code by row index.
+        ' Mono binds columns when DataSource is set (a later DataPropertyName is not rebound), so
+        ' each DataSource follows its column names.
         dgvChecking.AutoGenerateColumns = False
-        dgvChecking.DataSource = CheckingTB
         colChkAccount.DataPropertyName = "DspName"
         colChkBalance.DataPropertyName = "ActBal"
         colChkSync.DataPropertyName = "AutoSync"
+        dgvChecking.DataSource = CheckingTB
 
         dgvCredit.AutoGenerateColumns = False
-        dgvCredit.DataSource = CreditTB
         colCrdAccount.DataPropertyName = "DspName"
         colCrdBalance.DataPropertyName = "ActBal"
         colCrdSync.DataPropertyName = "AutoSync"
+        dgvCredit.DataSource = CreditTB
 
         dgvSpecial.AutoGenerateColumns = False
-        dgvSpecial.DataSource = SpecialTB
         colSpcAccount.DataPropertyName = "DspName"
         colSpcBalance.DataPropertyName = "ActBal"
+        dgvSpecial.DataSource = SpecialTB
         cbtSync.Visible = NumberOfSyncAct
 
         If CheckingTB.Rows.Count > 0 Then dgvChecking.CurrentCell = dgvChecking(0, 0)
