@@ -1125,7 +1125,11 @@ Public Class MainScreen
             End If
         Else
             If ShowAlerts.IsMdiChild Then
-                ShowAlerts.Close()
+                ' Mono ignores Close while a modal dialog is active (this runs from TransPost's and
+                ' AcctChange's saves), and a disposed child keeps its MdiParent, so the window is
+                ' disposed and the field starts again from a parentless instance.
+                ShowAlerts.Dispose()
+                ShowAlerts = New AcctAlerts
             End If
         End If
 
@@ -1143,7 +1147,8 @@ Public Class MainScreen
             End If
         Else
             If ShowCatAlerts.IsMdiChild Then
-                ShowCatAlerts.Close()
+                ShowCatAlerts.Dispose()
+                ShowCatAlerts = New CategAlerts
             End If
         End If
     End Sub

@@ -29,13 +29,179 @@ Public Class AccountTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub NewAccountsOnePreferredAndDuplicateNameRefused()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Mgr As AcctManager = OpenManager(App)
+            NewAccount(App, Mgr, "Credit Union", False, "12345678", True)
+            NewAccount(App, Mgr, "Store Card", True, "", False)
+            Assert.Equal({"Main Checking|$1,500.00|", "Savings|$2,500.00|", "Credit Union **  (**5678)|$0.00|"}, Rows(App, Mgr, Mgr.dgvChecking))
+            Assert.Equal({"Visa|$300.00|", "Store Card|$0.00|"}, Rows(App, Mgr, Mgr.dgvCredit))
+            Assert.Equal("Credit Union", Scalar("SELECT group_concat(Name) FROM Accounts WHERE IsPreferred = 1"))
+            ' A name that exists already (in any case) is refused and the form stays open.
+            App.Click(Mgr, Mgr.cbtNewAcct)
+            Dim Entry As AcctNew = App.WaitForm(Of AcctNew)()
+            App.Type(Entry, Entry.txbAcctName, "savings")
+            App.Click(Entry, Entry.cbtSave)
+            Assert.Equal("Name already exists.  Please choose a new Name.", App.Ok())
+            Assert.True(App.IsOpen(Of AcctNew)())
+            App.Click(Entry, Entry.cbtClose)
+            App.WaitGone(Of AcctNew)()
+            Assert.Equal(3L, Scalar("SELECT COUNT(*) FROM Accounts WHERE Type = 'Checking'"))
+        End Using
+    End Sub
+
+    Private Shared Sub NewAccount(ByVal App As AppDriver, ByVal Mgr As AcctManager, ByVal Name As String, ByVal Credit As Boolean, ByVal Number As String, ByVal Preferred As Boolean)
+        App.Click(Mgr, Mgr.cbtNewAcct)
+        Dim Entry As AcctNew = App.WaitForm(Of AcctNew)()
+        App.Ui(Entry, Sub()
+                          Entry.txbAcctName.Text = Name
+                          Entry.rbtCredit.Checked = Credit
+                          Entry.rbtChecking.Checked = Not Credit
+                          Entry.txbAcctNum.Text = Number
+                          Entry.chbPreferred.Checked = Preferred
+                      End Sub)
+        App.Click(Entry, Entry.cbtSave)
+        App.WaitGone(Of AcctNew)()
+    End Sub
+
+    Private Shared Sub Execute(ByVal Sql As String, ByVal Name As String)
+        Using Db As New SqliteConnection("Data Source=" & Budget.FilePath)
+            Db.Open()
+            Using Cmd As New SqliteCommand(Sql, Db)
+                Cmd.Parameters.AddWithValue("@Name", Name)
+                Cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>One value from the budget database.</summary>
+    Private Shared Function Scalar(ByVal Sql As String) As Object
+        Using Db As New SqliteConnection("Data Source=" & Budget.FilePath)
+            Db.Open()
+            Using Cmd As New SqliteCommand(Sql, Db)
+                Return Cmd.ExecuteScalar
+            End Using
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub AutoSyncAccountShowsMarkerAndSyncButton()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Mgr As AcctManager = OpenManager(App)
+            Assert.False(App.Ui(Mgr, Function() Mgr.cbtSync.Visible))
+            ' The AutoSync settings button of AcctChange is hidden by its designer, so the flag is set in the database.
+            Execute("UPDATE Accounts SET AutoSync = 1 WHERE Name = @Name", "Savings")
+            Mgr = OpenManager(App)
+            Assert.True(App.Ui(Mgr, Function() Mgr.cbtSync.Visible))
+            Assert.Equal({"Main Checking **|$1,500.00|", "Savings|$2,500.00|AutoSync"}, Rows(App, Mgr, Mgr.dgvChecking))
+            Execute("UPDATE Accounts SET AutoSync = 1 WHERE Name = @Name", "Visa")
+            Mgr = OpenManager(App)
+            Assert.Equal("AutoSync", App.Ui(Mgr, Function() Mgr.dgvCredit.Item("colCrdSync", 0).FormattedValue))
+        End Using
+    End Sub
+
+    ''' <summary>Selects an account and opens Change for it.</summary>
+    Private Shared Function ChangeAccount(ByVal App As AppDriver, ByVal Mgr As AcctManager, ByVal Grid As DataGridView, ByVal Row As Integer) As AcctChange
+        SelectRow(App, Mgr, Grid, Row)
+        App.Click(Mgr, Mgr.cbtChangeAcct)
+        Return App.WaitForm(Of AcctChange)()
+    End Function
+
+    <Fact>
+    Public Sub ChangeAccountAndLowBalanceAlert()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Mgr As AcctManager = OpenManager(App)
+            Dim Change As AcctChange = ChangeAccount(App, Mgr, Mgr.dgvChecking, 1)
+            App.Ui(Change, Sub()
+                               Change.txbAcctName.Text = "Rainy Day"
+                               Change.txbAcctNum.Text = "987654321"
+                               Change.txbAcctNotes.Text = "For emergencies"
+                               Change.chbPreferred.Checked = True
+                               Change.txbLowBalance.Text = "2000"
+                           End Sub)
+            App.Blur(Change, Change.txbLowBalance)
+            Assert.Equal("$2,000.00", App.Text(Change, Change.txbLowBalance))
+            App.Click(Change, Change.cbtSave)
+            App.WaitGone(Of AcctChange)()
+            Assert.Equal({"Main Checking|$1,500.00|", "Rainy Day **  (**4321)|$2,500.00|"}, Rows(App, Mgr, Mgr.dgvChecking))
+            Assert.Equal("For emergencies", App.Ui(Mgr, Function() Mgr.dgvChecking.Item("colChkAccount", 1).ToolTipText))
+            ' Below the alert level the main window's account alert lists it; back above, the alert goes.
+            Post(App, "Rainy Day", "600", "Groceries", "Big shop")
+            Dim Alert As AcctAlerts = App.WaitForm(Of AcctAlerts)()
+            Assert.Equal("Rainy Day", App.Text(Alert, Alert.lblAccount))
+            Assert.Equal("$1,900.00", App.Text(Alert, Alert.lblBalance))
+            Post(App, "Main Checking", "200", Nothing, "Top up", "Rainy Day")
+            App.WaitGone(Of AcctAlerts)()
+            Post(App, "Rainy Day", "150", "Groceries", "Second shop")
+            Alert = App.WaitForm(Of AcctAlerts)()
+            Assert.Equal("$1,950.00", App.Text(Alert, Alert.lblBalance))
+        End Using
+    End Sub
+
+    ''' <summary>Posts an expense (or, with a target account, a transfer) through Transactions > Post.</summary>
+    Private Shared Sub Post(ByVal App As AppDriver, ByVal Account As String, ByVal Amount As String, ByVal Category As String, ByVal Description As String, Optional ByVal Target As String = Nothing)
+        Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+        App.Click(Main, Main.mnuPostTran)
+        Dim Entry As TransPost = App.WaitForm(Of TransPost)()
+        Dim Pick = Function(Box As ComboBox, Name As String) Box.Items.Cast(Of String).ToList.FindIndex(Function(i) i.StartsWith(Name & " "))
+        App.Ui(Entry, Sub()
+                          Entry.rbtTransfer.Checked = Target IsNot Nothing
+                          Entry.cmbAccount.SelectedIndex = Pick(Entry.cmbAccount, Account)
+                          If Target IsNot Nothing Then Entry.cmbTrgtAcct.SelectedIndex = Pick(Entry.cmbTrgtAcct, Target)
+                          If Category IsNot Nothing Then Entry.cmbCategory.SelectedItem = Category
+                          Entry.txbAmount.Text = Amount
+                          Entry.txbDescription.Text = Description
+                      End Sub)
+        App.Post(Entry, Sub() Entry.cbtSave.PerformClick())
+        If Amount.StartsWith("-") Then
+            Dim Refund As CheckNegExp = App.WaitForm(Of CheckNegExp)()
+            App.Click(Refund, Refund.cbtYes)
+        End If
+        App.WaitUntil(Function() App.Text(Entry, Entry.txbDescription) = "", "the transaction saved")
+        App.Post(Entry, Sub() Entry.cbtClose.PerformClick())
+        App.WaitGone(Of TransPost)()
+    End Sub
+
+    <Fact>
+    Public Sub CategoryLowBalanceAlertShowsAndGoes()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            App.Click(Main, Main.mnuBudMgr)
+            Dim Mgr As BudgetManager = App.WaitForm(Of BudgetManager)()
+            App.Ui(Mgr, Sub() AllControls(Mgr).OfType(Of RadioButton).First(Function(r) r.Text.Trim = "Groceries").Checked = True)
+            App.Click(Mgr, Mgr.tmuChangeCat)
+            Dim Change As CategChange = App.WaitForm(Of CategChange)()
+            App.Type(Change, Change.txbLowBalance, "100")
+            App.Click(Change, Change.cbtSave)
+            App.WaitGone(Of CategChange)()
+            Assert.False(App.IsOpen(Of CategAlerts)())
+            Post(App, "Main Checking", "60", "Groceries", "Weekly shop")
+            Dim Alert As CategAlerts = App.WaitForm(Of CategAlerts)()
+            Assert.Equal("Groceries", App.Text(Alert, Alert.lblCategory))
+            Assert.Equal("$90.00", App.Text(Alert, Alert.lblBalance))
+            Post(App, "Main Checking", "-20", "Groceries", "Refund")
+            App.WaitGone(Of CategAlerts)()
+        End Using
+    End Sub
+
+    Private Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
     ''' <summary>Opens the Account Manager from the Tools menu (a new one replaces one already open).</summary>
     Private Shared Function OpenManager(ByVal App As AppDriver) As AcctManager
         Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
         Dim Old As Form = App.Forms.FirstOrDefault(Function(f) TypeOf f Is AcctManager)
         App.Click(Main, Main.mnuActMgr)
         Dim Mgr As AcctManager = DirectCast(App.WaitFor(Function(f) TypeOf f Is AcctManager AndAlso f IsNot Old, "AcctManager"), AcctManager)
-        App.WaitUntil(Function() App.Ui(Mgr, Function() Mgr.dgvSpecial.RowCount > 0), "the account lists filled")
+        ' A window manager activates the new window; its first activation clears the grids' selection.
+        App.Activate(Mgr)
+        App.WaitUntil(Function() App.Ui(Mgr, Function() Mgr.dgvSpecial.RowCount > 0 AndAlso Mgr.dgvChecking.SelectedRows.Count = 0), "the account lists shown")
         Return Mgr
     End Function
 

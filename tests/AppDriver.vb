@@ -78,7 +78,9 @@ Public NotInheritable Class AppDriver
 
     ''' <summary>Runs a test method in a child process; returns True when it expected the program to end and it did.</summary>
     Public Shared Function RunChild(ByVal TestType As Type, ByVal Method As String) As Boolean
-        Dim Info As New ProcessStartInfo("mono", "--debug """ & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Path.GetFileName(GetType(AppDriver).Assembly.Location)) & """ " & TestType.FullName & " " & Method)
+        ' No --debug: with it Mono's X error handler fails while building its stack trace, the
+        ' exception unwinds through Xlib and the program's thread later blocks in Xlib for good.
+        Dim Info As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Path.GetFileName(GetType(AppDriver).Assembly.Location)) & """ " & TestType.FullName & " " & Method)
         Info.UseShellExecute = False
         Info.RedirectStandardOutput = True
         Info.EnvironmentVariables(ChildVariable) = "1"
@@ -175,7 +177,9 @@ Public NotInheritable Class AppDriver
         Do
             CheckFailure()
             Dim Found As Form = Forms.FirstOrDefault(Match)
-            If Found IsNot Nothing AndAlso Found.IsHandleCreated Then
+            ' Under Mono, InvokeRequired stays False until the window is fully created (Load included);
+            ' Invoke would run the caller's code on this thread until then.
+            If Found IsNot Nothing AndAlso Found.IsHandleCreated AndAlso Found.InvokeRequired Then
                 Idle(Found)
                 Return Found
             End If
