@@ -540,7 +540,8 @@ Public Class AcctManager
             Exit Sub
         End If
 
-        If SelectedActName.EndsWith("*") Then
+        ' The preferred mark " **" is only in the shown name (DspName), not in SelectedActName.
+        If CStr(If(SelActType = "Credit", dgvCredit, dgvChecking).CurrentRow.Cells(0).Value).Contains(" **") Then
             MsgBox("Preferred accounts cannot be deleted." & Chr(13) & Chr(13) & "First define another account as preferred, " & Chr(13) & _
                    "then delete this account.", MsgBoxStyle.OkOnly, "Invalid Request")
             Exit Sub

@@ -9,9 +9,9 @@ Public Class AccountTests
         If AppDriver.InParent() Then Return
         Using App As AppDriver = Budget.Open()
             Dim Mgr As AcctManager = OpenManager(App)
-            Assert.Equal({"Main Checking **|$1,500.00|", "Savings|$2,500.00|"}, Rows(App, Mgr, Mgr.dgvChecking))
-            Assert.Equal({"Visa|$300.00|"}, Rows(App, Mgr, Mgr.dgvCredit))
-            Assert.Equal({"Cash|", "Other Debt|$0.00", "Receivables|$0.00", "Checking Deleted|", "Credit Deleted|"}, Rows(App, Mgr, Mgr.dgvSpecial))
+            AssertRows({"Main Checking **|$1,500.00|", "Savings|$2,500.00|"}, App, Mgr, Mgr.dgvChecking)
+            AssertRows({"Visa|$300.00|"}, App, Mgr, Mgr.dgvCredit)
+            AssertRows({"Cash|", "Other Debt|$0.00", "Receivables|$0.00", "Checking Deleted|", "Credit Deleted|"}, App, Mgr, Mgr.dgvSpecial)
             ' Savings up, then down and up again; Save Order keeps it for the next opening.
             SelectRow(App, Mgr, Mgr.dgvChecking, 1)
             App.Click(Mgr, Mgr.cbtUpChecking)
@@ -20,12 +20,12 @@ Public Class AccountTests
             App.Click(Mgr, Mgr.cbtDownChecking)
             App.Click(Mgr, Mgr.cbtUpChecking)
             App.Idle(Mgr)
-            Assert.Equal({"Savings|$2,500.00|", "Main Checking **|$1,500.00|"}, Rows(App, Mgr, Mgr.dgvChecking))
+            AssertRows({"Savings|$2,500.00|", "Main Checking **|$1,500.00|"}, App, Mgr, Mgr.dgvChecking)
             App.Click(Mgr, Mgr.cbtOrder)
             App.Answer("Yes")
             Assert.Equal("New sort order saved.", App.Ok())
             Mgr = OpenManager(App)
-            Assert.Equal({"Savings|$2,500.00|", "Main Checking **|$1,500.00|"}, Rows(App, Mgr, Mgr.dgvChecking))
+            AssertRows({"Savings|$2,500.00|", "Main Checking **|$1,500.00|"}, App, Mgr, Mgr.dgvChecking)
         End Using
     End Sub
 
@@ -36,8 +36,8 @@ Public Class AccountTests
             Dim Mgr As AcctManager = OpenManager(App)
             NewAccount(App, Mgr, "Credit Union", False, "12345678", True)
             NewAccount(App, Mgr, "Store Card", True, "", False)
-            Assert.Equal({"Main Checking|$1,500.00|", "Savings|$2,500.00|", "Credit Union **  (**5678)|$0.00|"}, Rows(App, Mgr, Mgr.dgvChecking))
-            Assert.Equal({"Visa|$300.00|", "Store Card|$0.00|"}, Rows(App, Mgr, Mgr.dgvCredit))
+            AssertRows({"Main Checking|$1,500.00|", "Savings|$2,500.00|", "Credit Union **  (**5678)|$0.00|"}, App, Mgr, Mgr.dgvChecking)
+            AssertRows({"Visa|$300.00|", "Store Card|$0.00|"}, App, Mgr, Mgr.dgvCredit)
             Assert.Equal("Credit Union", Scalar("SELECT group_concat(Name) FROM Accounts WHERE IsPreferred = 1"))
             ' A name that exists already (in any case) is refused and the form stays open.
             App.Click(Mgr, Mgr.cbtNewAcct)
@@ -96,7 +96,7 @@ Public Class AccountTests
             Execute("UPDATE Accounts SET AutoSync = 1 WHERE Name = @Name", "Savings")
             Mgr = OpenManager(App)
             Assert.True(App.Ui(Mgr, Function() Mgr.cbtSync.Visible))
-            Assert.Equal({"Main Checking **|$1,500.00|", "Savings|$2,500.00|AutoSync"}, Rows(App, Mgr, Mgr.dgvChecking))
+            AssertRows({"Main Checking **|$1,500.00|", "Savings|$2,500.00|AutoSync"}, App, Mgr, Mgr.dgvChecking)
             Execute("UPDATE Accounts SET AutoSync = 1 WHERE Name = @Name", "Visa")
             Mgr = OpenManager(App)
             Assert.Equal("AutoSync", App.Ui(Mgr, Function() Mgr.dgvCredit.Item("colCrdSync", 0).FormattedValue))
@@ -127,7 +127,7 @@ Public Class AccountTests
             Assert.Equal("$2,000.00", App.Text(Change, Change.txbLowBalance))
             App.Click(Change, Change.cbtSave)
             App.WaitGone(Of AcctChange)()
-            Assert.Equal({"Main Checking|$1,500.00|", "Rainy Day **  (**4321)|$2,500.00|"}, Rows(App, Mgr, Mgr.dgvChecking))
+            AssertRows({"Main Checking|$1,500.00|", "Rainy Day **  (**4321)|$2,500.00|"}, App, Mgr, Mgr.dgvChecking)
             Assert.Equal("For emergencies", App.Ui(Mgr, Function() Mgr.dgvChecking.Item("colChkAccount", 1).ToolTipText))
             ' Below the alert level the main window's account alert lists it; back above, the alert goes.
             Post(App, "Rainy Day", "600", "Groceries", "Big shop")
@@ -193,6 +193,63 @@ Public Class AccountTests
         Return Parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
+    <Fact>
+    Public Sub ArchiveHidesFromPostingAndDeleteKeepsHistory()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Mgr As AcctManager = OpenManager(App)
+            ' The preferred account is refused.
+            SelectRow(App, Mgr, Mgr.dgvChecking, 0)
+            App.Click(Mgr, Mgr.cbtDeleteAcct)
+            Assert.StartsWith("Preferred accounts cannot be deleted.", App.Ok())
+            ' Archive (the dialog's default choice): still listed, no longer offered for posting.
+            Dim Ask As DelOrArchAct = DeleteAccount(App, Mgr, 1)
+            Assert.Equal("Savings", App.Text(Ask, Ask.txbAccount))
+            App.Click(Ask, Ask.cbtContinue)
+            App.WaitGone(Of DelOrArchAct)()
+            AssertRows({"Main Checking **|$1,500.00|", "Savings (archived)|$2,500.00|"}, App, Mgr, Mgr.dgvChecking)
+            Assert.DoesNotContain(PostingAccounts(App), Function(a) a.StartsWith("Savings"))
+            ' Un-archived through Change, it is offered again.
+            Dim Change As AcctChange = ChangeAccount(App, Mgr, Mgr.dgvChecking, 1)
+            Assert.True(App.Ui(Change, Function() Change.chbArchived.Enabled))
+            App.Ui(Change, Sub() Change.chbArchived.Checked = False)
+            App.Click(Change, Change.cbtSave)
+            App.WaitGone(Of AcctChange)()
+            AssertRows({"Main Checking **|$1,500.00|", "Savings|$2,500.00|"}, App, Mgr, Mgr.dgvChecking)
+            Assert.Contains(PostingAccounts(App), Function(a) a.StartsWith("Savings "))
+            ' Delete: the account goes, its history moves to Checking Deleted with its total.
+            Ask = DeleteAccount(App, Mgr, 1)
+            App.Ui(Ask, Sub() Ask.rbtDelete.Checked = True)
+            App.Click(Ask, Ask.cbtContinue)
+            App.WaitGone(Of DelOrArchAct)()
+            AssertRows({"Main Checking **|$1,500.00|"}, App, Mgr, Mgr.dgvChecking)
+            Assert.Equal(0L, Scalar("SELECT COUNT(*) FROM Accounts WHERE Name = 'Savings'"))
+            Assert.Equal(2500.0, Scalar("SELECT SUM(Amount) FROM Trans_Account WHERE Act_ID = 104"))
+            App.Ui(Mgr, Sub() Mgr.dgvSpecial.CurrentCell = Mgr.dgvSpecial(0, 3))
+            App.Ui(Mgr, Sub() GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Mgr.dgvSpecial, {New DataGridViewCellEventArgs(0, 3)}))
+            Dim Ledger As AccountLedger = App.WaitForm(Of AccountLedger)()
+            Assert.Equal("Account Ledger - Checking Deleted", App.Text(Ledger, Ledger))
+            Assert.Equal("$2,500.00", App.Ui(Ledger, Function() Ledger.dgvLedger.Item("colBalance", Ledger.dgvLedger.RowCount - 1).FormattedValue))
+        End Using
+    End Sub
+
+    Private Shared Function DeleteAccount(ByVal App As AppDriver, ByVal Mgr As AcctManager, ByVal Row As Integer) As DelOrArchAct
+        SelectRow(App, Mgr, Mgr.dgvChecking, Row)
+        App.Click(Mgr, Mgr.cbtDeleteAcct)
+        Return App.WaitForm(Of DelOrArchAct)()
+    End Function
+
+    ''' <summary>The accounts Transactions > Post offers.</summary>
+    Private Shared Function PostingAccounts(ByVal App As AppDriver) As List(Of String)
+        Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+        App.Click(Main, Main.mnuPostTran)
+        Dim Entry As TransPost = App.WaitForm(Of TransPost)()
+        Dim Names As List(Of String) = App.Ui(Entry, Function() Entry.cmbAccount.Items.Cast(Of String).ToList)
+        App.Post(Entry, Sub() Entry.cbtClose.PerformClick())
+        App.WaitGone(Of TransPost)()
+        Return Names
+    End Function
+
     ''' <summary>Opens the Account Manager from the Tools menu (a new one replaces one already open).</summary>
     Private Shared Function OpenManager(ByVal App As AppDriver) As AcctManager
         Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
@@ -211,6 +268,15 @@ Public Class AccountTests
                           Grid.CurrentCell = Grid(0, Row)
                           Grid.Rows(Row).Selected = True
                       End Sub)
+    End Sub
+
+    ''' <summary>Asserts the rows a grid shows, once the program has refreshed it.</summary>
+    Private Shared Sub AssertRows(ByVal Expected As String(), ByVal App As AppDriver, ByVal Owner As Form, ByVal Grid As DataGridView)
+        Try
+            App.WaitUntil(Function() Rows(App, Owner, Grid).SequenceEqual(Expected), "the grid's rows")
+        Catch ex As TimeoutException
+        End Try
+        Assert.Equal(Expected, Rows(App, Owner, Grid))
     End Sub
 
     ''' <summary>The rows of a grid as the user reads them: the cells' shown texts joined by "|".</summary>
