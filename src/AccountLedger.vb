@@ -378,6 +378,9 @@ Public Class AccountLedger
                         'turn off verification
                         ColumnCell.Value = False
                     End If
+                    ' Mono keeps the old edit value of the current cell (EditOnEnter), which EndEdit
+                    ' would write back over the new value; that edit is dropped first.
+                    dgvLedger.CancelEdit()
                     TrackVerification()
             End Select
 

@@ -226,7 +226,7 @@ Public Class AccountTests
             Assert.Equal(0L, Scalar("SELECT COUNT(*) FROM Accounts WHERE Name = 'Savings'"))
             Assert.Equal(2500.0, Scalar("SELECT SUM(Amount) FROM Trans_Account WHERE Act_ID = 104"))
             App.Ui(Mgr, Sub() Mgr.dgvSpecial.CurrentCell = Mgr.dgvSpecial(0, 3))
-            App.Ui(Mgr, Sub() GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Mgr.dgvSpecial, {New DataGridViewCellEventArgs(0, 3)}))
+            App.Ui(Mgr, Sub() Raise(Mgr.dgvSpecial, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 3)))
             Dim Ledger As AccountLedger = App.WaitForm(Of AccountLedger)()
             Assert.Equal("Account Ledger - Checking Deleted", App.Text(Ledger, Ledger))
             Assert.Equal("$2,500.00", App.Ui(Ledger, Function() Ledger.dgvLedger.Item("colBalance", Ledger.dgvLedger.RowCount - 1).FormattedValue))
@@ -250,6 +250,119 @@ Public Class AccountTests
         Return Names
     End Function
 
+    <Fact>
+    Public Sub LedgerShowsRunningBalanceAndKeepsVerification()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Post(App, "Main Checking", "40", "Groceries", "Coffee")
+            Dim Mgr As AcctManager = OpenManager(App)
+            SelectRow(App, Mgr, Mgr.dgvChecking, 0)
+            App.Click(Mgr, Mgr.cbtLedger)
+            Dim Ledger As AccountLedger = App.WaitForm(Of AccountLedger)()
+            Assert.Equal("Checking Account Ledger : Main Checking", App.Text(Ledger, Ledger.lblTitle))
+            Dim Today As String = Date.Today.ToString("M/d/yyyy")
+            AssertRows({"1001|" & Today & "||Initial Balance - Checking||$1,500.00|True|$1,500.00|$1,500.00|*",
+                        "1005|" & Today & "||Coffee|$40.00||False|$1,460.00|$1,500.00|"}, App, Ledger, Ledger.dgvLedger)
+            ' A mouse tick, saved, is kept by the next opening (here by double-click in the manager).
+            ClickCell(App, Ledger, Ledger.dgvLedger, "colVerified", 1)
+            ClickTool(App, Ledger, Ledger.tsbSave)
+            Assert.Equal("Changes saved.", App.Ok())
+            Assert.True(CBool(Scalar("SELECT IsVerified FROM Trans_Account WHERE Trans_ID = 1005")))
+            SelectRow(App, Mgr, Mgr.dgvChecking, 0)
+            App.Ui(Mgr, Sub() Raise(Mgr.dgvChecking, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 0)))
+            Ledger = DirectCast(App.WaitFor(Function(f) TypeOf f Is AccountLedger AndAlso f IsNot Ledger, "a second ledger"), AccountLedger)
+            AssertRows({"1001|" & Today & "||Initial Balance - Checking||$1,500.00|True|$1,500.00|$1,500.00|*",
+                        "1005|" & Today & "||Coffee|$40.00||True|$1,460.00|$1,460.00|*"}, App, Ledger, Ledger.dgvLedger)
+            ' The V key on the Verified cell turns it off again.
+            App.Ui(Ledger, Sub()
+                               Ledger.dgvLedger.CurrentCell = Ledger.dgvLedger.Item("colVerified", 1)
+                               Raise(Ledger.dgvLedger, "OnKeyDown", New KeyEventArgs(Keys.V))
+                           End Sub)
+            Assert.Equal("1005|" & Today & "||Coffee|$40.00||False|$1,460.00|$1,500.00|", Rows(App, Ledger, Ledger.dgvLedger)(1))
+            ClickTool(App, Ledger, Ledger.tsbSave)
+            Assert.Equal("Changes saved.", App.Ok())
+            Assert.False(CBool(Scalar("SELECT IsVerified FROM Trans_Account WHERE Trans_ID = 1005")))
+        End Using
+    End Sub
+
+    ''' <summary>Raises a control's protected event method, as the control does on user input.</summary>
+    Private Shared Sub Raise(ByVal Target As Control, ByVal Handler As String, ByVal Args As EventArgs)
+        Target.GetType.GetMethod(Handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {Args.GetType}, Nothing).Invoke(Target, {Args})
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a ledger's tool-strip button as the mouse does. The ledger handles its buttons in the
+    ''' strip's ItemClicked, which Mono's PerformClick (App.Click) does not raise.
+    ''' </summary>
+    Private Shared Sub ClickTool(ByVal App As AppDriver, ByVal Owner As Form, ByVal Item As ToolStripItem)
+        App.Activate(Owner)
+        App.Post(Owner, Sub() Raise(Item.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(Item)))
+    End Sub
+
+    <Fact>
+    Public Sub LedgerCopiesOpensTheTransactionAndItsHelp()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Post(App, "Main Checking", "40", "Groceries", "Coffee")
+            Dim Mgr As AcctManager = OpenManager(App)
+            SelectRow(App, Mgr, Mgr.dgvChecking, 0)
+            App.Click(Mgr, Mgr.cbtLedger)
+            Dim Ledger As AccountLedger = App.WaitForm(Of AccountLedger)()
+            ClickTool(App, Ledger, Ledger.tsbCopy)
+            Assert.Equal("Ledger has been copied to your system clipboard", App.Ok())
+            Dim Copied As String() = App.Ui(Ledger, Function() Clipboard.GetText()).Split(vbCr(0))
+            Assert.Equal(3, Copied.Length)
+            Assert.StartsWith("Trans#" & vbTab, Copied(0))
+            Assert.Contains(vbTab & "Coffee" & vbTab & "$40.00" & vbTab & vbTab & "False" & vbTab & "$1,460.00" & vbTab & "$1,500.00" & vbTab, Copied(2))
+            ' Change opens the selected transaction.
+            App.Ui(Ledger, Sub() Ledger.dgvLedger.CurrentCell = Ledger.dgvLedger.Item("colDescription", 1))
+            ClickTool(App, Ledger, Ledger.tsbChange)
+            Dim Entry As ChangeTransIDEntry = App.WaitForm(Of ChangeTransIDEntry)()
+            Assert.Equal("1005", App.Text(Entry, Entry.txbTransID))
+            App.Click(Entry, Entry.cbtOK)
+            Dim Change As TransChange = App.WaitForm(Of TransChange)()
+            Assert.Equal("Coffee", App.Text(Change, Change.txbDescription))
+            App.Click(Change, Change.cbtClose)
+            App.WaitGone(Of TransChange)()
+            ' Help opens the manual at the chapter on balancing.
+            ClickTool(App, Ledger, Ledger.tsbHelp)
+            Dim Help As HelpView = App.WaitForm(Of HelpView)()
+            Assert.Equal("User Manual", App.Text(Help, Help))
+            Assert.StartsWith("6. Balancing Accounts", App.Ui(Help, Function() Help.rtbDocView.Text.Substring(Help.rtbDocView.SelectionStart)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportTextFileIntoSelectedAccount()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Day As String = Date.Today.ToString("M/d/yyyy")
+            Dim TextFile As String = Path.Combine(AppDriver.WorkDir, "savings.txt")
+            ' Deposits only: a withdrawal row needs the import grid's category, which Mono leaves
+            ' unbound in UploadTransTemplate (reported; that form belongs to the import tests).
+            File.WriteAllText(TextFile, Day & vbTab & vbTab & "Cashback" & vbTab & "12.50" & vbCrLf & Day & vbTab & "77" & vbTab & "Interest" & vbTab & "250.00" & vbCrLf)
+            Dim Mgr As AcctManager = OpenManager(App)
+            SelectRow(App, Mgr, Mgr.dgvChecking, 1)
+            App.Click(Mgr, Mgr.cbtImport)
+            Dim Kind As UploadType = App.WaitForm(Of UploadType)()
+            App.Ui(Kind, Sub() Kind.lsbTypes.SelectedIndex = 3)
+            App.Post(Kind, Sub() Raise(Kind.lsbTypes, "OnClick", EventArgs.Empty))
+            Dim Import As UploadTXT = App.WaitForm(Of UploadTXT)()
+            Assert.StartsWith("Savings ", App.Ui(Import, Function() CStr(Import.cmbAccounts.SelectedItem)))
+            App.Type(Import, Import.txbFilePath, TextFile)
+            App.Click(Import, Import.cbtUpload)
+            Dim Rows As UploadTransTemplate = App.WaitForm(Of UploadTransTemplate)()
+            Assert.StartsWith("New transaction for account - Savings", App.Text(Rows, Rows.lblTitle))
+            App.Click(Rows, Rows.cbtUpload)
+            Assert.Equal("Import complete", App.Ok())
+            App.WaitGone(Of UploadTXT)()
+            Assert.Equal(2762.5, Scalar("SELECT SUM(Amount) FROM Trans_Account WHERE Act_ID = 202"))
+            Assert.Equal("Cashback,Interest", Scalar("SELECT group_concat(Description) FROM Transactions WHERE Trans_ID > 1004"))
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            Assert.Equal("$4,262.50", App.Text(Main, Main.lblCheckBal))
+        End Using
+    End Sub
+
     ''' <summary>Opens the Account Manager from the Tools menu (a new one replaces one already open).</summary>
     Private Shared Function OpenManager(ByVal App As AppDriver) As AcctManager
         Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
@@ -267,6 +380,17 @@ Public Class AccountTests
         App.Ui(Owner, Sub()
                           Grid.CurrentCell = Grid(0, Row)
                           Grid.Rows(Row).Selected = True
+                      End Sub)
+    End Sub
+
+    ''' <summary>Clicks the middle of a grid cell with the mouse (as the grid receives it).</summary>
+    Private Shared Sub ClickCell(ByVal App As AppDriver, ByVal Owner As Form, ByVal Grid As DataGridView, ByVal Column As String, ByVal Row As Integer)
+        App.Ui(Owner, Sub()
+                          Dim Box As Drawing.Rectangle = Grid.GetCellDisplayRectangle(Grid.Columns(Column).Index, Row, False)
+                          Dim Point As New Drawing.Point(Box.X + Box.Width \ 2, Box.Y + Box.Height \ 2)
+                          For Each Handler As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+                              Raise(Grid, Handler, New MouseEventArgs(MouseButtons.Left, 1, Point.X, Point.Y, 0))
+                          Next
                       End Sub)
     End Sub
 

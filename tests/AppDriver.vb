@@ -265,7 +265,14 @@ Public NotInheritable Class AppDriver
 
     ''' <summary>Queues code on the program's thread without waiting: for actions that open a modal window.</summary>
     Public Sub Post(ByVal Target As Form, ByVal Action As Action)
-        Target.BeginInvoke(Action)
+        ' Mono keeps a fault of a posted call to itself (for an EndInvoke nobody makes): record it.
+        Target.BeginInvoke(New Action(Sub()
+                                          Try
+                                              Action()
+                                          Catch ex As Exception
+                                              If Failure Is Nothing Then Failure = ex
+                                          End Try
+                                      End Sub))
     End Sub
 
     <DllImport("libX11.so.6")> Private Shared Function XOpenDisplay(ByVal Name As IntPtr) As IntPtr
