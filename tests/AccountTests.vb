@@ -30,6 +30,23 @@ Public Class AccountTests
     End Sub
 
     <Fact>
+    Public Sub AutoSyncAccountShowsMarkerAndSyncButton()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Mgr As AcctManager = OpenManager(App)
+            Assert.False(App.Ui(Mgr, Function() Mgr.cbtSync.Visible))
+            ' The AutoSync settings button of AcctChange is hidden by its designer, so the flag is set in the database.
+            Execute("UPDATE Accounts SET AutoSync = 1 WHERE Name = @Name", "Savings")
+            Mgr = OpenManager(App)
+            Assert.True(App.Ui(Mgr, Function() Mgr.cbtSync.Visible))
+            AssertRows({"Main Checking **|$1,500.00|", "Savings|$2,500.00|AutoSync"}, App, Mgr, Mgr.dgvChecking)
+            Execute("UPDATE Accounts SET AutoSync = 1 WHERE Name = @Name", "Visa")
+            Mgr = OpenManager(App)
+            Assert.Equal("AutoSync", App.Ui(Mgr, Function() Mgr.dgvCredit.Item("colCrdSync", 0).FormattedValue))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NewAccountsOnePreferredAndDuplicateNameRefused()
         If AppDriver.InParent() Then Return
         Using App As AppDriver = Budget.Open()
@@ -51,64 +68,6 @@ Public Class AccountTests
             Assert.Equal(3L, Scalar("SELECT COUNT(*) FROM Accounts WHERE Type = 'Checking'"))
         End Using
     End Sub
-
-    Private Shared Sub NewAccount(ByVal App As AppDriver, ByVal Mgr As AcctManager, ByVal Name As String, ByVal Credit As Boolean, ByVal Number As String, ByVal Preferred As Boolean)
-        App.Click(Mgr, Mgr.cbtNewAcct)
-        Dim Entry As AcctNew = App.WaitForm(Of AcctNew)()
-        App.Ui(Entry, Sub()
-                          Entry.txbAcctName.Text = Name
-                          Entry.rbtCredit.Checked = Credit
-                          Entry.rbtChecking.Checked = Not Credit
-                          Entry.txbAcctNum.Text = Number
-                          Entry.chbPreferred.Checked = Preferred
-                      End Sub)
-        App.Click(Entry, Entry.cbtSave)
-        App.WaitGone(Of AcctNew)()
-    End Sub
-
-    Private Shared Sub Execute(ByVal Sql As String, ByVal Name As String)
-        Using Db As New SqliteConnection("Data Source=" & Budget.FilePath)
-            Db.Open()
-            Using Cmd As New SqliteCommand(Sql, Db)
-                Cmd.Parameters.AddWithValue("@Name", Name)
-                Cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    ''' <summary>One value from the budget database.</summary>
-    Private Shared Function Scalar(ByVal Sql As String) As Object
-        Using Db As New SqliteConnection("Data Source=" & Budget.FilePath)
-            Db.Open()
-            Using Cmd As New SqliteCommand(Sql, Db)
-                Return Cmd.ExecuteScalar
-            End Using
-        End Using
-    End Function
-
-    <Fact>
-    Public Sub AutoSyncAccountShowsMarkerAndSyncButton()
-        If AppDriver.InParent() Then Return
-        Using App As AppDriver = Budget.Open()
-            Dim Mgr As AcctManager = OpenManager(App)
-            Assert.False(App.Ui(Mgr, Function() Mgr.cbtSync.Visible))
-            ' The AutoSync settings button of AcctChange is hidden by its designer, so the flag is set in the database.
-            Execute("UPDATE Accounts SET AutoSync = 1 WHERE Name = @Name", "Savings")
-            Mgr = OpenManager(App)
-            Assert.True(App.Ui(Mgr, Function() Mgr.cbtSync.Visible))
-            AssertRows({"Main Checking **|$1,500.00|", "Savings|$2,500.00|AutoSync"}, App, Mgr, Mgr.dgvChecking)
-            Execute("UPDATE Accounts SET AutoSync = 1 WHERE Name = @Name", "Visa")
-            Mgr = OpenManager(App)
-            Assert.Equal("AutoSync", App.Ui(Mgr, Function() Mgr.dgvCredit.Item("colCrdSync", 0).FormattedValue))
-        End Using
-    End Sub
-
-    ''' <summary>Selects an account and opens Change for it.</summary>
-    Private Shared Function ChangeAccount(ByVal App As AppDriver, ByVal Mgr As AcctManager, ByVal Grid As DataGridView, ByVal Row As Integer) As AcctChange
-        SelectRow(App, Mgr, Grid, Row)
-        App.Click(Mgr, Mgr.cbtChangeAcct)
-        Return App.WaitForm(Of AcctChange)()
-    End Function
 
     <Fact>
     Public Sub ChangeAccountAndLowBalanceAlert()
@@ -139,31 +98,13 @@ Public Class AccountTests
             Post(App, "Rainy Day", "150", "Groceries", "Second shop")
             Alert = App.WaitForm(Of AcctAlerts)()
             Assert.Equal("$1,950.00", App.Text(Alert, Alert.lblBalance))
+            ' Closed by the user, it opens again at the next change below the level.
+            App.Post(Alert, Sub() Alert.Close())
+            App.WaitGone(Of AcctAlerts)()
+            Post(App, "Rainy Day", "10", "Groceries", "Third shop")
+            Alert = App.WaitForm(Of AcctAlerts)()
+            Assert.Equal("$1,940.00", App.Text(Alert, Alert.lblBalance))
         End Using
-    End Sub
-
-    ''' <summary>Posts an expense (or, with a target account, a transfer) through Transactions > Post.</summary>
-    Private Shared Sub Post(ByVal App As AppDriver, ByVal Account As String, ByVal Amount As String, ByVal Category As String, ByVal Description As String, Optional ByVal Target As String = Nothing)
-        Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-        App.Click(Main, Main.mnuPostTran)
-        Dim Entry As TransPost = App.WaitForm(Of TransPost)()
-        Dim Pick = Function(Box As ComboBox, Name As String) Box.Items.Cast(Of String).ToList.FindIndex(Function(i) i.StartsWith(Name & " "))
-        App.Ui(Entry, Sub()
-                          Entry.rbtTransfer.Checked = Target IsNot Nothing
-                          Entry.cmbAccount.SelectedIndex = Pick(Entry.cmbAccount, Account)
-                          If Target IsNot Nothing Then Entry.cmbTrgtAcct.SelectedIndex = Pick(Entry.cmbTrgtAcct, Target)
-                          If Category IsNot Nothing Then Entry.cmbCategory.SelectedItem = Category
-                          Entry.txbAmount.Text = Amount
-                          Entry.txbDescription.Text = Description
-                      End Sub)
-        App.Post(Entry, Sub() Entry.cbtSave.PerformClick())
-        If Amount.StartsWith("-") Then
-            Dim Refund As CheckNegExp = App.WaitForm(Of CheckNegExp)()
-            App.Click(Refund, Refund.cbtYes)
-        End If
-        App.WaitUntil(Function() App.Text(Entry, Entry.txbDescription) = "", "the transaction saved")
-        App.Post(Entry, Sub() Entry.cbtClose.PerformClick())
-        App.WaitGone(Of TransPost)()
     End Sub
 
     <Fact>
@@ -188,10 +129,6 @@ Public Class AccountTests
             App.WaitGone(Of CategAlerts)()
         End Using
     End Sub
-
-    Private Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
-    End Function
 
     <Fact>
     Public Sub ArchiveHidesFromPostingAndDeleteKeepsHistory()
@@ -233,32 +170,12 @@ Public Class AccountTests
         End Using
     End Sub
 
-    Private Shared Function DeleteAccount(ByVal App As AppDriver, ByVal Mgr As AcctManager, ByVal Row As Integer) As DelOrArchAct
-        SelectRow(App, Mgr, Mgr.dgvChecking, Row)
-        App.Click(Mgr, Mgr.cbtDeleteAcct)
-        Return App.WaitForm(Of DelOrArchAct)()
-    End Function
-
-    ''' <summary>The accounts Transactions > Post offers.</summary>
-    Private Shared Function PostingAccounts(ByVal App As AppDriver) As List(Of String)
-        Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-        App.Click(Main, Main.mnuPostTran)
-        Dim Entry As TransPost = App.WaitForm(Of TransPost)()
-        Dim Names As List(Of String) = App.Ui(Entry, Function() Entry.cmbAccount.Items.Cast(Of String).ToList)
-        App.Post(Entry, Sub() Entry.cbtClose.PerformClick())
-        App.WaitGone(Of TransPost)()
-        Return Names
-    End Function
-
     <Fact>
     Public Sub LedgerShowsRunningBalanceAndKeepsVerification()
         If AppDriver.InParent() Then Return
         Using App As AppDriver = Budget.Open()
-            Post(App, "Main Checking", "40", "Groceries", "Coffee")
-            Dim Mgr As AcctManager = OpenManager(App)
-            SelectRow(App, Mgr, Mgr.dgvChecking, 0)
-            App.Click(Mgr, Mgr.cbtLedger)
-            Dim Ledger As AccountLedger = App.WaitForm(Of AccountLedger)()
+            Dim Mgr As AcctManager = Nothing
+            Dim Ledger As AccountLedger = OpenLedger(App, Mgr)
             Assert.Equal("Checking Account Ledger : Main Checking", App.Text(Ledger, Ledger.lblTitle))
             Dim Today As String = Date.Today.ToString("M/d/yyyy")
             AssertRows({"1001|" & Today & "||Initial Balance - Checking||$1,500.00|True|$1,500.00|$1,500.00|*",
@@ -285,29 +202,11 @@ Public Class AccountTests
         End Using
     End Sub
 
-    ''' <summary>Raises a control's protected event method, as the control does on user input.</summary>
-    Private Shared Sub Raise(ByVal Target As Control, ByVal Handler As String, ByVal Args As EventArgs)
-        Target.GetType.GetMethod(Handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {Args.GetType}, Nothing).Invoke(Target, {Args})
-    End Sub
-
-    ''' <summary>
-    ''' Clicks a ledger's tool-strip button as the mouse does. The ledger handles its buttons in the
-    ''' strip's ItemClicked, which Mono's PerformClick (App.Click) does not raise.
-    ''' </summary>
-    Private Shared Sub ClickTool(ByVal App As AppDriver, ByVal Owner As Form, ByVal Item As ToolStripItem)
-        App.Activate(Owner)
-        App.Post(Owner, Sub() Raise(Item.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(Item)))
-    End Sub
-
     <Fact>
     Public Sub LedgerCopiesOpensTheTransactionAndItsHelp()
         If AppDriver.InParent() Then Return
         Using App As AppDriver = Budget.Open()
-            Post(App, "Main Checking", "40", "Groceries", "Coffee")
-            Dim Mgr As AcctManager = OpenManager(App)
-            SelectRow(App, Mgr, Mgr.dgvChecking, 0)
-            App.Click(Mgr, Mgr.cbtLedger)
-            Dim Ledger As AccountLedger = App.WaitForm(Of AccountLedger)()
+            Dim Ledger As AccountLedger = OpenLedger(App, Nothing)
             ClickTool(App, Ledger, Ledger.tsbCopy)
             Assert.Equal("Ledger has been copied to your system clipboard", App.Ok())
             Dim Copied As String() = App.Ui(Ledger, Function() Clipboard.GetText()).Split(vbCr(0))
@@ -383,6 +282,77 @@ Public Class AccountTests
                       End Sub)
     End Sub
 
+    Private Shared Sub NewAccount(ByVal App As AppDriver, ByVal Mgr As AcctManager, ByVal Name As String, ByVal Credit As Boolean, ByVal Number As String, ByVal Preferred As Boolean)
+        App.Click(Mgr, Mgr.cbtNewAcct)
+        Dim Entry As AcctNew = App.WaitForm(Of AcctNew)()
+        App.Ui(Entry, Sub()
+                          Entry.txbAcctName.Text = Name
+                          Entry.rbtCredit.Checked = Credit
+                          Entry.rbtChecking.Checked = Not Credit
+                          Entry.txbAcctNum.Text = Number
+                          Entry.chbPreferred.Checked = Preferred
+                      End Sub)
+        App.Click(Entry, Entry.cbtSave)
+        App.WaitGone(Of AcctNew)()
+    End Sub
+
+    ''' <summary>Selects an account and opens Change for it.</summary>
+    Private Shared Function ChangeAccount(ByVal App As AppDriver, ByVal Mgr As AcctManager, ByVal Grid As DataGridView, ByVal Row As Integer) As AcctChange
+        SelectRow(App, Mgr, Grid, Row)
+        App.Click(Mgr, Mgr.cbtChangeAcct)
+        Return App.WaitForm(Of AcctChange)()
+    End Function
+
+    Private Shared Function DeleteAccount(ByVal App As AppDriver, ByVal Mgr As AcctManager, ByVal Row As Integer) As DelOrArchAct
+        SelectRow(App, Mgr, Mgr.dgvChecking, Row)
+        App.Click(Mgr, Mgr.cbtDeleteAcct)
+        Return App.WaitForm(Of DelOrArchAct)()
+    End Function
+
+    ''' <summary>Posts a 40.00 expense "Coffee" (transaction 1005) from Main Checking and opens its ledger with the Ledger button.</summary>
+    Private Shared Function OpenLedger(ByVal App As AppDriver, ByRef Mgr As AcctManager) As AccountLedger
+        Post(App, "Main Checking", "40", "Groceries", "Coffee")
+        Mgr = OpenManager(App)
+        SelectRow(App, Mgr, Mgr.dgvChecking, 0)
+        App.Click(Mgr, Mgr.cbtLedger)
+        Return App.WaitForm(Of AccountLedger)()
+    End Function
+
+    ''' <summary>Posts an expense (or, with a target account, a transfer) through Transactions > Post.</summary>
+    Private Shared Sub Post(ByVal App As AppDriver, ByVal Account As String, ByVal Amount As String, ByVal Category As String, ByVal Description As String, Optional ByVal Target As String = Nothing)
+        Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+        App.Click(Main, Main.mnuPostTran)
+        Dim Entry As TransPost = App.WaitForm(Of TransPost)()
+        Dim Pick = Function(Box As ComboBox, Name As String) Box.Items.Cast(Of String).ToList.FindIndex(Function(i) i.StartsWith(Name & " "))
+        App.Ui(Entry, Sub()
+                          Entry.rbtTransfer.Checked = Target IsNot Nothing
+                          Entry.cmbAccount.SelectedIndex = Pick(Entry.cmbAccount, Account)
+                          If Target IsNot Nothing Then Entry.cmbTrgtAcct.SelectedIndex = Pick(Entry.cmbTrgtAcct, Target)
+                          If Category IsNot Nothing Then Entry.cmbCategory.SelectedItem = Category
+                          Entry.txbAmount.Text = Amount
+                          Entry.txbDescription.Text = Description
+                      End Sub)
+        App.Post(Entry, Sub() Entry.cbtSave.PerformClick())
+        If Amount.StartsWith("-") Then
+            Dim Refund As CheckNegExp = App.WaitForm(Of CheckNegExp)()
+            App.Click(Refund, Refund.cbtYes)
+        End If
+        App.WaitUntil(Function() App.Text(Entry, Entry.txbDescription) = "", "the transaction saved")
+        App.Post(Entry, Sub() Entry.cbtClose.PerformClick())
+        App.WaitGone(Of TransPost)()
+    End Sub
+
+    ''' <summary>The accounts Transactions > Post offers.</summary>
+    Private Shared Function PostingAccounts(ByVal App As AppDriver) As List(Of String)
+        Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+        App.Click(Main, Main.mnuPostTran)
+        Dim Entry As TransPost = App.WaitForm(Of TransPost)()
+        Dim Names As List(Of String) = App.Ui(Entry, Function() Entry.cmbAccount.Items.Cast(Of String).ToList)
+        App.Post(Entry, Sub() Entry.cbtClose.PerformClick())
+        App.WaitGone(Of TransPost)()
+        Return Names
+    End Function
+
     ''' <summary>Clicks the middle of a grid cell with the mouse (as the grid receives it).</summary>
     Private Shared Sub ClickCell(ByVal App As AppDriver, ByVal Owner As Form, ByVal Grid As DataGridView, ByVal Column As String, ByVal Row As Integer)
         App.Ui(Owner, Sub()
@@ -393,6 +363,25 @@ Public Class AccountTests
                           Next
                       End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Clicks a ledger's tool-strip button as the mouse does. The ledger handles its buttons in the
+    ''' strip's ItemClicked, which Mono's PerformClick (App.Click) does not raise.
+    ''' </summary>
+    Private Shared Sub ClickTool(ByVal App As AppDriver, ByVal Owner As Form, ByVal Item As ToolStripItem)
+        App.Activate(Owner)
+        App.Post(Owner, Sub() Raise(Item.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(Item)))
+    End Sub
+
+    ''' <summary>Raises a control's protected event method, as the control does on user input.</summary>
+    Private Shared Sub Raise(ByVal Target As Control, ByVal Handler As String, ByVal Args As EventArgs)
+        Target.GetType.GetMethod(Handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {Args.GetType}, Nothing).Invoke(Target, {Args})
+    End Sub
+
+    ''' <summary>A control's controls at every depth.</summary>
+    Private Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
 
     ''' <summary>Asserts the rows a grid shows, once the program has refreshed it.</summary>
     Private Shared Sub AssertRows(ByVal Expected As String(), ByVal App As AppDriver, ByVal Owner As Form, ByVal Grid As DataGridView)
@@ -407,5 +396,26 @@ Public Class AccountTests
     Private Shared Function Rows(ByVal App As AppDriver, ByVal Owner As Form, ByVal Grid As DataGridView) As String()
         Return App.Ui(Owner, Function() Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(If(c.FormattedValue, ""))))).ToArray)
     End Function
+
+    ''' <summary>One value from the budget database.</summary>
+    Private Shared Function Scalar(ByVal Sql As String) As Object
+        Using Db As New SqliteConnection("Data Source=" & Budget.FilePath)
+            Db.Open()
+            Using Cmd As New SqliteCommand(Sql, Db)
+                Return Cmd.ExecuteScalar
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>Runs one statement with a @Name parameter on the budget database.</summary>
+    Private Shared Sub Execute(ByVal Sql As String, ByVal Name As String)
+        Using Db As New SqliteConnection("Data Source=" & Budget.FilePath)
+            Db.Open()
+            Using Cmd As New SqliteCommand(Sql, Db)
+                Cmd.Parameters.AddWithValue("@Name", Name)
+                Cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
 
 End Class

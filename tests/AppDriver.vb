@@ -177,8 +177,8 @@ Public NotInheritable Class AppDriver
         Do
             CheckFailure()
             Dim Found As Form = Forms.FirstOrDefault(Match)
-            ' Under Mono, InvokeRequired stays False until the window is fully created (Load included);
-            ' Invoke would run the caller's code on this thread until then.
+            ' Under Mono a window's InvokeRequired is False while it is still being created (Load
+            ' running); Invoke would then run the caller's code on this thread.
             If Found IsNot Nothing AndAlso Found.IsHandleCreated AndAlso Found.InvokeRequired Then
                 Idle(Found)
                 Return Found
