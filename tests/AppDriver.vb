@@ -78,6 +78,8 @@ Public NotInheritable Class AppDriver
 
     ''' <summary>Runs a test method in a child process; returns True when it expected the program to end and it did.</summary>
     Public Shared Function RunChild(ByVal TestType As Type, ByVal Method As String) As Boolean
+        ' Held open so Xvfb does not reset between children (while resetting it refuses the next one).
+        If Display = IntPtr.Zero Then Display = XOpenDisplay(IntPtr.Zero)
         ' No --debug: with it Mono's X error handler fails while building its stack trace, the
         ' exception unwinds through Xlib and the program's thread later blocks in Xlib for good.
         Dim Info As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Path.GetFileName(GetType(AppDriver).Assembly.Location)) & """ " & TestType.FullName & " " & Method)
