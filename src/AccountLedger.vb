@@ -278,7 +278,7 @@ Public Class AccountLedger
         colBalance.DataPropertyName = "ActBal"
         colStatement.DataPropertyName = "StmBal"
         colVerTracking.DataPropertyName = "VTrck"
-        ' Mono binds columns when DataSource is set (a later DataPropertyName is not rebound).
+        ' Set after the column names: Mono binds columns when DataSource is set.
         dgvLedger.DataSource = SortedView
         ' Selecting the last row scrolls the grid to the newest transaction.
         dgvLedger.CurrentCell = dgvLedger.Item("colTrNum", SortedView.Count - 1)
@@ -378,6 +378,9 @@ Public Class AccountLedger
                         'turn off verification
                         ColumnCell.Value = False
                     End If
+                    ' Mono keeps the old edit value of the current cell (EditOnEnter), which EndEdit
+                    ' would write back over the new value; that edit is dropped first.
+                    dgvLedger.CancelEdit()
                     TrackVerification()
             End Select
 

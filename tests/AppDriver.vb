@@ -78,9 +78,11 @@ Public NotInheritable Class AppDriver
 
     ''' <summary>Runs a test method in a child process; returns True when it expected the program to end and it did.</summary>
     Public Shared Function RunChild(ByVal TestType As Type, ByVal Method As String) As Boolean
-        ' Xvfb resets when its last client leaves and refuses connections meanwhile: keep one open between children.
+        ' Held open so Xvfb does not reset between children (while resetting it refuses the next one).
         If Display = IntPtr.Zero Then Display = XOpenDisplay(IntPtr.Zero)
-        Dim Info As New ProcessStartInfo("mono", "--debug """ & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Path.GetFileName(GetType(AppDriver).Assembly.Location)) & """ " & TestType.FullName & " " & Method)
+        ' No --debug: with it Mono's X error handler fails while building its stack trace, the
+        ' exception unwinds through Xlib and the program's thread later blocks in Xlib for good.
+        Dim Info As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Path.GetFileName(GetType(AppDriver).Assembly.Location)) & """ " & TestType.FullName & " " & Method)
         Info.UseShellExecute = False
         Info.RedirectStandardOutput = True
         Info.EnvironmentVariables(ChildVariable) = "1"
@@ -192,7 +194,9 @@ Public NotInheritable Class AppDriver
         Do
             CheckFailure()
             Dim Found As Form = Forms.FirstOrDefault(Match)
-            If Found IsNot Nothing AndAlso Found.IsHandleCreated Then
+            ' Under Mono a window's InvokeRequired is False while it is still being created (Load
+            ' running); Invoke would then run the caller's code on this thread.
+            If Found IsNot Nothing AndAlso Found.IsHandleCreated AndAlso Found.InvokeRequired Then
                 Idle(Found)
                 Return Found
             End If
@@ -278,7 +282,14 @@ Public NotInheritable Class AppDriver
 
     ''' <summary>Queues code on the program's thread without waiting: for actions that open a modal window.</summary>
     Public Sub Post(ByVal Target As Form, ByVal Action As Action)
-        Target.BeginInvoke(Action)
+        ' Mono keeps a fault of a posted call to itself (for an EndInvoke nobody makes): record it.
+        Target.BeginInvoke(New Action(Sub()
+                                          Try
+                                              Action()
+                                          Catch ex As Exception
+                                              If Failure Is Nothing Then Failure = ex
+                                          End Try
+                                      End Sub))
     End Sub
 
     <DllImport("libX11.so.6")> Private Shared Function XOpenDisplay(ByVal Name As IntPtr) As IntPtr
