@@ -249,20 +249,25 @@ Public NotInheritable Class AppDriver
 
     ''' <summary>Runs code on the program's thread and waits for it.</summary>
     Public Sub Ui(ByVal Target As Form, ByVal Action As Action)
-        Target.Invoke(Action)
+        Home(Target).Invoke(Action)
         CheckFailure()
     End Sub
 
     Public Function Ui(Of TResult)(ByVal Target As Form, ByVal Getter As Func(Of TResult)) As TResult
-        Dim Result As TResult = CType(Target.Invoke(Getter), TResult)
+        Dim Result As TResult = CType(Home(Target).Invoke(Getter), TResult)
         CheckFailure()
         Return Result
     End Function
 
     ''' <summary>Queues code on the program's thread without waiting: for actions that open a modal window.</summary>
     Public Sub Post(ByVal Target As Form, ByVal Action As Action)
-        Target.BeginInvoke(Action)
+        Home(Target).BeginInvoke(Action)
     End Sub
+
+    ''' <summary>The window that runs a form's code: Mono gives an MDI child no creating thread, so Invoke on it would run on the caller's.</summary>
+    Private Shared Function Home(ByVal Target As Form) As Form
+        Return If(Target.IsMdiChild, Target.MdiParent, Target)
+    End Function
 
     <DllImport("libX11.so.6")> Private Shared Function XOpenDisplay(ByVal Name As IntPtr) As IntPtr
     End Function
@@ -323,7 +328,7 @@ Public NotInheritable Class AppDriver
     ''' <summary>Lets the program's thread finish what is queued.</summary>
     Public Sub Idle(ByVal Target As Form)
         Try
-            Target.Invoke(New Action(Sub() Application.DoEvents()))
+            Home(Target).Invoke(New Action(Sub() Application.DoEvents()))
         Catch ex As ObjectDisposedException
         Catch ex As InvalidOperationException
         End Try
