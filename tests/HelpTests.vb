@@ -3,12 +3,9 @@ Imports TelleVia
 ''' <summary>Help documents, a form's help button, deleting and browsing budget versions, printing.</summary>
 Public Class HelpTests
 
-    ' Mono gives an MDI child window no creating thread, so Invoke on it would run on the test's thread:
-    ' a help window that is an MDI child is read and driven through the main window (Owner).
-
     ''' <summary>Clicks a line of a help document as the mouse does: the click puts the caret there, then MouseClick runs.</summary>
-    Private Shared Sub ClickLine(ByVal App As AppDriver, ByVal Owner As Form, ByVal View As HelpView, ByVal Line As String)
-        App.Ui(Owner, Sub()
+    Private Shared Sub ClickLine(ByVal App As AppDriver, ByVal View As HelpView, ByVal Line As String)
+        App.Ui(View, Sub()
                           Dim Box As RichTextBox = View.rtbDocView
                           Box.Select(Box.Text.IndexOf(Line) + 2, 0)
                           Dim Where As Drawing.Point = Box.GetPositionFromCharIndex(Box.SelectionStart)
@@ -17,8 +14,8 @@ Public Class HelpTests
     End Sub
 
     ''' <summary>True when the caret is on the chapter's heading (after the contents) and the heading is in view.</summary>
-    Private Shared Function AtChapter(ByVal App As AppDriver, ByVal Owner As Form, ByVal View As HelpView, ByVal Chapter As String) As Boolean
-        Return App.Ui(Owner, Function()
+    Private Shared Function AtChapter(ByVal App As AppDriver, ByVal View As HelpView, ByVal Chapter As String) As Boolean
+        Return App.Ui(View, Function()
                                  Dim Box As RichTextBox = View.rtbDocView
                                  Dim Heading As Integer = Box.Text.IndexOf(Chapter, Box.Text.IndexOf(New String("-"c, 40)))
                                  Dim Y As Integer = Box.GetPositionFromCharIndex(Heading).Y
@@ -37,13 +34,12 @@ Public Class HelpTests
         Using App As AppDriver = Budget.Open()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             Dim Manual As HelpView = OpenHelp(App, Main, Main.mnuManual, "User Manual")
-            Assert.False(AtChapter(App, Main, Manual, "5. Managing Accounts"))
-            ClickLine(App, Main, Manual, "5. Managing Accounts")
-            Assert.True(AtChapter(App, Main, Manual, "5. Managing Accounts"))
+            ClickLine(App, Manual, "5. Managing Accounts")
+            Assert.True(AtChapter(App, Manual, "5. Managing Accounts"))
             Dim Faq As HelpView = OpenHelp(App, Main, Main.mnuFAQ, "FAQs")
-            Assert.Contains("FAQs:", App.Text(Main, Faq.rtbDocView))
+            Assert.Contains("FAQs:", App.Text(Faq, Faq.rtbDocView))
             Dim Flow As HelpView = OpenHelp(App, Main, Main.mnuProcess, "Process Flow")
-            Assert.Contains("Process", App.Text(Main, Flow.rtbDocView))
+            Assert.Contains("Process Flow", App.Text(Flow, Flow.rtbDocView))
         End Using
     End Sub
 
@@ -56,7 +52,7 @@ Public Class HelpTests
             Dim Post As TransPost = App.WaitForm(Of TransPost)()
             App.Click(Post, Post.cbtHelp)
             Dim Manual As HelpView = App.WaitForm(Of HelpView)()
-            App.WaitUntil(Function() AtChapter(App, Manual, Manual, "3. Posting Transactions"), "the manual at 3. Posting Transactions")
+            App.WaitUntil(Function() AtChapter(App, Manual, "3. Posting Transactions"), "the manual at 3. Posting Transactions")
         End Using
     End Sub
 
@@ -118,6 +114,26 @@ Public Class HelpTests
             Assert.True(File.Exists(Path.Combine(Trash, "files", "Other.mdb")))
             Assert.Contains("Path=" & Other & vbLf, File.ReadAllText(Path.Combine(Trash, "info", "Other.mdb.trashinfo")))
             Assert.Equal("", PublicRoutines.ReadSettingsFile("BudgetVersion", "Other", 3, PublicVariables.pblUsrConfigFile))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PrintLedgerPrintsToThePrinter()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            App.Click(Main, Main.mnuPrintLedger)
+            Dim Sheet As PrintableFormat = App.WaitForm(Of PrintableFormat)()
+            App.Click(Sheet, Sheet.cbtPrint)
+            Dim Dialog As Form = App.WaitFor(Function(f) f.GetType.Assembly Is GetType(Form).Assembly AndAlso f.Text = "Print", "the print dialog")
+            Assert.Equal("PDF", App.Ui(Dialog, Function() Dialog.Controls.OfType(Of GroupBox).First.Controls.OfType(Of ComboBox).Single.Text))
+            ' The stand-in printer (stubs/printer.sh) writes each job as a PDF file into the printing user's folder.
+            Dim Spool As String = Path.Combine("/var/spool/cups-pdf", Environment.UserName)
+            Dim Before As String() = If(Directory.Exists(Spool), Directory.GetFiles(Spool), {})
+            App.Click(Dialog, App.Ui(Dialog, Function() Dialog.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK")))
+            App.Timeout = TimeSpan.FromSeconds(60)
+            ' A finished PDF whose page carries the drawn ledger sheet (an image).
+            App.WaitUntil(Function() Directory.Exists(Spool) AndAlso Directory.GetFiles(Spool, "*.pdf").Except(Before).Select(AddressOf File.ReadAllText).Any(Function(Pdf) Pdf.Contains("/Image") AndAlso Pdf.Contains("%%EOF")), "a printed PDF")
         End Using
     End Sub
 

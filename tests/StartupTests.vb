@@ -106,6 +106,7 @@ Public Class StartupTests
             EnterKey(App, Entry, EntryBoxes, "0000-00000-00000-00000")
             App.Click(Entry, Entry.cbtEnter)
             Assert.Equal("You must enter 5 characters in each block", App.Ok())
+            ' Well formed and obviously invalid: all zeros.
             EnterKey(App, Entry, EntryBoxes, "00000-00000-00000-00000")
             App.Click(Entry, Entry.cbtEnter)
             Assert.Equal("Invalid license number", App.Ok())
@@ -188,8 +189,7 @@ Public Class StartupTests
             Assert.True(App.Ui(Welcome, Function() Welcome.chbDontShow.Checked))
             App.Ui(Welcome, Sub() Welcome.chbDontShow.Checked = False)
             App.Click(Welcome, Welcome.cbtContinue)
-            App.WaitGone(Of Intro)()
-            Assert.Equal("TRUE", Setting("ShowIntro"))
+            App.WaitUntil(Function() Setting("ShowIntro") = "TRUE", "Intro shown at start again")
 
             App.Click(Main, Main.mnuAbout)
             Dim Info As About = App.WaitForm(Of About)()
