@@ -6,21 +6,21 @@ Public Class HelpTests
     ''' <summary>Clicks a line of a help document as the mouse does: the click puts the caret there, then MouseClick runs.</summary>
     Private Shared Sub ClickLine(ByVal App As AppDriver, ByVal View As HelpView, ByVal Line As String)
         App.Ui(View, Sub()
-                          Dim Box As RichTextBox = View.rtbDocView
-                          Box.Select(Box.Text.IndexOf(Line) + 2, 0)
-                          Dim Where As Drawing.Point = Box.GetPositionFromCharIndex(Box.SelectionStart)
-                          GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Box, {New MouseEventArgs(MouseButtons.Left, 1, Where.X, Where.Y, 0)})
-                      End Sub)
+                         Dim Box As RichTextBox = View.rtbDocView
+                         Box.Select(Box.Text.IndexOf(Line) + 2, 0)
+                         Dim Where As Drawing.Point = Box.GetPositionFromCharIndex(Box.SelectionStart)
+                         GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Box, {New MouseEventArgs(MouseButtons.Left, 1, Where.X, Where.Y, 0)})
+                     End Sub)
     End Sub
 
     ''' <summary>True when the caret is on the chapter's heading (after the contents) and the heading is in view.</summary>
     Private Shared Function AtChapter(ByVal App As AppDriver, ByVal View As HelpView, ByVal Chapter As String) As Boolean
         Return App.Ui(View, Function()
-                                 Dim Box As RichTextBox = View.rtbDocView
-                                 Dim Heading As Integer = Box.Text.IndexOf(Chapter, Box.Text.IndexOf(New String("-"c, 40)))
-                                 Dim Y As Integer = Box.GetPositionFromCharIndex(Heading).Y
-                                 Return Box.SelectionStart = Heading AndAlso Y >= 0 AndAlso Y < Box.ClientSize.Height
-                             End Function)
+                                Dim Box As RichTextBox = View.rtbDocView
+                                Dim Heading As Integer = Box.Text.IndexOf(Chapter, Box.Text.IndexOf(New String("-"c, 40)))
+                                Dim Y As Integer = Box.GetPositionFromCharIndex(Heading).Y
+                                Return Box.SelectionStart = Heading AndAlso Y >= 0 AndAlso Y < Box.ClientSize.Height
+                            End Function)
     End Function
 
     Private Shared Function OpenHelp(ByVal App As AppDriver, ByVal Main As MainScreen, ByVal Item As ToolStripMenuItem, ByVal Title As String) As HelpView
