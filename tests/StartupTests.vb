@@ -3,15 +3,19 @@ Imports TelleVia
 ''' <summary>Start-up screens: owner name, Intro, trial, licence entry, donation request; Help > Intro, About, Close All.</summary>
 Public Class StartupTests
 
-    ''' <summary>Writes a machine setting through the program's own routine, which encodes the AppConfig file.</summary>
-    Private Shared Sub SetSetting(ByVal Key As String, ByVal Value As String)
+    ''' <summary>The machine settings file, named as the program names it, so its routines encode and decode it.</summary>
+    Private Shared Function ConfigFile() As String
         If PublicVariables.pblConfigFile Is Nothing Then PublicVariables.pblConfigFile = Path.Combine(AppDriver.AppConfigDir, "AppConfig.txt")
-        PublicRoutines.UpdateSettingsFile(Key, "", Value, 3, False, PublicVariables.pblConfigFile)
+        Return PublicVariables.pblConfigFile
+    End Function
+
+    ''' <summary>Writes a machine setting through the program's own routine.</summary>
+    Private Shared Sub SetSetting(ByVal Key As String, ByVal Value As String)
+        PublicRoutines.UpdateSettingsFile(Key, "", Value, 3, False, ConfigFile())
     End Sub
 
     Private Shared Function Setting(ByVal Key As String) As String
-        If PublicVariables.pblConfigFile Is Nothing Then PublicVariables.pblConfigFile = Path.Combine(AppDriver.AppConfigDir, "AppConfig.txt")
-        Return PublicRoutines.ReadSettingsFile(Key, "", 3, PublicVariables.pblConfigFile)
+        Return PublicRoutines.ReadSettingsFile(Key, "", 3, ConfigFile())
     End Function
 
     ''' <summary>Opens the kept budget from the password window the start shows.</summary>
