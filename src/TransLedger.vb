@@ -533,8 +533,9 @@ Public Class TransLedger
 
          'bind table to grid
          dgvLedger.AutoGenerateColumns = False
-         dgvLedger.DataSource = SortedView
 
+         ' Mono binds columns when DataSource is set (a later DataPropertyName is not rebound), so
+         ' DataSource follows the column names.
          TrID.DataPropertyName = "TID"
          TrDate.DataPropertyName = "TDate"
          TrDescr.DataPropertyName = "TDesc"
@@ -545,6 +546,7 @@ Public Class TransLedger
          TrCat.DataPropertyName = "TCat"
          TrType.DataPropertyName = "TType"
          TrDel.DataPropertyName = "TDel"
+         dgvLedger.DataSource = SortedView
 
          'set last row as current one
          dgvLedger.CurrentCell = dgvLedger("TrID", SortedView.Count - 1)

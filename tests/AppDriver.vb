@@ -78,7 +78,8 @@ Public NotInheritable Class AppDriver
 
     ''' <summary>Runs a test method in a child process; returns True when it expected the program to end and it did.</summary>
     Public Shared Function RunChild(ByVal TestType As Type, ByVal Method As String) As Boolean
-        Dim Info As New ProcessStartInfo("mono", "--debug """ & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Path.GetFileName(GetType(AppDriver).Assembly.Location)) & """ " & TestType.FullName & " " & Method)
+        ' No --debug: under it Mono 6.8 fails while logging an X error (StackTrace.AddFrames), throws through Xlib and hangs the program.
+        Dim Info As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Path.GetFileName(GetType(AppDriver).Assembly.Location)) & """ " & TestType.FullName & " " & Method)
         Info.UseShellExecute = False
         Info.RedirectStandardOutput = True
         Info.EnvironmentVariables(ChildVariable) = "1"
