@@ -278,8 +278,9 @@ Public Class UploadTransTemplate
             ' Must be False before DataSource is set, or the grid adds its own columns beside the
             ' designer ones.
             dgvTemplate.AutoGenerateColumns = False
-            dgvTemplate.DataSource = UploadTB
 
+            ' Mono binds columns when DataSource is set (a later DataPropertyName is not rebound), so
+            ' DataSource follows the column names.
             colNum.DataPropertyName = "TNum"
             colSkip.DataPropertyName = "TSkip"
             colType.DataPropertyName = "TType"
@@ -293,6 +294,7 @@ Public Class UploadTransTemplate
             colReimburse.DataPropertyName = "TRemb"
             colAllocation.DataPropertyName = "TAllc"
             colIncome.DataPropertyName = "TIncNm"
+            dgvTemplate.DataSource = UploadTB
 
             ' TypeCapture writes into UploadTB. The CellValueChanged handler is attached only
             ' after this pass, so these writes do not run it.

@@ -38,6 +38,20 @@ Public Class TransactionTests
         App.WaitUntil(Function() App.Ui(Top, Function() Form.ActiveForm Is Top), Top.Name & " active")
     End Sub
 
+    ''' <summary>
+    ''' Waits until a shown form has run its Load: Mono shows a form (visible, with its handle) before it
+    ''' raises Load, and Load resets what a test may already have set. IsLoaded is Mono's own flag.
+    ''' </summary>
+    Friend Shared Function Loaded(Of T As Form)(ByVal App As AppDriver, ByVal Target As T) As T
+        Dim Flag As PropertyInfo = GetType(Form).GetProperty("IsLoaded", BindingFlags.NonPublic Or BindingFlags.Instance)
+        App.WaitUntil(Function() App.Ui(Target, Function() CBool(Flag.GetValue(Target))), Target.Name & " loaded")
+        Return Target
+    End Function
+
+    Friend Shared Function Opened(Of T As Form)(ByVal App As AppDriver) As T
+        Return Loaded(App, App.WaitForm(Of T)())
+    End Function
+
     ''' <summary>Clicks a button or menu item of a window once it is the active one, without waiting for what it opens.</summary>
     Friend Shared Sub Press(ByVal App As AppDriver, ByVal Target As Form, ByVal Item As Object)
         Focus(App, Target)
@@ -89,7 +103,7 @@ Public Class TransactionTests
     ''' <summary>Opens Transactions > Post; answers OK to the hint that contains Hint, when given.</summary>
     Private Shared Function OpenPost(ByVal App As AppDriver, ByVal Main As MainScreen, Optional ByVal Hint As String = "Welcome") As TransPost
         Press(App, Main, Main.mnuPostTran)
-        Dim Post As TransPost = App.WaitForm(Of TransPost)()
+        Dim Post As TransPost = Opened(Of TransPost)(App)
         Focus(App, Post)
         If Hint <> "" Then Assert.Contains(Hint, App.Ok())
         Return Post
@@ -181,7 +195,7 @@ Public Class TransactionTests
             Fill(App, Post, Post.txbAmount, "75")
             App.Type(Post, Post.txbDescription, "Card")
             Press(App, Post, Post.cbtSave)
-            Dim Debt As DebtPaymentAccount = App.WaitForm(Of DebtPaymentAccount)()
+            Dim Debt As DebtPaymentAccount = Opened(Of DebtPaymentAccount)(App)
             Assert.StartsWith("Other Debt", App.Text(Debt, Debt.cmbTargAccount))
             Pick(App, Debt, Debt.cmbTargAccount, "Visa")
             Press(App, Debt, Debt.cmbOK)
@@ -213,7 +227,7 @@ Public Class TransactionTests
             App.Type(Post, Post.txbAmount, "-10")
             App.Type(Post, Post.txbDescription, "Refund")
             Press(App, Post, Post.cbtSave)
-            Dim Warn As CheckNegExp = App.WaitForm(Of CheckNegExp)()
+            Dim Warn As CheckNegExp = Opened(Of CheckNegExp)(App)
             Assert.Equal("For expenses, this would be a refund.", App.Text(Warn, Warn.lblClarification))
             App.Ui(Warn, Sub() Warn.chbDontShow.Checked = True)
             Press(App, Warn, Warn.cbtYes)
@@ -250,10 +264,10 @@ Public Class TransactionTests
     ''' <summary>Transactions > Change: enters the ID and returns the change form it opens.</summary>
     Private Shared Function OpenChange(ByVal App As AppDriver, ByVal Main As MainScreen, ByVal ID As Decimal) As TransChange
         Press(App, Main, Main.mnuChangeTran)
-        Dim Entry As ChangeTransIDEntry = App.WaitForm(Of ChangeTransIDEntry)()
+        Dim Entry As ChangeTransIDEntry = Opened(Of ChangeTransIDEntry)(App)
         App.Type(Entry, Entry.txbTransID, ID.ToString)
         Press(App, Entry, Entry.cbtOK)
-        Return App.WaitForm(Of TransChange)()
+        Return Opened(Of TransChange)(App)
     End Function
 
     <Fact>
@@ -266,13 +280,13 @@ Public Class TransactionTests
             ClosePost(App, Post)
             Dim ID As Decimal = Db(LastID)
             Press(App, Main, Main.mnuChangeTran)
-            Dim Entry As ChangeTransIDEntry = App.WaitForm(Of ChangeTransIDEntry)()
+            Dim Entry As ChangeTransIDEntry = Opened(Of ChangeTransIDEntry)(App)
             App.Type(Entry, Entry.txbTransID, "abc")
             Press(App, Entry, Entry.cbtOK)
             Assert.Equal("You must enter a numeric transaction ID", App.Ok())
             App.Type(Entry, Entry.txbTransID, ID.ToString)
             Press(App, Entry, Entry.cbtOK)
-            Dim Change As TransChange = App.WaitForm(Of TransChange)()
+            Dim Change As TransChange = Opened(Of TransChange)(App)
             Assert.Equal("$40.00", App.Text(Change, Change.txbAmount))
             Fill(App, Change, Change.txbAmount, "60")
             Fill(App, Change, Change.txbDocDate, Today.AddDays(-3).ToString("M/d/yyyy"))
@@ -314,7 +328,7 @@ Public Class TransactionTests
             Change = OpenChange(App, Main, ID)
             Assert.Equal("Un-Delete", App.Text(Change, Change.cmbDelete))
             Press(App, Change, Change.cmbDelete)
-            Dim Alloc As AllocOrNot = App.WaitForm(Of AllocOrNot)()
+            Dim Alloc As AllocOrNot = Opened(Of AllocOrNot)(App)
             Assert.Equal("$1,000.00", App.Text(Alloc, Alloc.txbNRIncome))
             Pick(App, Alloc, Alloc.cmbIncome, "Gifts")
             Fill(App, Alloc, Alloc.txbAllocAmt, "400")
@@ -354,7 +368,7 @@ Public Class TransactionTests
     Private Shared Function Search(ByVal App As AppDriver, ByVal From As Form, ByVal Item As Object, ByVal Criteria As Action(Of TransSearch), ByRef Found As List(Of String)) As TransLedger
         Dim Last As Form = App.Forms.OfType(Of TransLedger).FirstOrDefault
         Press(App, From, Item)
-        Dim Find As TransSearch = App.WaitForm(Of TransSearch)()
+        Dim Find As TransSearch = Opened(Of TransSearch)(App)
         App.Ui(Find, Sub()
                          For Each Box As TextBox In {Find.txbDateFrom, Find.txbDateTo, Find.txbDescFrom, Find.txbAmtFrom, Find.txbAmtTo}
                              Box.Text = ""
@@ -364,7 +378,7 @@ Public Class TransactionTests
                          Criteria(Find)
                      End Sub)
         Press(App, Find, Find.cbtSearch)
-        Dim Ledger As TransLedger = DirectCast(App.WaitFor(Function(f) TypeOf f Is TransLedger AndAlso f IsNot Last, "TransLedger"), TransLedger)
+        Dim Ledger As TransLedger = Loaded(App, DirectCast(App.WaitFor(Function(f) TypeOf f Is TransLedger AndAlso f IsNot Last, "TransLedger"), TransLedger))
         Found = App.Ui(Ledger, Function() Ledger.dgvLedger.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(Ledger.TrDescr.Index).Value)).ToList)
         Return Ledger
     End Function
@@ -424,7 +438,7 @@ Public Class TransactionTests
             Assert.Equal(2, Copied.Split(ControlChars.Cr).Length)
             Assert.Contains("Initial Balance - Credit" & vbTab & "($300.00)" & vbTab & "Visa", Copied)
             DoubleClick(App, Ledger, 0, True)
-            Dim Change As TransChange = App.WaitForm(Of TransChange)()
+            Dim Change As TransChange = Opened(Of TransChange)(App)
             Assert.Equal("Initial Balance - Credit", App.Text(Change, Change.txbDescription))
             Press(App, Change, Change.cbtClose)
             App.WaitGone(Of TransChange)()
@@ -435,10 +449,62 @@ Public Class TransactionTests
             DoubleClick(App, Ledger, 0, False)
             Assert.False(App.IsOpen(Of TransChange))
             Press(App, Ledger, Ledger.tsbChange)
-            Dim Entry As ChangeTransIDEntry = App.WaitForm(Of ChangeTransIDEntry)()
+            Dim Entry As ChangeTransIDEntry = Opened(Of ChangeTransIDEntry)(App)
             Assert.Equal("", App.Text(Entry, Entry.txbTransID))
             Press(App, Entry, Entry.cbtCancel)
             App.WaitGone(Of ChangeTransIDEntry)()
+        End Using
+    End Sub
+
+#End Region
+
+#Region "Print ledger"
+
+    ''' <summary>
+    ''' True when a cell of the page holds the text as the ledger page draws it there (Arial 9 at 300 dpi,
+    ''' one line, centred vertically, to the right when Right): the cell's pixels match a rendering of it.
+    ''' </summary>
+    Private Shared Function Shows(ByVal Page As Drawing.Bitmap, ByVal Text As String, ByVal Cell As Drawing.RectangleF, ByVal Right As Boolean) As Boolean
+        Using Expected As New Drawing.Bitmap(Page.Width, Page.Height), Look As New Drawing.StringFormat(Drawing.StringFormatFlags.NoWrap), Face As New Drawing.Font("Arial", 9)
+            Expected.SetResolution(300, 300)
+            Look.LineAlignment = Drawing.StringAlignment.Center
+            If Right Then Look.Alignment = Drawing.StringAlignment.Far
+            Using Pen As Drawing.Graphics = Drawing.Graphics.FromImage(Expected)
+                Pen.DrawString(Text, Face, Drawing.Brushes.Black, Cell, Look)
+            End Using
+            For y As Integer = CInt(Cell.Top) + 4 To CInt(Cell.Bottom) - 4
+                For x As Integer = CInt(Cell.Left) + 4 To CInt(Cell.Right) - 4
+                    If Expected.GetPixel(x, y) <> Page.GetPixel(x, y) Then Return False
+                Next
+            Next
+            Return True
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub PrintLedgerShowsCategoryBalancesAndPreviews()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            Press(App, Main, Main.mnuPrintLedger)
+            Dim Print As PrintableFormat = Opened(Of PrintableFormat)(App)
+            Dim Page As Drawing.Bitmap = App.Ui(Print, Function() New Drawing.Bitmap(Print.pcbPrintout.Image))
+            ' The left table: one row per expense category under the heading row, 34 rows to the page.
+            Dim Row As Single = (Page.Height - 140) / 34
+            Dim Lines As String()() = {New String() {"Groceries ($100/Weekly)", "150.00"}, New String() {"Rent ($800/Monthly)", "300.00"}, New String() {"Fun ($50/Weekly)", "0.00"}}
+            For i As Integer = 1 To Lines.Length
+                Assert.True(Shows(Page, Lines(i - 1)(0), New Drawing.RectangleF(21, 125 + i * Row, 462, Row), False), Lines(i - 1)(0))
+                Assert.True(Shows(Page, Lines(i - 1)(1), New Drawing.RectangleF(483, 125 + i * Row, 234, Row), True), Lines(i - 1)(1))
+            Next
+            Assert.False(Shows(Page, "999.00", New Drawing.RectangleF(483, 125 + Row, 234, Row), True))
+            Dim Printed As Boolean
+            App.Ui(Print, Sub() AddHandler Print.PrintDoc.EndPrint, Sub() Printed = True)
+            Press(App, Print, Print.cbtPPreview)
+            Dim Preview As PrintPreviewDialog = App.WaitForm(Of PrintPreviewDialog)()
+            App.WaitUntil(Function() Printed, "the preview drew the page")
+            Assert.Same(Print.PrintDoc, App.Ui(Preview, Function() Preview.Document))
+            App.Ui(Preview, Sub() Preview.Close())
+            App.WaitGone(Of PrintPreviewDialog)()
         End Using
     End Sub
 
