@@ -256,7 +256,6 @@ Public Class TransactionTests
 
 #End Region
 
-
 #Region "Change"
 
     Private Const LastID As String = "SELECT MAX(Trans_ID) FROM Transactions"
