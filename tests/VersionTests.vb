@@ -1,0 +1,324 @@
+Imports System.Reflection
+Imports TelleVia
+
+''' <summary>Budget versions: opening one at the start, the File menu's version jobs, and the window layout kept between starts.</summary>
+Public Class VersionTests
+
+    Private Const Kept As String = "$4,000.00 $300.00 $450.00"
+
+    Private Shared ReadOnly Property UserConfigFile As String
+        Get
+            Return Path.Combine(AppDriver.UserConfigDir, "UserConfig.txt")
+        End Get
+    End Property
+
+    Private Shared Function Totals(ByVal App As AppDriver) As String
+        Return DatabaseTests.Totals(App, App.WaitForm(Of MainScreen)())
+    End Function
+
+    ''' <summary>Types a password into the PasswordEntry that shows, clicks OK and returns the message it gives, or "" when it closes.</summary>
+    Private Shared Function EnterPassword(ByVal App As AppDriver, ByVal Password As String) As String
+        Dim Entry As PasswordEntry = App.WaitForm(Of PasswordEntry)()
+        App.Type(Entry, Entry.txbPassword, Password)
+        App.Click(Entry, Entry.cbtOK)
+        App.WaitUntil(Function() Not App.IsOpen(Of PasswordEntry)() OrElse App.Forms.Any(Function(f) f.GetType.Name = "MessageBoxForm"), "the password answered")
+        Return If(App.IsOpen(Of PasswordEntry)(), App.Ok(), "")
+    End Function
+
+    ''' <summary>Starts the program on the settings as they are and opens the default version.</summary>
+    Private Shared Function Start(ByVal Password As String) As AppDriver
+        Dim App As New AppDriver
+        Assert.Equal("", EnterPassword(App, Password))
+        WaitOpened(App, App.Ui(App.WaitForm(Of MainScreen)(), Function() pblVersionName))
+        Return App
+    End Function
+
+    Private Shared Sub WaitOpened(ByVal App As AppDriver, ByVal Name As String)
+        Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+        App.WaitUntil(Function() App.Text(Main, Main).EndsWith("-- " & Name) AndAlso App.Text(Main, Main.lblBudgBal) <> "", Name & " open")
+    End Sub
+
+    ''' <summary>File > Open Version: picks a version in SelectVers and types its password.</summary>
+    Private Shared Sub OpenVersion(ByVal App As AppDriver, ByVal Name As String, ByVal Password As String)
+        Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+        App.Click(Main, Main.mnuOpen)
+        Dim Pick As SelectVers = App.WaitForm(Of SelectVers)()
+        App.Ui(Pick, Sub() Pick.lsbVersions.SelectedItem = Name)
+        App.Click(Pick, Pick.cbtSelect)
+        Assert.Equal("", EnterPassword(App, Password))
+        WaitOpened(App, Name)
+    End Sub
+
+    ''' <summary>Tab out of a name box whose Validating refuses the text: Leave and Validating run, and Validated does not.</summary>
+    Private Shared Function Refused(ByVal App As AppDriver, ByVal Form As Form, ByVal Box As Control) As Boolean
+        Return App.Ui(Form, Function()
+                                Dim Args As New ComponentModel.CancelEventArgs
+                                For Each Handler As String In {"OnLeave", "OnValidating"}
+                                    GetType(Control).GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Box, {If(Handler = "OnLeave", EventArgs.Empty, Args)})
+                                Next
+                                Return Args.Cancel
+                            End Function)
+    End Function
+
+    ''' <summary>Transactions > Post: an expense from an account to one category, or split over two.</summary>
+    Private Shared Sub PostExpense(ByVal App As AppDriver, ByVal Day As Date, ByVal Description As String, ByVal Account As String, ByVal Amount As Decimal,
+                                   ByVal Category As String, Optional ByVal Second As String = Nothing, Optional ByVal SecondAmount As Decimal = 0)
+        Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+        App.Click(Main, Main.mnuPostTran)
+        Dim Post As TransPost = App.WaitForm(Of TransPost)()
+        Dim Pick = Sub(Box As ComboBox, Item As String) Box.SelectedIndex = Box.Items.Cast(Of String).ToList.FindIndex(Function(s) s.StartsWith(Item))
+        App.Ui(Post, Sub()
+                         Post.txbDocDate.Text = Format(Day, "M/d/yyyy")
+                         Pick(Post.cmbAccount, Account)
+                         Post.txbAmount.Text = Amount.ToString
+                         Post.txbDescription.Text = Description
+                         Pick(Post.cmbCategory, Category)
+                         Post.chbSubdivide.Checked = Second IsNot Nothing
+                         If Second IsNot Nothing Then
+                             Pick(Post.cmbSubCategory2, Second)
+                             Post.txbSubAmount2.Text = SecondAmount.ToString
+                         End If
+                     End Sub)
+        If Second IsNot Nothing Then App.Blur(Post, Post.txbSubAmount2)
+        App.Click(Post, Post.cbtSave)
+        App.WaitUntil(Function() App.Text(Post, Post.txbDescription) = "", "the transaction posted")
+        App.Click(Post, Post.cbtClose)
+        App.WaitGone(Of TransPost)()
+    End Sub
+
+    <Fact>
+    Public Sub StartOpensTheDefaultVersionAfterItsPasswordAndPasswordEntryChangesIt()
+        If AppDriver.InParent() Then Return
+        Budget.Restore()
+        Using App As New AppDriver
+            Dim Entry As PasswordEntry = App.WaitForm(Of PasswordEntry)()
+            Assert.Equal(Budget.Name, App.Text(Entry, Entry.txbVersion))
+            Assert.Equal("Incorrect password.", EnterPassword(App, "wrong"))
+            App.Click(Entry, Entry.cbtChangePass)
+            Assert.Equal("Enter the current password before changing it.", App.Ok())
+            App.Type(Entry, Entry.txbPassword, Budget.Password)
+            App.Click(Entry, Entry.cbtChangePass)
+            Dim Change As PasswordChange = App.WaitForm(Of PasswordChange)()
+            Assert.Equal("Change Password -- " & Budget.Name, App.Text(Change, Change))
+            App.Type(Change, Change.txbNew, "new1")
+            App.Type(Change, Change.txbReentry, "new1")
+            App.Click(Change, Change.cbtSave)
+            App.WaitGone(Of PasswordChange)()
+            Assert.Equal("Incorrect password.", EnterPassword(App, Budget.Password))
+            Assert.Equal("", EnterPassword(App, "new1"))
+            WaitOpened(App, Budget.Name)
+            Assert.Equal(Kept, Totals(App))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WithNoDefaultVersionSelectVersListsTheVersionsAndItsInitializeStartsTheWizard()
+        If AppDriver.InParent() Then Return
+        Budget.Restore()
+        UpdateSettingsFile("DefaultVersion", "", "", 2, True, UserConfigFile)
+        Using App As New AppDriver
+            Dim Pick As SelectVers = App.WaitForm(Of SelectVers)()
+            Assert.Equal({Budget.Name}, App.Ui(Pick, Function() Pick.lsbVersions.Items.Cast(Of String).ToArray))
+            Assert.Equal("Exit", App.Text(Pick, Pick.cbtCancel))
+            App.Click(Pick, Pick.cbtInitialize)
+            Dim Setup As Initialize = App.WaitForm(Of Initialize)()
+            ' Cancelling the wizard brings the list back.
+            App.Post(Setup, Sub() Setup.Close())
+            Assert.Contains("cancel initializing", App.Answer("Yes"))
+            Pick = App.WaitFor(Function(f) TypeOf f Is SelectVers AndAlso f IsNot Pick, "SelectVers again")
+            App.Ui(Pick, Sub() Pick.lsbVersions.SelectedItem = Budget.Name)
+            App.Click(Pick, Pick.cbtSelect)
+            Assert.Equal("", EnterPassword(App, Budget.Password))
+            WaitOpened(App, Budget.Name)
+            Assert.Equal(Kept, Totals(App))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewVersionFromTheWizardBecomesTheOpenOneAndCancellingKeepsTheFirst()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            App.Click(Main, Main.mnuNew)
+            Dim Setup As Initialize = App.WaitForm(Of Initialize)()
+            App.Post(Setup, Sub() Setup.Close())
+            Assert.Contains("cancel initializing", App.Answer("Yes"))
+            App.WaitGone(Of Initialize)()
+            Assert.EndsWith("-- " & Budget.Name, App.Text(Main, Main))
+            ' The first version's data is the one in use again: the posting form lists its accounts.
+            App.Click(Main, Main.mnuPostTran)
+            Dim Post As TransPost = App.WaitForm(Of TransPost)()
+            Assert.StartsWith("Main Checking", App.Ui(Post, Function() CStr(Post.cmbAccount.Items(0))))
+            App.Click(Post, Post.cbtClose)
+            App.WaitGone(Of TransPost)()
+
+            App.Click(Main, Main.mnuNew)
+            Budget.Wizard(App, "Second")
+            Assert.Contains("reconcile", App.Answer("No"))
+            WaitOpened(App, "Second")
+            Assert.Equal(Kept, Totals(App))
+            Assert.True(File.Exists(Path.Combine(AppDriver.UserConfigDir, "Second.mdb")))
+            Assert.Equal("Second", ReadSettingsFile("DefaultVersion", "", 2, UserConfigFile))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OpenVersionSwitchesToTheOtherVersionAndShowsItsTotals()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            App.Click(Main, Main.mnuCopy)
+            Dim Copy As CopyVers = App.WaitForm(Of CopyVers)()
+            App.Type(Copy, Copy.txbName, "Spare")
+            App.Blur(Copy, Copy.txbName)
+            App.Click(Copy, Copy.cbtOK)
+            App.Ok()
+            WaitOpened(App, "Spare")
+            PostExpense(App, Today, "Market", "Main Checking", 25, "Groceries")
+            App.WaitUntil(Function() Totals(App) = "$3,975.00 $300.00 $425.00", "the expense in the totals")
+
+            OpenVersion(App, Budget.Name, Budget.Password)
+            Assert.Equal("Version changed.", App.Ok())
+            Assert.Equal(Kept, Totals(App))
+            OpenVersion(App, "Spare", "")
+            Assert.Equal("Version changed.", App.Ok())
+            Assert.Equal("$3,975.00 $300.00 $425.00", Totals(App))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CopyVersionMakesACopyInTheChosenFolderWithItsSettingsAndOpensIt()
+        If AppDriver.InParent() Then Return
+        Dim Folder As String = Path.Combine(AppDriver.WorkDir, "copies")
+        Using App As AppDriver = Budget.Open()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            App.Click(Main, Main.mnuCopy)
+            Dim Copy As CopyVers = App.WaitForm(Of CopyVers)()
+            Assert.Equal(Budget.Name, App.Text(Copy, Copy.txbOrigVers))
+            App.Type(Copy, Copy.txbName, "Trip/2")
+            Assert.True(Refused(App, Copy, Copy.txbName))
+            Assert.StartsWith("Name cannot include any of the following characters:", App.Ui(Copy, Function() Copy.ErrorProviderName.GetError(Copy.txbName)))
+            App.Type(Copy, Copy.txbName, Budget.Name)
+            App.Blur(Copy, Copy.txbName)
+            App.Click(Copy, Copy.cbtOK)
+            Assert.Equal("File name already exists.", App.Ok())
+
+            Directory.CreateDirectory(Folder)
+            App.Type(Copy, Copy.txbFilePath, Folder)
+            App.Type(Copy, Copy.txbName, "Trip")
+            App.Blur(Copy, Copy.txbName)
+            App.Type(Copy, Copy.txbPassword, "tr1")
+            App.Type(Copy, Copy.txbPasswordRpt, "tr1")
+            App.Click(Copy, Copy.cbtOK)
+            Assert.StartsWith("New version has been created and opened.", App.Ok())
+            WaitOpened(App, "Trip")
+            Assert.Equal(Kept, Totals(App))
+        End Using
+        Dim Db As String = Path.Combine(Folder, "Trip.mdb")
+        Assert.Equal("vt3", DatabaseTests.Query(Db, "SELECT Val FROM Vitals WHERE Characteristic = 'Crystal'"))
+        Assert.Equal("ry345", DatabaseTests.Query(Budget.FilePath, "SELECT Val FROM Vitals WHERE Characteristic = 'Crystal'"))
+        Assert.Equal(Folder & "\Trip.mdb", ReadSettingsFile("BudgetVersion", "Trip", 3, UserConfigFile))
+        For Each Key As String In {"WarnNegExpense", "PostCount"}
+            Assert.Equal(ReadSettingsFile(Key, Budget.Name, 3, UserConfigFile), ReadSettingsFile(Key, "Trip", 3, UserConfigFile))
+        Next
+        Assert.Equal("Trip", ReadSettingsFile("DefaultVersion", "", 2, UserConfigFile))
+    End Sub
+
+    <Fact>
+    Public Sub ChangeNameRenamesTheFileAndItsSettingsAndTheNextStartOpensIt()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            Dim Settings As String = ReadSettingsFile("WarnNegExpense", Budget.Name, 3, UserConfigFile)
+            App.Click(Main, Main.mnuChange)
+            Dim Rename As ChangeName = App.WaitForm(Of ChangeName)()
+            Assert.Equal(Budget.Name, App.Text(Rename, Rename.txbName))
+            App.Click(Rename, Rename.cbtOK)
+            Assert.Equal("File name already exists.", App.Ok())
+            App.Type(Rename, Rename.txbName, "Home:2")
+            Assert.True(Refused(App, Rename, Rename.txbName))
+            Assert.StartsWith("Name cannot include any of the following characters:", App.Ui(Rename, Function() Rename.ErrorProviderName.GetError(Rename.txbName)))
+            App.Type(Rename, Rename.txbName, "Household")
+            App.Blur(Rename, Rename.txbName)
+            App.Click(Rename, Rename.cbtOK)
+            App.WaitGone(Of ChangeName)()
+            WaitOpened(App, "Household")
+            Assert.False(File.Exists(Budget.FilePath))
+            Assert.True(File.Exists(Path.Combine(AppDriver.UserConfigDir, "Household.mdb")))
+            Assert.EndsWith("\Household.mdb", ReadSettingsFile("BudgetVersion", "Household", 3, UserConfigFile))
+            Assert.Equal(Settings, ReadSettingsFile("WarnNegExpense", "Household", 3, UserConfigFile))
+            Assert.Equal("", ReadSettingsFile("", Budget.Name, 1, UserConfigFile))
+            App.Ui(Main, Sub() Main.Close())
+            App.WaitUntil(Function() Not App.Running, "the program closed")
+        End Using
+        AppDriver.RunChild(GetType(VersionTests), NameOf(NextStartOpensHousehold))
+    End Sub
+
+    Public Sub NextStartOpensHousehold()
+        Using App As AppDriver = Start(Budget.Password)
+            WaitOpened(App, "Household")
+            Assert.Equal(Kept, Totals(App))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChangePasswordIsAskedAtTheNextOpenAndTheOldOneIsRefused()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            App.Click(Main, Main.mnuChgPass)
+            Dim Change As PasswordChange = App.WaitForm(Of PasswordChange)()
+            App.Type(Change, Change.txbNew, "fresh9")
+            App.Type(Change, Change.txbReentry, "fresh8")
+            App.Click(Change, Change.cbtSave)
+            Assert.Equal("Passwords do not match", App.Ok())
+            App.Type(Change, Change.txbReentry, "fresh9")
+            App.Click(Change, Change.cbtSave)
+            App.WaitGone(Of PasswordChange)()
+
+            App.Click(Main, Main.mnuOpen)
+            Dim Pick As SelectVers = App.WaitForm(Of SelectVers)()
+            Assert.Equal(Budget.Name, App.Ui(Pick, Function() CStr(Pick.lsbVersions.SelectedItem)))
+            App.Click(Pick, Pick.cbtSelect)
+            Assert.Equal("Incorrect password.", EnterPassword(App, Budget.Password))
+            Assert.Equal("", EnterPassword(App, "fresh9"))
+            WaitOpened(App, Budget.Name)
+            Assert.Equal(Kept, Totals(App))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BackupWritesTheBackupFileAsksBeforeOverwritingAndBrowseOpensIt()
+        If AppDriver.InParent() Then Return
+        Dim Folder As String = Path.Combine(AppDriver.WorkDir, "backups")
+        Dim Backup As String = Path.Combine(Folder, Budget.Name & "_backup.mdb")
+        Using App As AppDriver = Budget.Open()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            Directory.CreateDirectory(Folder)
+            For Each Again As Boolean In {False, True}
+                App.Click(Main, Main.mnuBackup)
+                Dim Form As BackupVers = App.WaitForm(Of BackupVers)()
+                App.Type(Form, Form.txbFilePath, Folder)
+                App.Click(Form, Form.cbtOK)
+                If Again Then Assert.Equal("The backup file already exists.  Do you want to replace it?", App.Answer("Yes"))
+                Assert.StartsWith("Your budget has been backed up.", App.Ok())
+                Assert.True(File.Exists(Backup))
+            Next
+
+            App.Click(Main, Main.mnuOpen)
+            Dim Pick As SelectVers = App.WaitForm(Of SelectVers)()
+            ' The file dialog is a form of Mono's own: it starts in the backup folder, and the file's name goes in its name box.
+            App.Ui(Pick, Sub() Pick.OpenFileDialog1.InitialDirectory = Folder)
+            App.Click(Pick, Pick.cbtBrowse)
+            Dim Dialog As Form = App.WaitFor(Function(f) f.GetType.Name = "DialogForm", "the file dialog")
+            Dim Field = Function(Name As String) GetType(FileDialog).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Pick.OpenFileDialog1)
+            App.Ui(Dialog, Sub() DirectCast(Field("fileNameComboBox"), ComboBox).Text = Path.GetFileName(Backup))
+            App.Post(Dialog, Sub() DirectCast(Field("openSaveButton"), Button).PerformClick())
+            Assert.Equal("", EnterPassword(App, Budget.Password))
+            WaitOpened(App, Budget.Name & "_backup")
+            Assert.Equal("Version changed.", App.Ok())
+            Assert.Equal(Kept, Totals(App))
+        End Using
+    End Sub
+
+End Class
