@@ -543,10 +543,10 @@ Public Class ArchiveRange
                             'This code handles the archived balance for the Unbudgeted income category.  We need it to balance
                             'but changing it to an expense would result in a negative balance in this category
                             TrName = "Archived Income"
-                            ' Here the amount has the same sign on both the Cash account and the
-                            ' category.
+                            ' The account closings above already restore every account, Cash too, so
+                            ' the Cash line of a category closing carries 0.
                             PostTr(NewTransID, "Income", ArchiveTo.AddDays(-1), TrName, "")
-                            PostAc(NewTransActID, NewTransID, pblCashActID, CDec(Categories(x, 3)), "", True, 5)
+                            PostAc(NewTransActID, NewTransID, pblCashActID, 0, "", True, 5)
                             PostCat(NewTransCatID, NewTransID, CInt(Categories(x, 0)), CDec(Categories(x, 3)))
                         Case Else
                             'This code handles the archived balance for all categories except the Unbudgeted Income category
@@ -554,9 +554,9 @@ Public Class ArchiveRange
                             'offsetting income transaction to CASH
                             TrName = "Archived expenses - " & Categories(x, 1)
                             ' For example, a balance of 120.00 posts +120.00 to the category and
-                            ' -120.00 to Cash.
+                            ' 0 to Cash.
                             PostTr(NewTransID, "Expense", ArchiveTo.AddDays(-1), TrName, "")
-                            PostAc(NewTransActID, NewTransID, pblCashActID, CDec(Categories(x, 3)) * -1, "", True, 5)
+                            PostAc(NewTransActID, NewTransID, pblCashActID, 0, "", True, 5)
                             PostCat(NewTransCatID, NewTransID, CInt(Categories(x, 0)), CDec(Categories(x, 3)))
                     End Select
                     NewTransID = NewTransID + 1

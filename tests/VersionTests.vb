@@ -16,26 +16,31 @@ Public Class VersionTests
         Return DatabaseTests.Totals(App, App.WaitForm(Of MainScreen)())
     End Function
 
-    ''' <summary>Types a password into the PasswordEntry that shows, clicks OK and returns the message it gives, or "" when it closes.</summary>
+    ''' <summary>Waits until the form closes or a message box shows; returns the message, answered OK, or "" when it closed.</summary>
+    Private Shared Function Outcome(Of T As Form)(ByVal App As AppDriver) As String
+        App.WaitUntil(Function() Not App.IsOpen(Of T)() OrElse App.Forms.Any(Function(f) f.GetType.Name = "MessageBoxForm"), GetType(T).Name & " answered")
+        Return If(App.IsOpen(Of T)(), App.Ok(), "")
+    End Function
+
+    ''' <summary>Types a password into the PasswordEntry that shows and clicks OK.</summary>
     Private Shared Function EnterPassword(ByVal App As AppDriver, ByVal Password As String) As String
         Dim Entry As PasswordEntry = App.WaitForm(Of PasswordEntry)()
         App.Type(Entry, Entry.txbPassword, Password)
         App.Click(Entry, Entry.cbtOK)
-        App.WaitUntil(Function() Not App.IsOpen(Of PasswordEntry)() OrElse App.Forms.Any(Function(f) f.GetType.Name = "MessageBoxForm"), "the password answered")
-        Return If(App.IsOpen(Of PasswordEntry)(), App.Ok(), "")
+        Return Outcome(Of PasswordEntry)(App)
     End Function
 
     ''' <summary>Starts the program on the settings as they are and opens the default version.</summary>
     Private Shared Function Start(ByVal Password As String) As AppDriver
         Dim App As New AppDriver
         Assert.Equal("", EnterPassword(App, Password))
-        WaitOpened(App, App.Ui(App.WaitForm(Of MainScreen)(), Function() pblVersionName))
+        WaitOpened(App, "")
         Return App
     End Function
 
     Private Shared Sub WaitOpened(ByVal App As AppDriver, ByVal Name As String)
         Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-        App.WaitUntil(Function() App.Text(Main, Main).EndsWith("-- " & Name) AndAlso App.Text(Main, Main.lblBudgBal) <> "", Name & " open")
+        App.WaitUntil(Function() App.Text(Main, Main).Contains(" -- ") AndAlso App.Text(Main, Main).EndsWith(Name) AndAlso App.Text(Main, Main.lblBudgBal) <> "", Name & " open")
     End Sub
 
     ''' <summary>File > Open Version: picks a version in SelectVers and types its password.</summary>
@@ -60,9 +65,8 @@ Public Class VersionTests
                             End Function)
     End Function
 
-    ''' <summary>Transactions > Post: an expense from an account to one category, or split over two.</summary>
-    Private Shared Sub PostExpense(ByVal App As AppDriver, ByVal Day As Date, ByVal Description As String, ByVal Account As String, ByVal Amount As Decimal,
-                                   ByVal Category As String, Optional ByVal Second As String = Nothing, Optional ByVal SecondAmount As Decimal = 0)
+    ''' <summary>Transactions > Post: an expense from an account to a category.</summary>
+    Private Shared Sub PostExpense(ByVal App As AppDriver, ByVal Day As Date, ByVal Description As String, ByVal Account As String, ByVal Amount As Decimal, ByVal Category As String)
         Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
         App.Click(Main, Main.mnuPostTran)
         Dim Post As TransPost = App.WaitForm(Of TransPost)()
@@ -73,16 +77,12 @@ Public Class VersionTests
                          Post.txbAmount.Text = Amount.ToString
                          Post.txbDescription.Text = Description
                          Pick(Post.cmbCategory, Category)
-                         Post.chbSubdivide.Checked = Second IsNot Nothing
-                         If Second IsNot Nothing Then
-                             Pick(Post.cmbSubCategory2, Second)
-                             Post.txbSubAmount2.Text = SecondAmount.ToString
-                         End If
                      End Sub)
-        If Second IsNot Nothing Then App.Blur(Post, Post.txbSubAmount2)
         App.Click(Post, Post.cbtSave)
         App.WaitUntil(Function() App.Text(Post, Post.txbDescription) = "", "the transaction posted")
+        ' Closing warns when the form counts a change after the save (a box left by focus): OK closes it.
         App.Click(Post, Post.cbtClose)
+        Outcome(Of TransPost)(App)
         App.WaitGone(Of TransPost)()
     End Sub
 
@@ -319,6 +319,89 @@ Public Class VersionTests
             Assert.Equal("Version changed.", App.Ok())
             Assert.Equal(Kept, Totals(App))
         End Using
+    End Sub
+
+    ''' <summary>Each account's and each category's balance as the program reckons them (AccountBal, CategoryBal).</summary>
+    Private Shared Function Balances() As String
+        Return CStr(DatabaseTests.Query(Budget.FilePath, "SELECT group_concat(n || ':' || printf('%.2f', b), ' ') FROM (" &
+            "SELECT Name AS n, (SELECT IFNULL(SUM(t.Amount), 0) FROM Trans_Account t JOIN Transactions r USING (Trans_ID) WHERE t.Act_ID = a.Act_ID AND r.IsDeleted = 0) AS b FROM Accounts a UNION ALL " &
+            "SELECT Name, (SELECT IFNULL(SUM(Amount), 0) FROM Allotments l WHERE l.CatInc_ID = c.CatInc_ID) - (SELECT IFNULL(SUM(t.Amount), 0) FROM Trans_Category t " &
+            "JOIN Transactions r USING (Trans_ID) WHERE t.CatInc_ID = c.CatInc_ID AND r.IsDeleted = 0) FROM Categories c WHERE Name <> 'Archive')"))
+    End Function
+
+    <Fact>
+    Public Sub ArchiveWritesOldTransactionsToTheTextFileRemovesThemAndKeepsTheBalances()
+        If AppDriver.InParent() Then Return
+        Dim Cutoff As Date = Today.AddDays(-30), Day = Function(Days As Integer) Today.AddDays(Days).ToString("yyyy-MM-dd HH:mm:ss")
+        Using App As AppDriver = Budget.Open()
+            PostExpense(App, Today.AddDays(-60), "Lent to Sam", "Main Checking", 40, "Loan")
+            PostExpense(App, Today.AddDays(-45), "Old rent", "Savings", 20, "Rent")
+            PostExpense(App, Today.AddDays(-5), "New market", "Main Checking", 5, "Groceries")
+            ' Reconciliations are saved with today's date only: two older ones go in the file.
+            DatabaseTests.Query(Budget.FilePath, "INSERT INTO Reconciliations (Recon_ID, ReconDate, NewUnbudgetedInc, NewUnbudgetedCred, LastTransID) VALUES (1001, @p0, 5, 1, 1004), (1002, @p1, 7, 2, 1005)", Day(-90), Day(-40))
+            Dim Before As String = Balances()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            App.Click(Main, Main.mnuArchive)
+            Dim Form As ArchiveRange = App.WaitForm(Of ArchiveRange)()
+            App.Type(Form, Form.txbDate, Format(Cutoff, "M/d/yyyy"))
+            App.Ui(Form, Sub() Form.chbRecon.Checked = True)
+            App.Click(Form, Form.cbtOK)
+            Assert.StartsWith("Are you sure you want to permanently archive all documents before " & Format(Cutoff, "M/d/yyyy"), App.Answer("Yes"))
+            Assert.StartsWith("All transactions prior to " & Format(Cutoff, "M/d/yyyy") & " in budget version " & Budget.Name, App.Ok())
+            App.WaitGone(Of ArchiveRange)()
+            Assert.Equal(Before, Balances())
+        End Using
+        Dim Lines As String() = File.ReadAllLines(Path.Combine(AppDriver.UserConfigDir, "Budget_" & Budget.Name & "_archive_to_" & Format(Cutoff, "yyyy-M-d") & ".txt"))
+        Dim Old As String = Format(Today.AddDays(-60), "M/d/yyyy")
+        Assert.Equal({"Trans ID" & vbTab & "Type" & vbTab & "Date" & vbTab & "Description" & vbTab & "Amount" & vbTab & "Account" & vbTab & "Tracking" & vbTab & "Cat Amount" & vbTab & "Category",
+                      String.Join(vbTab, "1005", "Expense", Old, "Lent to Sam", Format(-40D, "c"), "Main Checking", "", Format(40D, "c"), "Loan"),
+                      String.Join(vbTab, "1005", "Expense", Old, "Lent to Sam", Format(-40D, "c"), "Receivables", "", "", ""),
+                      String.Join(vbTab, "1006", "Expense", Format(Today.AddDays(-45), "M/d/yyyy"), "Old rent", Format(-20D, "c"), "Savings", "", Format(20D, "c"), "Rent")}, Lines)
+        Assert.Equal("1007", DatabaseTests.Query(Budget.FilePath, "SELECT group_concat(Trans_ID) FROM Transactions WHERE Description NOT LIKE 'Archived%' AND Trans_ID > 1004"))
+        Assert.Equal(Day(-31), DatabaseTests.Query(Budget.FilePath, "SELECT group_concat(DISTINCT TrDate) FROM Transactions WHERE Description LIKE 'Archived%'"))
+        Assert.Equal("1002:12:3", DatabaseTests.Query(Budget.FilePath, "SELECT group_concat(Recon_ID || ':' || NewUnbudgetedInc || ':' || NewUnbudgetedCred) FROM Reconciliations"))
+    End Sub
+
+    <Fact>
+    Public Sub WindowLayoutIsSavedOnCloseAndRestoredAtTheNextStartAndExitEndsTheProgram()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            App.Ui(Main, Sub()
+                             Main.WindowState = FormWindowState.Normal
+                             Main.Bounds = New Drawing.Rectangle(60, 40, 1000, 700)
+                         End Sub)
+            ' The left panel steps 104 > 90 > 75, then back to 90.
+            For Each Button As Button In {Main.cbtReduce, Main.cbtReduce, Main.cbtExpand}
+                App.Click(Main, Button)
+                App.Idle(Main)
+            Next
+            Assert.Equal(90, App.Ui(Main, Function() Main.pnlComBtns.Width))
+            App.Ui(Main, Sub() Main.Close())
+            App.WaitUntil(Function() Not App.Running, "the program closed")
+        End Using
+        Assert.Equal("Normal,60,40,1000,700,L90!", ReadSettingsFile("MNWinSettings", "#Main#", 3, UserConfigFile))
+        AppDriver.RunChild(GetType(VersionTests), NameOf(NextStartRestoresTheLayoutThenSwitchesUp))
+        Assert.True(AppDriver.RunChild(GetType(VersionTests), NameOf(NextStartRestoresTheTopBarThenExits)))
+    End Sub
+
+    Public Sub NextStartRestoresTheLayoutThenSwitchesUp()
+        Using App As AppDriver = Start(Budget.Password)
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            Assert.Equal("Normal {X=60,Y=40,Width=1000,Height=700} 90", App.Ui(Main, Function() Main.WindowState.ToString & " " & Main.Bounds.ToString & " " & Main.pnlComBtns.Width))
+            App.Click(Main, Main.cbtSwitchUp)
+            App.WaitUntil(Function() App.Ui(Main, Function() Main.tsCommand.Visible AndAlso Not Main.pnlComBtns.Visible), "the command bar on top")
+            App.Ui(Main, Sub() Main.Close())
+            App.WaitUntil(Function() Not App.Running, "the program closed")
+        End Using
+    End Sub
+
+    Public Sub NextStartRestoresTheTopBarThenExits()
+        Dim App As AppDriver = Start(Budget.Password)
+        Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+        Assert.True(App.Ui(Main, Function() Main.tsCommand.Visible AndAlso Not Main.pnlComBtns.Visible))
+        App.Click(Main, Main.mnuExit)
+        App.WaitEnd()
     End Sub
 
 End Class
