@@ -301,25 +301,30 @@ Public NotInheritable Class AppDriver
     End Function
     <DllImport("libX11.so.6")> Private Shared Function XSetInputFocus(ByVal Display As IntPtr, ByVal Window As IntPtr, ByVal RevertTo As Integer, ByVal Time As IntPtr) As Integer
     End Function
+    <DllImport("libX11.so.6")> Private Shared Function XDefaultRootWindow(ByVal Display As IntPtr) As IntPtr
+    End Function
+    <DllImport("libX11.so.6")> Private Shared Function XInternAtom(ByVal Display As IntPtr, ByVal Name As String, ByVal OnlyIfExists As Boolean) As IntPtr
+    End Function
+    <DllImport("libX11.so.6")> Private Shared Function XChangeProperty(ByVal Display As IntPtr, ByVal Window As IntPtr, ByVal Prop As IntPtr, ByVal Type As IntPtr, ByVal Format As Integer, ByVal Mode As Integer, ByRef Data As IntPtr, ByVal Count As Integer) As Integer
+    End Function
     <DllImport("libX11.so.6")> Private Shared Function XFlush(ByVal Display As IntPtr) As Integer
     End Function
     Private Shared Display As IntPtr
 
     ''' <summary>
-    ''' Gives a window the input focus, as a window manager does when the user clicks on it. With no window
-    ''' manager (Xvfb) no window is active, and the program's code relies on Form.ActiveForm.
+    ''' Makes a window the active one, as a window manager does when the user clicks on it: gives it the input
+    ''' focus and names it in the root window's _NET_ACTIVE_WINDOW, which Mono follows. With no window manager
+    ''' (Xvfb) no window is active, and the program's code relies on Form.ActiveForm.
     ''' </summary>
     Public Sub Activate(ByVal Target As Form)
         Dim Top As Form = Ui(Target, Function() If(Target.MdiParent, Target))
         Dim Handle As IntPtr = Ui(Top, Function() Top.Handle)
         If Display = IntPtr.Zero Then Display = XOpenDisplay(IntPtr.Zero)
         XSetInputFocus(Display, Handle, 2, IntPtr.Zero)
+        XChangeProperty(Display, XDefaultRootWindow(Display), XInternAtom(Display, "_NET_ACTIVE_WINDOW", False), New IntPtr(33), 32, 0, Handle, 1)
         XFlush(Display)
-        Dim Until As Date = Now.AddSeconds(5)
-        While Form.ActiveForm IsNot Top AndAlso Now < Until
-            Idle(Top)
-            Thread.Sleep(20)
-        End While
+        ' Read on the program's thread: Mono asks the X server through the program's own connection.
+        WaitUntil(Function() Ui(Top, Function() Form.ActiveForm Is Top), Top.Name & " active")
     End Sub
 
     ''' <summary>Moves the focus away from a control, as the Tab key does: its Leave and Validating/Validated handlers run.</summary>
