@@ -66,9 +66,9 @@ Public Class ReconAccounts
         'Assign the Data Source for the gridview and specify column names
         dgvRActs.AutoGenerateColumns = False
         ' AutoGenerateColumns is turned off before binding so the ID column is never shown.
-        dgvRActs.DataSource = ActTable
         ColName.DataPropertyName = "Name"
         colBalance.DataPropertyName = "Bal"
+        dgvRActs.DataSource = ActTable
     End Sub
 
     ''' <summary>

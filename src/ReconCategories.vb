@@ -30,9 +30,9 @@ Public Class ReconCategories
         DR1!Bal = CatTable.Compute("Sum(Bal)", "ID<>0")
         CatTable.Rows.Add(DR1)
         dgvRCats.AutoGenerateColumns = False
-        dgvRCats.DataSource = CatTable
         ColName.DataPropertyName = "Name"
         colBalance.DataPropertyName = "Bal"
+        dgvRCats.DataSource = CatTable
     End Sub
 
     Private Sub ReconCategories_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated

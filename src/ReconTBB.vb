@@ -164,13 +164,13 @@ Public Class ReconTBB
 
         'bind grid and columns to population table
         dgvRTBB.AutoGenerateColumns = False
-        dgvRTBB.DataSource = TBBTable
         colIncome.DataPropertyName = "Inc"
         colPeriodicity.DataPropertyName = "Per"
         colPerAllotment.DataPropertyName = "Allot"
         colTBBudg.DataPropertyName = "TBBud"
         colPeriodDescr.DataPropertyName = "Descr"
         colPeriodEnd.DataPropertyName = "EndDt"
+        dgvRTBB.DataSource = TBBTable
 
     End Sub
 

@@ -196,12 +196,12 @@ Public Class ReconUnbExp
 
         'FILL DGVLEDGER OBJECT WITH HISTTABLE CONTENT
         dgvLedger.AutoGenerateColumns = False
-        dgvLedger.DataSource = SortedView
         TrID.DataPropertyName = "TID"
         TrDate.DataPropertyName = "TDate"
         TrDesc.DataPropertyName = "TDesc"
         TrExp.DataPropertyName = "TExp"
         TrAccount.DataPropertyName = "TAct"
+        dgvLedger.DataSource = SortedView
     End Sub
     Private Sub cbtShowAll_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cbtShowAll.Click
         'if not showingall, show only Unbudgeted expenses posted after last reconciliation.

@@ -128,12 +128,12 @@ Public Class ReconUndistribInc
         pblDS.Rows.Add(rowTmp)
 
         dgvBvDInc.AutoGenerateColumns = False
-        dgvBvDInc.DataSource = SortedView
 
         colDate.DataPropertyName = "Dt"
         colBudgeted.DataPropertyName = "Bud"
         colDistributed.DataPropertyName = "Dist"
         colBalance.DataPropertyName = "Bal"
+        dgvBvDInc.DataSource = SortedView
     End Sub
 
     ''' <summary>

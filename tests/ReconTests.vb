@@ -1,0 +1,468 @@
+Imports System.Reflection
+Imports System.Runtime.InteropServices
+Imports Mono.Data.Sqlite
+Imports TelleVia
+
+''' <summary>Tools > Reconciliation on the budget the program made: entry, figures, save, history, details, steps, first start.</summary>
+Public Class ReconTests
+
+    ' What the kept budget gives before any posting: checking 4,000, credit 300, budgeted 450, income allotted 500,
+    ' income receipts 4,100 (both checking accounts and the cash account's opening balance), Free expenses 300.
+    Private Const CheckingBal As Decimal = 4000, CreditBal As Decimal = 300, Budgeted As Decimal = 450, Undistributed As Decimal = 50
+    Private Const Receipts As Decimal = 4100, IncomeAllotted As Decimal = 500, FreeExpenses As Decimal = 300
+
+#Region "Jobs"
+
+    <Fact>
+    Public Sub EntryRefusesNonNumbersAndWizardTotalsEarlyLessLateIncome()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = OpenBudget()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            Press(App, Main, Main.mnuRecon)
+            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbCash.Text <> "")
+            TypeIn(App, Entry, Entry.txbCash, "abc")
+            Press(App, Entry, Entry.cbtContinue)
+            Assert.Equal("Cash must be a numeric value.", App.Ok())
+            TypeIn(App, Entry, Entry.txbCash, "100")
+            TypeIn(App, Entry, Entry.txbEarlyInc, "soon")
+            Press(App, Entry, Entry.cbtContinue)
+            Assert.Equal("Income Received Early must be a numeric value.", App.Ok())
+            TypeIn(App, Entry, Entry.txbEarlyInc, "")
+            ' The wizard lists the one income source with an allotment (Salary), with an early and a late box.
+            Press(App, Entry, Entry.cbtEIWizard)
+            Dim Wizard As ReconEarlyIncWizard = Shown(Of ReconEarlyIncWizard)(App, Function(f) f.txbTotalEarly.Text <> "")
+            Dim Boxes As List(Of TextBox) = App.Ui(Wizard, Function() Wizard.pnlMain.Controls.OfType(Of TextBox).ToList)
+            Assert.Equal(2, Boxes.Count)
+            TypeIn(App, Wizard, Boxes(0), "x")
+            Press(App, Wizard, Wizard.cbtSelect)
+            Assert.Contains("non-numeric value in the Salary row", App.Ok())
+            TypeIn(App, Wizard, Boxes(0), "150")
+            TypeIn(App, Wizard, Boxes(1), "40")
+            Press(App, Wizard, Wizard.cbtSelect)
+            App.WaitGone(Of ReconEarlyIncWizard)()
+            Assert.Equal("$110.00", App.Text(Entry, Entry.txbEarlyInc))
+            Press(App, Entry, Entry.cbtContinue)
+            Dim Recon As ReconMain = Shown(Of ReconMain)(App, Function(f) f.txbFree.Text <> "")
+            ' First reconciliation: Free = checking + cash - credit - budgeted - undistributed - to be budgeted - early.
+            Dim TBB As Decimal = ExpectedTBB()
+            Assert.True(App.Ui(Recon, Function() Recon.lblFirstRecon.Visible))
+            Assert.Equal(Money(CheckingBal + 100 - CreditBal - Budgeted - Undistributed - TBB - 110) & "|$0.00|$0.00|" &
+                         Money(FreeExpenses) & "|" & Money(Receipts - IncomeAllotted - TBB - 110), Figures(App, Recon))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SavedReconciliationStartsTheNextAndHistoryCopiesIt()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = OpenBudget()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            Dim Recon As ReconMain = OpenRecon(App, Main, "100")
+            Dim Free As String = App.Text(Recon, Recon.txbFree)
+            SaveRecon(App, Recon)
+            ' ShowPrompt was turned off when the first start showed BeginPrompt: it stays off.
+            Assert.False(App.IsOpen(Of BeginPrompt)())
+            Assert.Equal(CDec(Free), Db("SELECT FreeAssets FROM Reconciliations"))
+            Assert.Equal(1004D, Db("SELECT LastTransID FROM Reconciliations"))
+            ' The next reconciliation keeps the cash entered and compares with the saved one: nothing new.
+            Press(App, Main, Main.mnuRecon)
+            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbCash.Text <> "")
+            Assert.Equal("$100.00", App.Text(Entry, Entry.txbCash))
+            Press(App, Entry, Entry.cbtContinue)
+            Recon = Shown(Of ReconMain)(App, Function(f) f.txbFree.Text <> "")
+            Assert.Equal(Free & "|" & Free & "|$0.00|$0.00|$0.00", Figures(App, Recon))
+            Assert.True(App.Ui(Recon, Function() Recon.lbl1.Visible AndAlso Not Recon.lblFirstRecon.Visible))
+            ' History lists the saved reconciliation and copies it (header line, then one line per reconciliation).
+            Press(App, Recon, Recon.cbtDtLastFree)
+            Dim History As ReconHistory = Shown(Of ReconHistory)(App, Function(f) f.dgrRHistory.DataSource IsNot Nothing)
+            Assert.Equal(1, App.Ui(History, Function() CType(History.dgrRHistory.DataSource, DataTable).Rows.Count))
+            ClickStrip(App, History, History.tsbCopy)
+            App.Idle(History)
+            Dim Copied As String = App.Ui(History, Function() Clipboard.GetText())
+            Dim Lines() As String = Copied.Split(ControlChars.Cr)
+            Assert.True(Lines.Length = 2, Copied)
+            Assert.Contains("1004" & vbTab & "4,000.00" & vbTab & "100.00" & vbTab & "0.00" & vbTab & "300.00", Lines(1))
+            Assert.Contains(vbTab & Format(CDec(Free), "n") & vbTab, Lines(1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnbudgetedExpenseDetailsListTheFreeExpenses()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = OpenBudget()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            SaveRecon(App, OpenRecon(App, Main))
+            Dim Post As TransPost = OpenPost(App, Main)
+            App.Ui(Post, Sub()
+                             Post.txbAmount.Text = "25"
+                             Post.txbDescription.Text = "Parking fine"
+                             Post.cmbCategory.SelectedIndex = Post.cmbCategory.Items.IndexOf("Free")
+                         End Sub)
+            Press(App, Post, Post.cbtSave)
+            Assert.Contains("should not be budgeted", App.Answer("Yes"))
+            ClosePost(App, Post)
+            Dim Recon As ReconMain = OpenRecon(App, Main)
+            Assert.Equal("$25.00", App.Text(Recon, Recon.txbNewUnbudExp))
+            Press(App, Recon, Recon.cbtDtUnbExp)
+            Dim Details As ReconUnbExp = Shown(Of ReconUnbExp)(App, Function(f) f.lblExplanation.Text.StartsWith("The table"))
+            Assert.Equal("$25.00", App.Text(Details, Details.lblNew))
+            Assert.Equal({"1005|Parking fine|($25.00)|Main Checking", "TOTAL|($25.00)|"}, Rows(App, Details, Details.dgvLedger, "TrDesc", "TrExp", "TrAccount").Select(
+                         Function(r, i) If(i = 0, App.Ui(Details, Function() CStr(Details.dgvLedger("TrID", 0).FormattedValue)) & "|", "") & r))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FreeAssetsDetailsShowTheRowsBehindEachFigure()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = OpenBudget()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            Dim Recon As ReconMain = OpenRecon(App, Main, "100")
+            Dim TBB As String = Money(ExpectedTBB())
+            Press(App, Recon, Recon.cbtDtFreeAssets)
+            Dim Calc As ReconFreeCalc = Shown(Of ReconFreeCalc)(App, Function(f) f.txbFree.Text <> "")
+            Assert.Equal("$4,000.00|$100.00|$0.00|$300.00|$3,800.00|$450.00|$50.00|" & TBB & "|$0.00|" & App.Text(Recon, Recon.txbFree),
+                         App.Ui(Calc, Function() String.Join("|", {Calc.txbChecking.Text, Calc.txbCash.Text, Calc.txbReceivables.Text, Calc.txbCredit.Text, Calc.txbCurrent.Text,
+                                                                   Calc.txbBudgAvail.Text, Calc.txbBudgUndistr.Text, Calc.txbTBBudget.Text, Calc.txbEarlyInc.Text, Calc.txbFree.Text})))
+            Press(App, Calc, Calc.cbtDtChecking)
+            Dim Checking As ReconAccounts = DirectCast(App.WaitFor(Function(f) f.Text = "Checking Accounts", "checking accounts"), ReconAccounts)
+            Assert.Equal({"Main Checking|$1,500.00", "Savings|$2,500.00", "Total|$4,000.00"}, Rows(App, Checking, Checking.dgvRActs, "ColName", "colBalance"))
+            Press(App, Calc, Calc.cbtDtCred)
+            Dim Credit As ReconAccounts = DirectCast(App.WaitFor(Function(f) f.Text = "Credit Accounts", "credit accounts"), ReconAccounts)
+            Assert.Equal({"Visa|($300.00)", "Other Debt|$0.00", "Total|($300.00)"}, Rows(App, Credit, Credit.dgvRActs, "ColName", "colBalance"))
+            Press(App, Calc, Calc.cbtDtRec)
+            Dim Receivables As AccountLedger = App.WaitForm(Of AccountLedger)()
+            Assert.Equal(0, App.Ui(Receivables, Function() Receivables.dgvLedger.Rows.Count))
+            Press(App, Calc, Calc.cbtDtBudgAvl)
+            Dim Categories As ReconCategories = App.WaitForm(Of ReconCategories)()
+            Assert.Equal({"Groceries|$150.00", "Rent|$300.00", "Fun|$0.00", "Total|$450.00"}, Rows(App, Categories, Categories.dgvRCats, "ColName", "colBalance"))
+            Press(App, Calc, Calc.cbtDtBudgUndInc)
+            Dim Undistributed As ReconUndistribInc = App.WaitForm(Of ReconUndistribInc)()
+            ' One row per allotment day, then the totals (its date is painted out).
+            Assert.Equal({"$500.00|$450.00|$50.00", "$500.00|$450.00|$50.00"}, Rows(App, Undistributed, Undistributed.dgvBvDInc, "colBudgeted", "colDistributed", "colBalance"))
+            Assert.Equal(Format(Today, "M/d/yyyy"), Rows(App, Undistributed, Undistributed.dgvBvDInc, "colDate")(0))
+            Press(App, Calc, Calc.cbtDtTBBud)
+            Dim ToBudget As ReconTBB = App.WaitForm(Of ReconTBB)()
+            Assert.Equal({"Salary|Monthly|" & TBB, "Gifts|Monthly|$0.00", "TOTAL||" & TBB}, Rows(App, ToBudget, ToBudget.dgvRTBB, "colIncome", "colPeriodicity", "colTBBudg"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnbudgetedIncomeDetailsListReceiptsAndAllotmentsAndOpenAReceipt()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = OpenBudget()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            SaveRecon(App, OpenRecon(App, Main))
+            ' Two receipts after the saved reconciliation; 50 of the first is allotted to Gifts.
+            Dim Post As TransPost = OpenPost(App, Main)
+            PostIncome(App, Post, "120", "Bonus", "50")
+            PostIncome(App, Post, "80", "Refund", "")
+            ClosePost(App, Post)
+            Dim Recon As ReconMain = OpenRecon(App, Main)
+            Assert.Equal("$150.00", App.Text(Recon, Recon.txbNewUnbudInc))
+            Press(App, Recon, Recon.cbtDtUnbInc)
+            Dim Details As ReconUnbInc = Shown(Of ReconUnbInc)(App, Function(f) f.lblExplanation.Text.StartsWith("The table"))
+            Assert.Equal("$150.00", App.Text(Details, Details.lblNew))
+            Dim Listed As String() = Rows(App, Details, Details.dgvLedger, "TrID", "TrDesc", "TrAmt")
+            Assert.Equal({"1005|Bonus|$120.00", "1006|Refund|$80.00", "|Allocation of receipt #1005: Gifts|($50.00)", "|TOTAL|$150.00"}, Listed.Take(4))
+            Assert.Equal("|New Unbudgeted Income|$150.00", Listed.Last)
+            ' Double-clicking a receipt opens it for change.
+            Queue(App, Details, Sub() Raise(Details.dgvLedger, "OnCellContentDoubleClick", New DataGridViewCellEventArgs(2, 1)))
+            Dim Change As TransChange = Shown(Of TransChange)(App, Function(f) f.txbDescription.Text <> "")
+            Assert.Equal("Refund", App.Text(Change, Change.txbDescription))
+            Press(App, Change, Change.cbtClose)
+            App.WaitGone(Of TransChange)()
+            ' Show all: every receipt and allotment, less what earlier reconciliations counted; the same total.
+            Press(App, Details, Details.cbtShowAll)
+            App.Idle(Details)
+            Listed = Rows(App, Details, Details.dgvLedger, "TrID", "TrDesc", "TrAmt")
+            Assert.Contains("|Budget Allocation (manual): Salary|($500.00)", Listed)
+            Assert.Equal("|New Unbudgeted Income|$150.00", Listed.Last)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StepsAndAdjustLeadToWhatEachOffers()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = OpenBudget()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            ' First reconciliation: only Adjust, which leads to income allotments in the Budget Manager.
+            Dim Recon As ReconMain = OpenRecon(App, Main, "100")
+            Dim Action As ReconAction = Choose(App, Recon, Recon.cbtAdjust)
+            Assert.Equal("Adjusting Free Assets", App.Text(Action, Action))
+            PressInDialog(App, Action, Action.cbtOption1, Main)
+            Dim Manager As BudgetManager = Shown(Of BudgetManager)(App, Function(f) f.tabMain.SelectedTab Is f.tabIncome)
+            Assert.True(App.Ui(Manager, Function() Manager.ShowAllAdj AndAlso Not Manager.ShowExpAdj))
+            App.Ui(Manager, Sub() Manager.Close())
+            SaveRecon(App, Recon)
+            ' Without the 100 of cash the next one misses 100 of expenses.
+            Recon = OpenRecon(App, Main, "0")
+            Assert.Equal("$100.00", App.Text(Recon, Recon.txbMissed))
+            Action = Choose(App, Recon, Recon.lbl1)
+            Assert.Contains("additional cash expenses totalling $100.00", App.Text(Action, Action.rtbInstructions))
+            PressInDialog(App, Action, Action.cbtOption2, Main)
+            ClosePost(App, Shown(Of TransPost)(App, Function(f) f.txbDocDate.Text <> ""))
+            Action = Choose(App, Recon, Recon.lbl1)
+            PressInDialog(App, Action, Action.cbtOption3, Main)
+            App.WaitForm(Of TransSearch)()
+            Action = Choose(App, Recon, Recon.lbl1)
+            PressInDialog(App, Action, Action.cbtOption1, Main)
+            Manager = Shown(Of BudgetManager)(App, Function(f) f.lblAdjNote.Text.EndsWith("$100.00"))
+            Assert.True(App.Ui(Manager, Function() Manager.tabMain.SelectedTab Is Manager.tabExpense AndAlso Manager.ShowExpAdj AndAlso Not Manager.ShowAllAdj))
+            ' Step 3 reuses the open Budget Manager, on income allotments.
+            Action = Choose(App, Recon, Recon.lbl3)
+            Assert.Equal("Adjusting Unbudgeted Income", App.Text(Action, Action))
+            PressInDialog(App, Action, Action.cbtOption1, Main)
+            App.WaitUntil(Function() App.Ui(Manager, Function() Manager.tabMain.SelectedTab Is Manager.tabIncome), "income allotments")
+            Assert.Single(App.Forms.OfType(Of BudgetManager))
+            ' Step 2 offers the unbudgeted expenses, step 4 the Free category's ledger.
+            Action = Choose(App, Recon, Recon.lbl2)
+            PressInDialog(App, Action, Action.cbtOption1, Main)
+            App.WaitForm(Of ReconUnbExp)()
+            Action = Choose(App, Recon, Recon.lbl4)
+            PressInDialog(App, Action, Action.cbtOption2, Main)
+            Dim Ledger As CategoryLedger = App.WaitForm(Of CategoryLedger)()
+            Assert.Contains("Free", App.Text(Ledger, Ledger.lblTitle))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RefreshInstructionsAndHelpPanelWork()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = OpenBudget()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            SaveRecon(App, OpenRecon(App, Main))
+            Dim Recon As ReconMain = OpenRecon(App, Main)
+            Press(App, Recon, Recon.cbtRefresh)
+            Assert.Equal("Screen refreshed", App.Ok())
+            Press(App, Recon, Recon.cbtInstructions)
+            Assert.StartsWith("Instructions:", App.Text(Recon, Recon.rtbInfo))
+            Press(App, Recon, Recon.cbtHideHelp)
+            App.Idle(Recon)
+            Assert.True(App.Ui(Recon, Function() Recon.splMain.Panel1Collapsed AndAlso Recon.cbtShowHelp.Visible))
+            Press(App, Recon, Recon.cbtShowHelp)
+            App.Idle(Recon)
+            Assert.False(App.Ui(Recon, Function() Recon.splMain.Panel1Collapsed OrElse Recon.cbtShowHelp.Visible))
+            Press(App, Recon, Recon.cbtUsrManual)
+            App.WaitForm(Of HelpView)()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FirstSetUpOffersTheFirstReconciliationAndBeginPromptOnce()
+        If AppDriver.InParent() Then Return
+        AppDriver.FreshInstall()
+        QuietXErrors()
+        Using App As New AppDriver
+            Dim Info As GetUserInfo = App.WaitForm(Of GetUserInfo)()
+            App.Type(Info, Info.txbName, Budget.Owner)
+            Press(App, Info, Info.cbtContinue)
+            Dim Welcome As Intro = App.WaitForm(Of Intro)()
+            Press(App, Welcome, Welcome.cbtContinue)
+            Budget.Wizard(App, Budget.Name)
+            Assert.Contains("reconcile", App.Answer("Yes"))
+            ' The set-up's entry asks only for early income; the cash set up is taken as it is.
+            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbCash.Text <> "")
+            Assert.False(App.Ui(Entry, Function() Entry.txbCash.Visible))
+            Press(App, Entry, Entry.cbtContinue)
+            Dim Recon As ReconMain = Shown(Of ReconMain)(App, Function(f) f.txbFree.Text <> "")
+            Assert.True(App.Ui(Recon, Function() Recon.lblFirstRecon.Visible))
+            SaveRecon(App, Recon)
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            Dim Prompt As BeginPrompt = App.WaitForm(Of BeginPrompt)()
+            Assert.Same(Main, App.Ui(Prompt, Function() Prompt.MdiParent))
+            Press(App, Prompt, Prompt.cmbClose)
+            App.WaitGone(Of BeginPrompt)()
+            ' Shown once: closing the next reconciliation does not bring it back.
+            Recon = OpenRecon(App, Main)
+            App.Ui(Recon, Sub() Recon.Close())
+            App.WaitGone(Of ReconMain)()
+            Assert.False(App.IsOpen(Of BeginPrompt)())
+        End Using
+    End Sub
+
+#End Region
+
+#Region "Helpers"
+
+    ''' <summary>Opens the kept budget, with X errors quieted (QuietXErrors).</summary>
+    Friend Shared Function OpenBudget() As AppDriver
+        QuietXErrors()
+        Return Budget.Open()
+    End Function
+
+    ''' <summary>Tools > Reconciliation; Cash, when given, is typed as cash on hand; Continue.</summary>
+    Friend Shared Function OpenRecon(ByVal App As AppDriver, ByVal Main As MainScreen, Optional ByVal Cash As String = Nothing) As ReconMain
+        Press(App, Main, Main.mnuRecon)
+        Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbCash.Text <> "")
+        If Cash IsNot Nothing Then App.Type(Entry, Entry.txbCash, Cash)
+        Press(App, Entry, Entry.cbtContinue)
+        Return Shown(Of ReconMain)(App, Function(f) f.txbFree.Text <> "")
+    End Function
+
+    ''' <summary>Save; the main window has the focus when the message closes, as a window manager gives it back.</summary>
+    Private Shared Sub SaveRecon(ByVal App As AppDriver, ByVal Recon As ReconMain)
+        Press(App, Recon, Recon.cbtSave)
+        App.WaitMessage()
+        App.Activate(Recon)
+        Assert.Equal("Reconciliation Saved", App.Ok())
+        App.WaitGone(Of ReconMain)()
+    End Sub
+
+    ''' <summary>
+    ''' Types into a box as the user does, after putting the focus in it: the entry forms check a box when the focus
+    ''' leaves it, and put it back into a box they refuse.
+    ''' </summary>
+    Private Shared Sub TypeIn(ByVal App As AppDriver, ByVal Form As Form, ByVal Box As TextBox, ByVal Text As String)
+        App.Ui(Form, Sub()
+                         Box.Focus()
+                         Box.Text = Text
+                     End Sub)
+    End Sub
+
+    ''' <summary>Free Assets, Last Free, Missed, New Unbudgeted Expenses and Income as ReconMain shows them.</summary>
+    Private Shared Function Figures(ByVal App As AppDriver, ByVal Recon As ReconMain) As String
+        Return App.Ui(Recon, Function() String.Join("|", {Recon.txbFree.Text, Recon.txbLastFree.Text, Recon.txbMissed.Text, Recon.txbNewUnbudExp.Text, Recon.txbNewUnbudInc.Text}))
+    End Function
+
+    ''' <summary>Clicks a step number or Adjust and returns the ReconAction it opens.</summary>
+    Private Shared Function Choose(ByVal App As AppDriver, ByVal Recon As ReconMain, ByVal Item As Control) As ReconAction
+        App.Activate(Recon)
+        Queue(App, Recon, Sub() Raise(Item, "OnClick", EventArgs.Empty))
+        Return Shown(Of ReconAction)(App, Function(f) f.rtbInstructions.Text <> "")
+    End Function
+
+    ''' <summary>
+    ''' Salary's part still to come this equalized month (2,000 Monthly), counted from the coming Sunday as the
+    ''' reconciliation does: months of 365.25 / 12 days.
+    ''' </summary>
+    Private Shared Function ExpectedTBB() As Decimal
+        Dim Sunday As Date = Today.AddDays(7 - Weekday(Today, FirstDayOfWeek.Monday))
+        Dim MonthLength As Double = 365.25 / 12
+        Dim DaysLeft As Double = Math.Max(Math.Min(Math.Ceiling(Sunday.DayOfYear / MonthLength), 12) * MonthLength - Sunday.DayOfYear, 0)
+        Return Math.Round(CDec(2000 * DaysLeft / MonthLength), 2)
+    End Function
+
+    Private Shared Function Money(ByVal Amount As Decimal) As String
+        Return Format(Amount, "c")
+    End Function
+
+    ''' <summary>Transactions > Post.</summary>
+    Friend Shared Function OpenPost(ByVal App As AppDriver, ByVal Main As MainScreen) As TransPost
+        Press(App, Main, Main.mnuPostTran)
+        Return Shown(Of TransPost)(App, Function(f) f.txbDocDate.Text <> "")
+    End Function
+
+    Friend Shared Sub ClosePost(ByVal App As AppDriver, ByVal Post As TransPost)
+        Press(App, Post, Post.cbtClose)
+        App.WaitGone(Of TransPost)()
+    End Sub
+
+    ''' <summary>Posts an income receipt to the preferred account; Allotted (to Gifts) may be empty.</summary>
+    Private Shared Sub PostIncome(ByVal App As AppDriver, ByVal Post As TransPost, ByVal Amount As String, ByVal Description As String, ByVal Allotted As String)
+        App.Ui(Post, Sub()
+                         Post.rbtIncome.Checked = True
+                         Post.txbAmount.Text = Amount
+                         Post.txbDescription.Text = Description
+                         Post.cmbIncomeCat.SelectedItem = "Gifts"
+                         Post.txbAllocated.Text = Allotted
+                     End Sub)
+        Press(App, Post, Post.cbtSave)
+        App.WaitUntil(Function() App.Text(Post, Post.txbDescription) = "", "the receipt posted")
+    End Sub
+
+    ''' <summary>The grid's rows as the user sees them: the named columns' formatted values joined by "|".</summary>
+    Friend Shared Function Rows(ByVal App As AppDriver, ByVal Form As Form, ByVal Grid As DataGridView, ByVal ParamArray Columns() As String) As String()
+        Return App.Ui(Form, Function() Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", Columns.Select(Function(c) CStr(r.Cells(c).FormattedValue)))).ToArray)
+    End Function
+
+    ''' <summary>One value from the budget file.</summary>
+    Private Shared Function Db(ByVal Sql As String) As Decimal
+        Using Conn As New SqliteConnection("Data Source=" & Budget.FilePath)
+            Conn.Open()
+            Using Cmd As New SqliteCommand(Sql, Conn)
+                Return CDec(Cmd.ExecuteScalar)
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Waits for a form and for its Load to have done its work (Ready): Mono shows a form and runs calls queued
+    ''' from other threads while it maps the window, before Load has finished.
+    ''' </summary>
+    Friend Shared Function Shown(Of T As Form)(ByVal App As AppDriver, ByVal Ready As Func(Of T, Boolean)) As T
+        Dim Found As T = App.WaitForm(Of T)()
+        App.WaitUntil(Function() App.Ui(Found, Function() Ready(Found)), GetType(T).Name & " loaded")
+        Return Found
+    End Function
+
+    ''' <summary>
+    ''' Clicks as App.Click does, and reports a fault in what the click runs: Mono keeps an exception thrown in a
+    ''' queued call (BeginInvoke) to itself instead of raising it on the program's thread.
+    ''' </summary>
+    Friend Shared Sub Press(ByVal App As AppDriver, ByVal Form As Form, ByVal Item As Object)
+        App.Activate(Form)
+        Queue(App, Form, Sub()
+                             If TypeOf Item Is ToolStripItem Then
+                                 DirectCast(Item, ToolStripItem).PerformClick()
+                             Else
+                                 DirectCast(Item, Button).PerformClick()
+                             End If
+                         End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a button of a modal dialog with the main window focused, as a window manager focuses it again when
+    ''' the dialog closes (Xvfb has none); the code that follows the dialog uses Form.ActiveForm.
+    ''' </summary>
+    Friend Shared Sub PressInDialog(ByVal App As AppDriver, ByVal Dialog As Form, ByVal Item As Button, ByVal Main As MainScreen)
+        App.Activate(Main)
+        Queue(App, Dialog, Sub() Item.PerformClick())
+    End Sub
+
+    ''' <summary>Runs an action on the program's thread without waiting; a fault in it fails the test.</summary>
+    Friend Shared Sub Queue(ByVal App As AppDriver, ByVal Form As Form, ByVal Action As Action)
+        App.Post(Form, Sub()
+                           Try
+                               Action()
+                           Catch ex As Exception
+                               Application.OnThreadException(If(TypeOf ex Is TargetInvocationException AndAlso ex.InnerException IsNot Nothing, ex.InnerException, ex))
+                           End Try
+                       End Sub)
+    End Sub
+
+    ''' <summary>Raises a control's event through its protected On... method, as the user's action does.</summary>
+    Friend Shared Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
+        Target.GetType.GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {Args.GetType}, Nothing).Invoke(Target, {Args})
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a tool-strip button as the mouse does. On Mono PerformClick raises only the item's Click, not the
+    ''' strip's ItemClicked that the ledgers and the history handle; the strip raises that on the mouse's release.
+    ''' </summary>
+    Friend Shared Sub ClickStrip(ByVal App As AppDriver, ByVal Form As Form, ByVal Item As ToolStripItem)
+        App.Activate(Form)
+        Queue(App, Form, Sub()
+                             Raise(Item.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(Item))
+                             Item.PerformClick()
+                         End Sub)
+    End Sub
+
+    Private Delegate Function XErrorHandler(ByVal Display As IntPtr, ByVal ErrorEvent As IntPtr) As Integer
+    <DllImport("libX11.so.6")> Private Shared Function XSetErrorHandler(ByVal Handler As XErrorHandler) As IntPtr
+    End Function
+    Private Shared ReadOnly IgnoreXError As XErrorHandler = Function(Display, ErrorEvent) 0
+
+    ''' <summary>
+    ''' Mono answers an X error (such as the BadMatch its own window restacking draws when TransPost switches from
+    ''' income back to expense) by formatting Environment.StackTrace; under mono --debug that throws for the
+    ''' program's generated My.MyApplication.Main frame, which has no source file, and the exception unwinds
+    ''' through Xlib and leaves it hung or crashed. X errors are ignored instead, as Mono does after logging them.
+    ''' Mono sets its handler when its X driver starts, so the driver is started first, before the program.
+    ''' </summary>
+    Friend Shared Sub QuietXErrors()
+        Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI", True).TypeHandle)
+        XSetErrorHandler(IgnoreXError)
+    End Sub
+
+#End Region
+
+End Class
