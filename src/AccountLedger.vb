@@ -268,7 +268,6 @@ Public Class AccountLedger
 
         'set up for display in DataGridView
         dgvLedger.AutoGenerateColumns = False
-        dgvLedger.DataSource = SortedView
         colTrNum.DataPropertyName = "TID"
         colDate.DataPropertyName = "TDate"
         colCheckNum.DataPropertyName = "TCkNum"
@@ -279,6 +278,7 @@ Public Class AccountLedger
         colBalance.DataPropertyName = "ActBal"
         colStatement.DataPropertyName = "StmBal"
         colVerTracking.DataPropertyName = "VTrck"
+        dgvLedger.DataSource = SortedView
         ' Selecting the last row scrolls the grid to the newest transaction.
         dgvLedger.CurrentCell = dgvLedger.Item("colTrNum", SortedView.Count - 1)
 

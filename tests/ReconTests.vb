@@ -115,22 +115,32 @@ Public Class ReconTests
         If AppDriver.InParent() Then Return
         Using App As AppDriver = OpenBudget()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            ' A loan of 40 from checking: a receivable.
+            Dim Post As TransPost = OpenPost(App, Main)
+            App.Ui(Post, Sub()
+                             Post.txbAmount.Text = "40"
+                             Post.txbDescription.Text = "Lent to Sam"
+                             Post.cmbCategory.SelectedIndex = Post.cmbCategory.Items.IndexOf("Loan")
+                         End Sub)
+            Press(App, Post, Post.cbtSave)
+            App.WaitUntil(Function() App.Text(Post, Post.txbDescription) = "", "the loan posted")
+            ClosePost(App, Post)
             Dim Recon As ReconMain = OpenRecon(App, Main, "100")
             Dim TBB As String = Money(ExpectedTBB())
             Press(App, Recon, Recon.cbtDtFreeAssets)
             Dim Calc As ReconFreeCalc = Shown(Of ReconFreeCalc)(App, Function(f) f.txbFree.Text <> "")
-            Assert.Equal("$4,000.00|$100.00|$0.00|$300.00|$3,800.00|$450.00|$50.00|" & TBB & "|$0.00|" & App.Text(Recon, Recon.txbFree),
+            Assert.Equal("$3,960.00|$100.00|$40.00|$300.00|$3,800.00|$450.00|$50.00|" & TBB & "|$0.00|" & App.Text(Recon, Recon.txbFree),
                          App.Ui(Calc, Function() String.Join("|", {Calc.txbChecking.Text, Calc.txbCash.Text, Calc.txbReceivables.Text, Calc.txbCredit.Text, Calc.txbCurrent.Text,
                                                                    Calc.txbBudgAvail.Text, Calc.txbBudgUndistr.Text, Calc.txbTBBudget.Text, Calc.txbEarlyInc.Text, Calc.txbFree.Text})))
             Press(App, Calc, Calc.cbtDtChecking)
             Dim Checking As ReconAccounts = DirectCast(App.WaitFor(Function(f) f.Text = "Checking Accounts", "checking accounts"), ReconAccounts)
-            Assert.Equal({"Main Checking|$1,500.00", "Savings|$2,500.00", "Total|$4,000.00"}, Rows(App, Checking, Checking.dgvRActs, "ColName", "colBalance"))
+            Assert.Equal({"Main Checking|$1,460.00", "Savings|$2,500.00", "Total|$3,960.00"}, Rows(App, Checking, Checking.dgvRActs, "ColName", "colBalance"))
             Press(App, Calc, Calc.cbtDtCred)
             Dim Credit As ReconAccounts = DirectCast(App.WaitFor(Function(f) f.Text = "Credit Accounts", "credit accounts"), ReconAccounts)
             Assert.Equal({"Visa|($300.00)", "Other Debt|$0.00", "Total|($300.00)"}, Rows(App, Credit, Credit.dgvRActs, "ColName", "colBalance"))
             Press(App, Calc, Calc.cbtDtRec)
             Dim Receivables As AccountLedger = App.WaitForm(Of AccountLedger)()
-            Assert.Equal(0, App.Ui(Receivables, Function() Receivables.dgvLedger.Rows.Count))
+            Assert.Equal({"1005|Lent to Sam|$40.00|($40.00)"}, Rows(App, Receivables, Receivables.dgvLedger, "colTrNum", "colDescription", "colSubtractions", "colBalance"))
             Press(App, Calc, Calc.cbtDtBudgAvl)
             Dim Categories As ReconCategories = App.WaitForm(Of ReconCategories)()
             Assert.Equal({"Groceries|$150.00", "Rent|$300.00", "Fun|$0.00", "Total|$450.00"}, Rows(App, Categories, Categories.dgvRCats, "ColName", "colBalance"))
