@@ -65,7 +65,7 @@ Public Class CalculatorTests
             Keys(App, Calc, "19.99*3")
             ReconTests.Press(App, Calc, Calc.CalcCapture)
             App.WaitGone(Of Calculator)()
-            Assert.Equal("$59.97", App.Text(Post, Post.txbAmount))
+            App.WaitUntil(Function() App.Text(Post, Post.txbAmount) = "$59.97", "the result in the Amount box")
             ReconTests.Press(App, Post, Post.cbtCalculator)
             Calc = OpenedCalculator(App)
             Keys(App, Calc, "5")
@@ -93,7 +93,7 @@ Public Class CalculatorTests
             Keys(App, Calc, "19.99*3")
             ReconTests.Press(App, Calc, Calc.CalcCapture)
             App.WaitGone(Of Calculator)()
-            Assert.Equal("59.97", App.Text(Entry, Entry.txbCash))
+            App.WaitUntil(Function() App.Text(Entry, Entry.txbCash) = "59.97", "the result in the cash box")
         End Using
     End Sub
 

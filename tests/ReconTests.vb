@@ -19,7 +19,7 @@ Public Class ReconTests
         Using App As AppDriver = OpenBudget()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             Press(App, Main, Main.mnuRecon)
-            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbCash.Text <> "")
+            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbEarlyInc.Text <> "")
             TypeIn(App, Entry, Entry.txbCash, "abc")
             Press(App, Entry, Entry.cbtContinue)
             Assert.Equal("Cash must be a numeric value.", App.Ok())
@@ -40,9 +40,9 @@ Public Class ReconTests
             TypeIn(App, Wizard, Boxes(1), "40")
             Press(App, Wizard, Wizard.cbtSelect)
             App.WaitGone(Of ReconEarlyIncWizard)()
-            Assert.Equal("$110.00", App.Text(Entry, Entry.txbEarlyInc))
+            App.WaitUntil(Function() App.Text(Entry, Entry.txbEarlyInc) = "$110.00", "early less late income in the entry")
             Press(App, Entry, Entry.cbtContinue)
-            Dim Recon As ReconMain = Shown(Of ReconMain)(App, Function(f) f.txbFree.Text <> "")
+            Dim Recon As ReconMain = Shown(Of ReconMain)(App, Function(f) f.rtbInfo.Text.EndsWith("help documentation."))
             ' First reconciliation: Free = checking + cash - credit - budgeted - undistributed - to be budgeted - early.
             Dim TBB As Decimal = ExpectedTBB()
             Assert.True(App.Ui(Recon, Function() Recon.lblFirstRecon.Visible))
@@ -65,15 +65,15 @@ Public Class ReconTests
             Assert.Equal(1004D, Db("SELECT LastTransID FROM Reconciliations"))
             ' The next reconciliation keeps the cash entered and compares with the saved one: nothing new.
             Press(App, Main, Main.mnuRecon)
-            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbCash.Text <> "")
+            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbEarlyInc.Text <> "")
             Assert.Equal("$100.00", App.Text(Entry, Entry.txbCash))
             Press(App, Entry, Entry.cbtContinue)
-            Recon = Shown(Of ReconMain)(App, Function(f) f.txbFree.Text <> "")
+            Recon = Shown(Of ReconMain)(App, Function(f) f.rtbInfo.Text.EndsWith("help documentation."))
             Assert.Equal(Free & "|" & Free & "|$0.00|$0.00|$0.00", Figures(App, Recon))
             Assert.True(App.Ui(Recon, Function() Recon.lbl1.Visible AndAlso Not Recon.lblFirstRecon.Visible))
             ' History lists the saved reconciliation and copies it (header line, then one line per reconciliation).
             Press(App, Recon, Recon.cbtDtLastFree)
-            Dim History As ReconHistory = Shown(Of ReconHistory)(App, Function(f) f.dgrRHistory.DataSource IsNot Nothing)
+            Dim History As ReconHistory = Shown(Of ReconHistory)(App, Function(f) f.colLastTrans.MappingName = "LTrans")
             Assert.Equal(1, App.Ui(History, Function() CType(History.dgrRHistory.DataSource, DataTable).Rows.Count))
             ClickStrip(App, History, History.tsbCopy)
             App.Idle(History)
@@ -128,29 +128,29 @@ Public Class ReconTests
             Dim Recon As ReconMain = OpenRecon(App, Main, "100")
             Dim TBB As String = Money(ExpectedTBB())
             Press(App, Recon, Recon.cbtDtFreeAssets)
-            Dim Calc As ReconFreeCalc = Shown(Of ReconFreeCalc)(App, Function(f) f.txbFree.Text <> "")
+            Dim Calc As ReconFreeCalc = Shown(Of ReconFreeCalc)(App, Function(f) f.rtbInfo.Text <> "")
             Assert.Equal("$3,960.00|$100.00|$40.00|$300.00|$3,800.00|$450.00|$50.00|" & TBB & "|$0.00|" & App.Text(Recon, Recon.txbFree),
                          App.Ui(Calc, Function() String.Join("|", {Calc.txbChecking.Text, Calc.txbCash.Text, Calc.txbReceivables.Text, Calc.txbCredit.Text, Calc.txbCurrent.Text,
                                                                    Calc.txbBudgAvail.Text, Calc.txbBudgUndistr.Text, Calc.txbTBBudget.Text, Calc.txbEarlyInc.Text, Calc.txbFree.Text})))
             Press(App, Calc, Calc.cbtDtChecking)
-            Dim Checking As ReconAccounts = DirectCast(App.WaitFor(Function(f) f.Text = "Checking Accounts", "checking accounts"), ReconAccounts)
+            Dim Checking As ReconAccounts = Listing(App, "Checking Accounts")
             Assert.Equal({"Main Checking|$1,460.00", "Savings|$2,500.00", "Total|$3,960.00"}, Rows(App, Checking, Checking.dgvRActs, "ColName", "colBalance"))
             Press(App, Calc, Calc.cbtDtCred)
-            Dim Credit As ReconAccounts = DirectCast(App.WaitFor(Function(f) f.Text = "Credit Accounts", "credit accounts"), ReconAccounts)
+            Dim Credit As ReconAccounts = Listing(App, "Credit Accounts")
             Assert.Equal({"Visa|($300.00)", "Other Debt|$0.00", "Total|($300.00)"}, Rows(App, Credit, Credit.dgvRActs, "ColName", "colBalance"))
             Press(App, Calc, Calc.cbtDtRec)
-            Dim Receivables As AccountLedger = App.WaitForm(Of AccountLedger)()
+            Dim Receivables As AccountLedger = Shown(Of AccountLedger)(App, Function(f) f.dgvLedger.DataSource IsNot Nothing)
             Assert.Equal({"1005|Lent to Sam|$40.00|($40.00)"}, Rows(App, Receivables, Receivables.dgvLedger, "colTrNum", "colDescription", "colSubtractions", "colBalance"))
             Press(App, Calc, Calc.cbtDtBudgAvl)
-            Dim Categories As ReconCategories = App.WaitForm(Of ReconCategories)()
+            Dim Categories As ReconCategories = Shown(Of ReconCategories)(App, Function(f) f.dgvRCats.DataSource IsNot Nothing)
             Assert.Equal({"Groceries|$150.00", "Rent|$300.00", "Fun|$0.00", "Total|$450.00"}, Rows(App, Categories, Categories.dgvRCats, "ColName", "colBalance"))
             Press(App, Calc, Calc.cbtDtBudgUndInc)
-            Dim Undistributed As ReconUndistribInc = App.WaitForm(Of ReconUndistribInc)()
+            Dim Undistributed As ReconUndistribInc = Shown(Of ReconUndistribInc)(App, Function(f) f.dgvBvDInc.DataSource IsNot Nothing)
             ' One row per allotment day, then the totals (its date is painted out).
             Assert.Equal({"$500.00|$450.00|$50.00", "$500.00|$450.00|$50.00"}, Rows(App, Undistributed, Undistributed.dgvBvDInc, "colBudgeted", "colDistributed", "colBalance"))
             Assert.Equal(Format(Today, "M/d/yyyy"), Rows(App, Undistributed, Undistributed.dgvBvDInc, "colDate")(0))
             Press(App, Calc, Calc.cbtDtTBBud)
-            Dim ToBudget As ReconTBB = App.WaitForm(Of ReconTBB)()
+            Dim ToBudget As ReconTBB = Shown(Of ReconTBB)(App, Function(f) f.dgvRTBB.DataSource IsNot Nothing)
             Assert.Equal({"Salary|Monthly|" & TBB, "Gifts|Monthly|$0.00", "TOTAL||" & TBB}, Rows(App, ToBudget, ToBudget.dgvRTBB, "colIncome", "colPeriodicity", "colTBBudg"))
         End Using
     End Sub
@@ -209,7 +209,7 @@ Public Class ReconTests
             Action = Choose(App, Recon, Recon.lbl1)
             Assert.Contains("additional cash expenses totalling $100.00", App.Text(Action, Action.rtbInstructions))
             PressInDialog(App, Action, Action.cbtOption2, Main)
-            ClosePost(App, Shown(Of TransPost)(App, Function(f) f.txbDocDate.Text <> ""))
+            ClosePost(App, Shown(Of TransPost)(App, Function(f) f.cmbIncomeCat.SelectedIndex >= 0))
             Action = Choose(App, Recon, Recon.lbl1)
             PressInDialog(App, Action, Action.cbtOption3, Main)
             App.WaitForm(Of TransSearch)()
@@ -229,8 +229,7 @@ Public Class ReconTests
             App.WaitForm(Of ReconUnbExp)()
             Action = Choose(App, Recon, Recon.lbl4)
             PressInDialog(App, Action, Action.cbtOption2, Main)
-            Dim Ledger As CategoryLedger = App.WaitForm(Of CategoryLedger)()
-            Assert.Contains("Free", App.Text(Ledger, Ledger.lblTitle))
+            Shown(Of CategoryLedger)(App, Function(f) f.lblTitle.Text.Contains("Free"))
         End Using
     End Sub
 
@@ -270,10 +269,10 @@ Public Class ReconTests
             Budget.Wizard(App, Budget.Name)
             Assert.Contains("reconcile", App.Answer("Yes"))
             ' The set-up's entry asks only for early income; the cash set up is taken as it is.
-            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbCash.Text <> "")
+            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbEarlyInc.Text <> "")
             Assert.False(App.Ui(Entry, Function() Entry.txbCash.Visible))
             Press(App, Entry, Entry.cbtContinue)
-            Dim Recon As ReconMain = Shown(Of ReconMain)(App, Function(f) f.txbFree.Text <> "")
+            Dim Recon As ReconMain = Shown(Of ReconMain)(App, Function(f) f.rtbInfo.Text.EndsWith("help documentation."))
             Assert.True(App.Ui(Recon, Function() Recon.lblFirstRecon.Visible))
             SaveRecon(App, Recon)
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
@@ -302,10 +301,10 @@ Public Class ReconTests
     ''' <summary>Tools > Reconciliation; Cash, when given, is typed as cash on hand; Continue.</summary>
     Friend Shared Function OpenRecon(ByVal App As AppDriver, ByVal Main As MainScreen, Optional ByVal Cash As String = Nothing) As ReconMain
         Press(App, Main, Main.mnuRecon)
-        Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbCash.Text <> "")
+        Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbEarlyInc.Text <> "")
         If Cash IsNot Nothing Then App.Type(Entry, Entry.txbCash, Cash)
         Press(App, Entry, Entry.cbtContinue)
-        Return Shown(Of ReconMain)(App, Function(f) f.txbFree.Text <> "")
+        Return Shown(Of ReconMain)(App, Function(f) f.rtbInfo.Text.EndsWith("help documentation."))
     End Function
 
     ''' <summary>Save; the main window has the focus when the message closes, as a window manager gives it back.</summary>
@@ -327,6 +326,13 @@ Public Class ReconTests
                          Box.Text = Text
                      End Sub)
     End Sub
+
+    ''' <summary>The accounts listing with that title, once its grid is bound.</summary>
+    Private Shared Function Listing(ByVal App As AppDriver, ByVal Title As String) As ReconAccounts
+        Dim Found As ReconAccounts = DirectCast(App.WaitFor(Function(f) f.Text = Title, Title), ReconAccounts)
+        App.WaitUntil(Function() App.Ui(Found, Function() Found.dgvRActs.DataSource IsNot Nothing), Title & " loaded")
+        Return Found
+    End Function
 
     ''' <summary>Free Assets, Last Free, Missed, New Unbudgeted Expenses and Income as ReconMain shows them.</summary>
     Private Shared Function Figures(ByVal App As AppDriver, ByVal Recon As ReconMain) As String
@@ -358,7 +364,7 @@ Public Class ReconTests
     ''' <summary>Transactions > Post.</summary>
     Friend Shared Function OpenPost(ByVal App As AppDriver, ByVal Main As MainScreen) As TransPost
         Press(App, Main, Main.mnuPostTran)
-        Return Shown(Of TransPost)(App, Function(f) f.txbDocDate.Text <> "")
+        Return Shown(Of TransPost)(App, Function(f) f.cmbIncomeCat.SelectedIndex >= 0)
     End Function
 
     Friend Shared Sub ClosePost(ByVal App As AppDriver, ByVal Post As TransPost)
