@@ -213,7 +213,6 @@ Public Class CategoryLedger
         'Populate DataGridView table
 
         dgvLedger.AutoGenerateColumns = False   'This is so you can specify different datapropertyname entries
-        dgvLedger.DataSource = SortedView       'populates datagridview with datagridview sourced from sorted dataview
 
         'DataGridView fields come from this DataTable (SortedView) (which uses the above DataSource)
 
@@ -225,6 +224,7 @@ Public Class CategoryLedger
         TrAccount.DataPropertyName = "TAct"
         BAlloc.DataPropertyName = "BAlloc"
         Balance.DataPropertyName = "Balance"
+        dgvLedger.DataSource = SortedView       'populates datagridview with datagridview sourced from sorted dataview
 
         'Set current row (ensure at least one row is present
         dgvLedger.CurrentCell = dgvLedger.Item("TrID", SortedView.Count - 1) 'sets row selector to final line 

@@ -533,7 +533,6 @@ Public Class TransLedger
 
          'bind table to grid
          dgvLedger.AutoGenerateColumns = False
-         dgvLedger.DataSource = SortedView
 
          TrID.DataPropertyName = "TID"
          TrDate.DataPropertyName = "TDate"
@@ -545,6 +544,7 @@ Public Class TransLedger
          TrCat.DataPropertyName = "TCat"
          TrType.DataPropertyName = "TType"
          TrDel.DataPropertyName = "TDel"
+         dgvLedger.DataSource = SortedView
 
          'set last row as current one
          dgvLedger.CurrentCell = dgvLedger("TrID", SortedView.Count - 1)

@@ -87,7 +87,7 @@ Public Class CalculatorTests
         Using App As AppDriver = ReconTests.OpenBudget()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             ReconTests.Press(App, Main, Main.mnuRecon)
-            Dim Entry As ReconEntry = ReconTests.Shown(Of ReconEntry)(App, Function(f) f.txbCash.Text <> "")
+            Dim Entry As ReconEntry = ReconTests.Shown(Of ReconEntry)(App)
             ReconTests.Queue(App, Entry, Sub() ReconTests.Raise(Entry.txbCash, "OnKeyDown", New KeyEventArgs(Windows.Forms.Keys.F8)))
             Dim Calc As Calculator = OpenedCalculator(App)
             Keys(App, Calc, "19.99*3")
@@ -126,7 +126,7 @@ Public Class CalculatorTests
     End Function
 
     Private Shared Function OpenedCalculator(ByVal App As AppDriver) As Calculator
-        Return ReconTests.Shown(Of Calculator)(App, Function(f) f.txbDisplay.Text = "0")
+        Return ReconTests.Shown(Of Calculator)(App)
     End Function
 
     ''' <summary>Clicks the calculator's buttons for each character: digits, ".", + - * /, =.</summary>

@@ -19,7 +19,7 @@ Public Class ReconTests
         Using App As AppDriver = OpenBudget()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             Press(App, Main, Main.mnuRecon)
-            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbEarlyInc.Text <> "")
+            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App)
             TypeIn(App, Entry, Entry.txbCash, "abc")
             Press(App, Entry, Entry.cbtContinue)
             Assert.Equal("Cash must be a numeric value.", App.Ok())
@@ -30,7 +30,7 @@ Public Class ReconTests
             TypeIn(App, Entry, Entry.txbEarlyInc, "")
             ' The wizard lists the one income source with an allotment (Salary), with an early and a late box.
             Press(App, Entry, Entry.cbtEIWizard)
-            Dim Wizard As ReconEarlyIncWizard = Shown(Of ReconEarlyIncWizard)(App, Function(f) f.txbTotalEarly.Text <> "")
+            Dim Wizard As ReconEarlyIncWizard = Shown(Of ReconEarlyIncWizard)(App)
             Dim Boxes As List(Of TextBox) = App.Ui(Wizard, Function() Wizard.pnlMain.Controls.OfType(Of TextBox).ToList)
             Assert.Equal(2, Boxes.Count)
             TypeIn(App, Wizard, Boxes(0), "x")
@@ -42,7 +42,7 @@ Public Class ReconTests
             App.WaitGone(Of ReconEarlyIncWizard)()
             App.WaitUntil(Function() App.Text(Entry, Entry.txbEarlyInc) = "$110.00", "early less late income in the entry")
             Press(App, Entry, Entry.cbtContinue)
-            Dim Recon As ReconMain = Shown(Of ReconMain)(App, Function(f) f.rtbInfo.Text.EndsWith("help documentation."))
+            Dim Recon As ReconMain = Shown(Of ReconMain)(App)
             ' First reconciliation: Free = checking + cash - credit - budgeted - undistributed - to be budgeted - early.
             Dim TBB As Decimal = ExpectedTBB()
             Assert.True(App.Ui(Recon, Function() Recon.lblFirstRecon.Visible))
@@ -65,15 +65,15 @@ Public Class ReconTests
             Assert.Equal(1004D, Db("SELECT LastTransID FROM Reconciliations"))
             ' The next reconciliation keeps the cash entered and compares with the saved one: nothing new.
             Press(App, Main, Main.mnuRecon)
-            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbEarlyInc.Text <> "")
+            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App)
             Assert.Equal("$100.00", App.Text(Entry, Entry.txbCash))
             Press(App, Entry, Entry.cbtContinue)
-            Recon = Shown(Of ReconMain)(App, Function(f) f.rtbInfo.Text.EndsWith("help documentation."))
+            Recon = Shown(Of ReconMain)(App)
             Assert.Equal(Free & "|" & Free & "|$0.00|$0.00|$0.00", Figures(App, Recon))
             Assert.True(App.Ui(Recon, Function() Recon.lbl1.Visible AndAlso Not Recon.lblFirstRecon.Visible))
             ' History lists the saved reconciliation and copies it (header line, then one line per reconciliation).
             Press(App, Recon, Recon.cbtDtLastFree)
-            Dim History As ReconHistory = Shown(Of ReconHistory)(App, Function(f) f.colLastTrans.MappingName = "LTrans")
+            Dim History As ReconHistory = Shown(Of ReconHistory)(App)
             Assert.Equal(1, App.Ui(History, Function() CType(History.dgrRHistory.DataSource, DataTable).Rows.Count))
             ClickStrip(App, History, History.tsbCopy)
             App.Idle(History)
@@ -103,7 +103,7 @@ Public Class ReconTests
             Dim Recon As ReconMain = OpenRecon(App, Main)
             Assert.Equal("$25.00", App.Text(Recon, Recon.txbNewUnbudExp))
             Press(App, Recon, Recon.cbtDtUnbExp)
-            Dim Details As ReconUnbExp = Shown(Of ReconUnbExp)(App, Function(f) f.lblExplanation.Text.StartsWith("The table"))
+            Dim Details As ReconUnbExp = Shown(Of ReconUnbExp)(App)
             Assert.Equal("$25.00", App.Text(Details, Details.lblNew))
             Assert.Equal({"1005|Parking fine|($25.00)|Main Checking", "TOTAL|($25.00)|"}, Rows(App, Details, Details.dgvLedger, "TrDesc", "TrExp", "TrAccount").Select(
                          Function(r, i) If(i = 0, App.Ui(Details, Function() CStr(Details.dgvLedger("TrID", 0).FormattedValue)) & "|", "") & r))
@@ -128,7 +128,7 @@ Public Class ReconTests
             Dim Recon As ReconMain = OpenRecon(App, Main, "100")
             Dim TBB As String = Money(ExpectedTBB())
             Press(App, Recon, Recon.cbtDtFreeAssets)
-            Dim Calc As ReconFreeCalc = Shown(Of ReconFreeCalc)(App, Function(f) f.rtbInfo.Text <> "")
+            Dim Calc As ReconFreeCalc = Shown(Of ReconFreeCalc)(App)
             Assert.Equal("$3,960.00|$100.00|$40.00|$300.00|$3,800.00|$450.00|$50.00|" & TBB & "|$0.00|" & App.Text(Recon, Recon.txbFree),
                          App.Ui(Calc, Function() String.Join("|", {Calc.txbChecking.Text, Calc.txbCash.Text, Calc.txbReceivables.Text, Calc.txbCredit.Text, Calc.txbCurrent.Text,
                                                                    Calc.txbBudgAvail.Text, Calc.txbBudgUndistr.Text, Calc.txbTBBudget.Text, Calc.txbEarlyInc.Text, Calc.txbFree.Text})))
@@ -139,18 +139,27 @@ Public Class ReconTests
             Dim Credit As ReconAccounts = Listing(App, "Credit Accounts")
             Assert.Equal({"Visa|($300.00)", "Other Debt|$0.00", "Total|($300.00)"}, Rows(App, Credit, Credit.dgvRActs, "ColName", "colBalance"))
             Press(App, Calc, Calc.cbtDtRec)
-            Dim Receivables As AccountLedger = Shown(Of AccountLedger)(App, Function(f) f.dgvLedger.DataSource IsNot Nothing)
+            Dim Receivables As AccountLedger = Shown(Of AccountLedger)(App)
             Assert.Equal({"1005|Lent to Sam|$40.00|($40.00)"}, Rows(App, Receivables, Receivables.dgvLedger, "colTrNum", "colDescription", "colSubtractions", "colBalance"))
             Press(App, Calc, Calc.cbtDtBudgAvl)
-            Dim Categories As ReconCategories = Shown(Of ReconCategories)(App, Function(f) f.dgvRCats.DataSource IsNot Nothing)
+            Dim Categories As ReconCategories = Shown(Of ReconCategories)(App)
             Assert.Equal({"Groceries|$150.00", "Rent|$300.00", "Fun|$0.00", "Total|$450.00"}, Rows(App, Categories, Categories.dgvRCats, "ColName", "colBalance"))
             Press(App, Calc, Calc.cbtDtBudgUndInc)
-            Dim Undistributed As ReconUndistribInc = Shown(Of ReconUndistribInc)(App, Function(f) f.dgvBvDInc.DataSource IsNot Nothing)
+            Dim Undistributed As ReconUndistribInc = Shown(Of ReconUndistribInc)(App)
             ' One row per allotment day, then the totals (its date is painted out).
             Assert.Equal({"$500.00|$450.00|$50.00", "$500.00|$450.00|$50.00"}, Rows(App, Undistributed, Undistributed.dgvBvDInc, "colBudgeted", "colDistributed", "colBalance"))
             Assert.Equal(Format(Today, "M/d/yyyy"), Rows(App, Undistributed, Undistributed.dgvBvDInc, "colDate")(0))
+            ' Clicking a day lists that day's allotments.
+            App.Activate(Undistributed)
+            Queue(App, Undistributed, Sub()
+                                          Undistributed.dgvBvDInc.CurrentCell = Undistributed.dgvBvDInc("colBudgeted", 0)
+                                          Raise(Undistributed.dgvBvDInc, "OnCellContentClick", New DataGridViewCellEventArgs(1, 0))
+                                      End Sub)
+            Dim Allotments As TransLedger = Shown(Of TransLedger)(App)
+            Assert.Equal({"Expense -- Manual allotment|$150.00|Groceries", "Expense -- Manual allotment|$300.00|Rent", "Income -- Manual allotment|$500.00|Salary"},
+                         Rows(App, Allotments, Allotments.dgvLedger, "TrDescr", "TrAmt", "TrCat"))
             Press(App, Calc, Calc.cbtDtTBBud)
-            Dim ToBudget As ReconTBB = Shown(Of ReconTBB)(App, Function(f) f.dgvRTBB.DataSource IsNot Nothing)
+            Dim ToBudget As ReconTBB = Shown(Of ReconTBB)(App)
             Assert.Equal({"Salary|Monthly|" & TBB, "Gifts|Monthly|$0.00", "TOTAL||" & TBB}, Rows(App, ToBudget, ToBudget.dgvRTBB, "colIncome", "colPeriodicity", "colTBBudg"))
         End Using
     End Sub
@@ -169,14 +178,14 @@ Public Class ReconTests
             Dim Recon As ReconMain = OpenRecon(App, Main)
             Assert.Equal("$150.00", App.Text(Recon, Recon.txbNewUnbudInc))
             Press(App, Recon, Recon.cbtDtUnbInc)
-            Dim Details As ReconUnbInc = Shown(Of ReconUnbInc)(App, Function(f) f.lblExplanation.Text.StartsWith("The table"))
+            Dim Details As ReconUnbInc = Shown(Of ReconUnbInc)(App)
             Assert.Equal("$150.00", App.Text(Details, Details.lblNew))
             Dim Listed As String() = Rows(App, Details, Details.dgvLedger, "TrID", "TrDesc", "TrAmt")
             Assert.Equal({"1005|Bonus|$120.00", "1006|Refund|$80.00", "|Allocation of receipt #1005: Gifts|($50.00)", "|TOTAL|$150.00"}, Listed.Take(4))
             Assert.Equal("|New Unbudgeted Income|$150.00", Listed.Last)
             ' Double-clicking a receipt opens it for change.
             Queue(App, Details, Sub() Raise(Details.dgvLedger, "OnCellContentDoubleClick", New DataGridViewCellEventArgs(2, 1)))
-            Dim Change As TransChange = Shown(Of TransChange)(App, Function(f) f.txbDescription.Text <> "")
+            Dim Change As TransChange = Shown(Of TransChange)(App)
             Assert.Equal("Refund", App.Text(Change, Change.txbDescription))
             Press(App, Change, Change.cbtClose)
             App.WaitGone(Of TransChange)()
@@ -199,7 +208,7 @@ Public Class ReconTests
             Dim Action As ReconAction = Choose(App, Recon, Recon.cbtAdjust)
             Assert.Equal("Adjusting Free Assets", App.Text(Action, Action))
             PressInDialog(App, Action, Action.cbtOption1, Main)
-            Dim Manager As BudgetManager = Shown(Of BudgetManager)(App, Function(f) f.tabMain.SelectedTab Is f.tabIncome)
+            Dim Manager As BudgetManager = Shown(Of BudgetManager)(App)
             Assert.True(App.Ui(Manager, Function() Manager.ShowAllAdj AndAlso Not Manager.ShowExpAdj))
             App.Ui(Manager, Sub() Manager.Close())
             SaveRecon(App, Recon)
@@ -209,13 +218,13 @@ Public Class ReconTests
             Action = Choose(App, Recon, Recon.lbl1)
             Assert.Contains("additional cash expenses totalling $100.00", App.Text(Action, Action.rtbInstructions))
             PressInDialog(App, Action, Action.cbtOption2, Main)
-            ClosePost(App, Shown(Of TransPost)(App, Function(f) f.cmbIncomeCat.SelectedIndex >= 0))
+            ClosePost(App, Shown(Of TransPost)(App))
             Action = Choose(App, Recon, Recon.lbl1)
             PressInDialog(App, Action, Action.cbtOption3, Main)
             App.WaitForm(Of TransSearch)()
             Action = Choose(App, Recon, Recon.lbl1)
             PressInDialog(App, Action, Action.cbtOption1, Main)
-            Manager = Shown(Of BudgetManager)(App, Function(f) f.lblAdjNote.Text.EndsWith("$100.00"))
+            Manager = Shown(Of BudgetManager)(App)
             Assert.True(App.Ui(Manager, Function() Manager.tabMain.SelectedTab Is Manager.tabExpense AndAlso Manager.ShowExpAdj AndAlso Not Manager.ShowAllAdj))
             ' Step 3 reuses the open Budget Manager, on income allotments.
             Action = Choose(App, Recon, Recon.lbl3)
@@ -229,7 +238,9 @@ Public Class ReconTests
             App.WaitForm(Of ReconUnbExp)()
             Action = Choose(App, Recon, Recon.lbl4)
             PressInDialog(App, Action, Action.cbtOption2, Main)
-            Shown(Of CategoryLedger)(App, Function(f) f.lblTitle.Text.Contains("Free"))
+            Dim Ledger As CategoryLedger = Shown(Of CategoryLedger)(App)
+            Assert.Contains("Free", App.Text(Ledger, Ledger.lblTitle))
+            Assert.Equal({"1003|Initial Balance - Credit|($300.00)|Visa"}, Rows(App, Ledger, Ledger.dgvLedger, "TrID", "TrDesc", "TrExp", "TrAccount"))
         End Using
     End Sub
 
@@ -269,10 +280,10 @@ Public Class ReconTests
             Budget.Wizard(App, Budget.Name)
             Assert.Contains("reconcile", App.Answer("Yes"))
             ' The set-up's entry asks only for early income; the cash set up is taken as it is.
-            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbEarlyInc.Text <> "")
+            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App)
             Assert.False(App.Ui(Entry, Function() Entry.txbCash.Visible))
             Press(App, Entry, Entry.cbtContinue)
-            Dim Recon As ReconMain = Shown(Of ReconMain)(App, Function(f) f.rtbInfo.Text.EndsWith("help documentation."))
+            Dim Recon As ReconMain = Shown(Of ReconMain)(App)
             Assert.True(App.Ui(Recon, Function() Recon.lblFirstRecon.Visible))
             SaveRecon(App, Recon)
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
@@ -301,10 +312,10 @@ Public Class ReconTests
     ''' <summary>Tools > Reconciliation; Cash, when given, is typed as cash on hand; Continue.</summary>
     Friend Shared Function OpenRecon(ByVal App As AppDriver, ByVal Main As MainScreen, Optional ByVal Cash As String = Nothing) As ReconMain
         Press(App, Main, Main.mnuRecon)
-        Dim Entry As ReconEntry = Shown(Of ReconEntry)(App, Function(f) f.txbEarlyInc.Text <> "")
+        Dim Entry As ReconEntry = Shown(Of ReconEntry)(App)
         If Cash IsNot Nothing Then App.Type(Entry, Entry.txbCash, Cash)
         Press(App, Entry, Entry.cbtContinue)
-        Return Shown(Of ReconMain)(App, Function(f) f.rtbInfo.Text.EndsWith("help documentation."))
+        Return Shown(Of ReconMain)(App)
     End Function
 
     ''' <summary>Save; the main window has the focus when the message closes, as a window manager gives it back.</summary>
@@ -329,9 +340,7 @@ Public Class ReconTests
 
     ''' <summary>The accounts listing with that title, once its grid is bound.</summary>
     Private Shared Function Listing(ByVal App As AppDriver, ByVal Title As String) As ReconAccounts
-        Dim Found As ReconAccounts = DirectCast(App.WaitFor(Function(f) f.Text = Title, Title), ReconAccounts)
-        App.WaitUntil(Function() App.Ui(Found, Function() Found.dgvRActs.DataSource IsNot Nothing), Title & " loaded")
-        Return Found
+        Return DirectCast(App.WaitFor(Function(f) f.Text = Title AndAlso CBool(LoadedField.GetValue(f)), Title), ReconAccounts)
     End Function
 
     ''' <summary>Free Assets, Last Free, Missed, New Unbudgeted Expenses and Income as ReconMain shows them.</summary>
@@ -343,7 +352,7 @@ Public Class ReconTests
     Private Shared Function Choose(ByVal App As AppDriver, ByVal Recon As ReconMain, ByVal Item As Control) As ReconAction
         App.Activate(Recon)
         Queue(App, Recon, Sub() Raise(Item, "OnClick", EventArgs.Empty))
-        Return Shown(Of ReconAction)(App, Function(f) f.rtbInstructions.Text <> "")
+        Return Shown(Of ReconAction)(App)
     End Function
 
     ''' <summary>
@@ -364,7 +373,7 @@ Public Class ReconTests
     ''' <summary>Transactions > Post.</summary>
     Friend Shared Function OpenPost(ByVal App As AppDriver, ByVal Main As MainScreen) As TransPost
         Press(App, Main, Main.mnuPostTran)
-        Return Shown(Of TransPost)(App, Function(f) f.cmbIncomeCat.SelectedIndex >= 0)
+        Return Shown(Of TransPost)(App)
     End Function
 
     Friend Shared Sub ClosePost(ByVal App As AppDriver, ByVal Post As TransPost)
@@ -387,6 +396,7 @@ Public Class ReconTests
 
     ''' <summary>The grid's rows as the user sees them: the named columns' formatted values joined by "|".</summary>
     Friend Shared Function Rows(ByVal App As AppDriver, ByVal Form As Form, ByVal Grid As DataGridView, ByVal ParamArray Columns() As String) As String()
+        App.WaitUntil(Function() App.Ui(Form, Function() Grid.Rows.Count > 0), Grid.Name & " filled")
         Return App.Ui(Form, Function() Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", Columns.Select(Function(c) CStr(r.Cells(c).FormattedValue)))).ToArray)
     End Function
 
@@ -400,14 +410,15 @@ Public Class ReconTests
         End Using
     End Function
 
+    Private Shared ReadOnly LoadedField As FieldInfo = GetType(Form).GetField("is_loaded", BindingFlags.NonPublic Or BindingFlags.Instance)
+
     ''' <summary>
-    ''' Waits for a form and for its Load to have done its work (Ready): Mono shows a form and runs calls queued
-    ''' from other threads while it maps the window, before Load has finished.
+    ''' Waits for a form whose Load has finished. Mono shows a form, and runs calls queued from other threads while
+    ''' it shows the controls, before Load has finished; reading a box then can find it half built. Mono marks the
+    ''' form loaded once Load returns (read here without a call into the program's thread).
     ''' </summary>
-    Friend Shared Function Shown(Of T As Form)(ByVal App As AppDriver, ByVal Ready As Func(Of T, Boolean)) As T
-        Dim Found As T = App.WaitForm(Of T)()
-        App.WaitUntil(Function() App.Ui(Found, Function() Ready(Found)), GetType(T).Name & " loaded")
-        Return Found
+    Friend Shared Function Shown(Of T As Form)(ByVal App As AppDriver) As T
+        Return DirectCast(App.WaitFor(Function(f) TypeOf f Is T AndAlso CBool(LoadedField.GetValue(f)), GetType(T).Name), T)
     End Function
 
     ''' <summary>
