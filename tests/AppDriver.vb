@@ -312,19 +312,28 @@ Public NotInheritable Class AppDriver
     Private Shared Display As IntPtr
 
     ''' <summary>
-    ''' Makes a window the active one, as a window manager does when the user clicks on it: gives it the input
-    ''' focus and names it in the root window's _NET_ACTIVE_WINDOW, which Mono follows. With no window manager
-    ''' (Xvfb) no window is active, and the program's code relies on Form.ActiveForm.
+    ''' Gives a window the input focus, as a window manager does when the user clicks on it. With no window
+    ''' manager (Xvfb) no window is active, and the program's code relies on Form.ActiveForm. AsManager also
+    ''' names it in the root window's _NET_ACTIVE_WINDOW, which Mono follows, and waits until it is active;
+    ''' Mono then raises its Activated too.
     ''' </summary>
-    Public Sub Activate(ByVal Target As Form)
+    Public Sub Activate(ByVal Target As Form, Optional ByVal AsManager As Boolean = False)
         Dim Top As Form = Ui(Target, Function() If(Target.MdiParent, Target))
         Dim Handle As IntPtr = Ui(Top, Function() Top.Handle)
         If Display = IntPtr.Zero Then Display = XOpenDisplay(IntPtr.Zero)
         XSetInputFocus(Display, Handle, 2, IntPtr.Zero)
-        XChangeProperty(Display, XDefaultRootWindow(Display), XInternAtom(Display, "_NET_ACTIVE_WINDOW", False), New IntPtr(33), 32, 0, Handle, 1)
+        If AsManager Then XChangeProperty(Display, XDefaultRootWindow(Display), XInternAtom(Display, "_NET_ACTIVE_WINDOW", False), New IntPtr(33), 32, 0, Handle, 1)
         XFlush(Display)
-        ' Read on the program's thread: Mono asks the X server through the program's own connection.
-        WaitUntil(Function() Ui(Top, Function() Form.ActiveForm Is Top), Top.Name & " active")
+        If AsManager Then
+            ' Read on the program's thread: Mono asks the X server through the program's own connection.
+            WaitUntil(Function() Ui(Top, Function() Form.ActiveForm Is Top), Top.Name & " active")
+        Else
+            Dim Until As Date = Now.AddSeconds(5)
+            While Form.ActiveForm IsNot Top AndAlso Now < Until
+                Idle(Top)
+                Thread.Sleep(20)
+            End While
+        End If
     End Sub
 
     ''' <summary>Moves the focus away from a control, as the Tab key does: its Leave and Validating/Validated handlers run.</summary>

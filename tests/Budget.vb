@@ -62,6 +62,7 @@ Public NotInheritable Class Budget
         Dim Step9 As InitName = NextStep(Of InitName)(App, Setup, Step8)
         App.Type(Step9, Step9.txbName, BudgetName)
         App.Blur(Step9, Step9.txbName)
+        App.Activate(Setup, True)
         App.Type(Step9, Step9.txbPassword, Password)
         App.Type(Step9, Step9.txbPasswordRpt, Password)
         App.Click(Setup, Setup.cbtNext)
@@ -69,6 +70,7 @@ Public NotInheritable Class Budget
     End Sub
 
     Private Shared Function NextStep(Of T As Form)(ByVal App As AppDriver, ByVal Setup As Initialize, ByVal Current As Form) As T
+        App.Activate(Setup, True)
         App.Click(Setup, Setup.cbtNext)
         Return DirectCast(App.WaitFor(Function(f) TypeOf f Is T AndAlso f IsNot Current, GetType(T).Name), T)
     End Function
