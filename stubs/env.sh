@@ -25,8 +25,7 @@ export STUB_HTTP_PORT STUB_OFX_PORT STUB_STATE_DIR STUB_BANK_DATA STUB_BANK_LIST
 mkdir -p "$STUB_STATE_DIR"
 [ -f "$STUB_BANK_DATA" ] || cp "$stub_root/stubs/server/bank.txt" "$STUB_BANK_DATA"
 if [ ! -f "$STUB_CERT_P12" ]; then
-  # A small fixed serial: Mono reads some random 20-byte serials wrongly and then skips the certificate.
-  openssl req -x509 -set_serial 1 -newkey rsa:2048 -nodes -days 3650 -subj /CN=localhost -addext subjectAltName=DNS:localhost \
+  openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj /CN=localhost -addext subjectAltName=DNS:localhost \
     -keyout "$STUB_STATE_DIR/localhost.key" -out "$STUB_STATE_DIR/localhost.pem" 2>/dev/null
   # Mono 6.8 cannot read OpenSSL 3's default PKCS#12 ciphers.
   openssl pkcs12 -export -in "$STUB_STATE_DIR/localhost.pem" -inkey "$STUB_STATE_DIR/localhost.key" -passout pass: \
