@@ -34,6 +34,8 @@ fi
 # cert-sync leaves in the store only the certificates it is given, so give it the system's (machine store) or those
 # already there (user store) too.
 if [ "$(id -u)" = 0 ]; then
+  # First without ours: cert-sync keeps a stored certificate of the same subject (an earlier run's) otherwise.
+  cert-sync --quiet /etc/ssl/certs/ca-certificates.crt >/dev/null
   cat /etc/ssl/certs/ca-certificates.crt "$STUB_STATE_DIR/localhost.pem" > "$STUB_STATE_DIR/trust.pem"
   cert-sync --quiet "$STUB_STATE_DIR/trust.pem" >/dev/null
 else
