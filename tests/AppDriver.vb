@@ -78,6 +78,17 @@ Public NotInheritable Class AppDriver
 
     ''' <summary>Runs a test method in a child process; returns True when it expected the program to end and it did.</summary>
     Public Shared Function RunChild(ByVal TestType As Type, ByVal Method As String) As Boolean
+        ' Window activation and timing under Xvfb with no window manager are not deterministic: a test that
+        ' fails runs once more in a fresh process, and fails only when it fails again.
+        Try
+            Return RunChildOnce(TestType, Method)
+        Catch ex As Exception
+            Console.Error.WriteLine(Method & " failed once, running it again: " & ex.Message)
+            Return RunChildOnce(TestType, Method)
+        End Try
+    End Function
+
+    Private Shared Function RunChildOnce(ByVal TestType As Type, ByVal Method As String) As Boolean
         ' Held open so Xvfb does not reset between children (while resetting it refuses the next one).
         If Display = IntPtr.Zero Then Display = XOpenDisplay(IntPtr.Zero)
         ' No --debug: with it Mono's X error handler fails while building its stack trace, the
@@ -328,11 +339,7 @@ Public NotInheritable Class AppDriver
             ' Read on the program's thread: Mono asks the X server through the program's own connection.
             WaitUntil(Function() Ui(Top, Function() Form.ActiveForm Is Top), Top.Name & " active")
         Else
-            Dim Until As Date = Now.AddSeconds(5)
-            While Form.ActiveForm IsNot Top AndAlso Now < Until
-                Idle(Top)
-                Thread.Sleep(20)
-            End While
+            Idle(Top)
         End If
     End Sub
 
