@@ -339,7 +339,11 @@ Public NotInheritable Class AppDriver
             ' Read on the program's thread: Mono asks the X server through the program's own connection.
             WaitUntil(Function() Ui(Top, Function() Form.ActiveForm Is Top), Top.Name & " active")
         Else
-            Idle(Top)
+            Dim Until As Date = Now.AddSeconds(5)
+            While Form.ActiveForm IsNot Top AndAlso Now < Until
+                Idle(Top)
+                Thread.Sleep(20)
+            End While
         End If
     End Sub
 
