@@ -323,29 +323,32 @@ Public NotInheritable Class AppDriver
     Private Shared Display As IntPtr
 
     ''' <summary>
-    ''' Gives a window the input focus, as a window manager does when the user clicks on it. With no window
-    ''' manager (Xvfb) no window is active, and the program's code relies on Form.ActiveForm. AsManager also
-    ''' names it in the root window's _NET_ACTIVE_WINDOW, which Mono follows, and waits until it is active;
-    ''' Mono then raises its Activated too.
+    ''' Makes a window the active one, as a window manager does when the user clicks on it: it names it in the
+    ''' root window's _NET_ACTIVE_WINDOW, which Mono follows (with no window manager, as under Xvfb, X focus
+    ''' alone activates only the first window), and waits until it is active. Mono then raises its Activated.
+    ''' The program's code relies on Form.ActiveForm.
     ''' </summary>
-    Public Sub Activate(ByVal Target As Form, Optional ByVal AsManager As Boolean = False)
+    Public Sub Activate(ByVal Target As Form)
         Dim Top As Form = Ui(Target, Function() If(Target.MdiParent, Target))
         Dim Handle As IntPtr = Ui(Top, Function() Top.Handle)
         If Display = IntPtr.Zero Then Display = XOpenDisplay(IntPtr.Zero)
         XSetInputFocus(Display, Handle, 2, IntPtr.Zero)
-        If AsManager Then XChangeProperty(Display, XDefaultRootWindow(Display), XInternAtom(Display, "_NET_ACTIVE_WINDOW", False), New IntPtr(33), 32, 0, Handle, 1)
+        XChangeProperty(Display, XDefaultRootWindow(Display), XInternAtom(Display, "_NET_ACTIVE_WINDOW", False), New IntPtr(33), 32, 0, Handle, 1)
         XFlush(Display)
-        If AsManager Then
-            ' Read on the program's thread: Mono asks the X server through the program's own connection.
-            WaitUntil(Function() Ui(Top, Function() Form.ActiveForm Is Top), Top.Name & " active")
-        Else
-            Dim Until As Date = Now.AddSeconds(5)
-            While Form.ActiveForm IsNot Top AndAlso Now < Until
-                Idle(Top)
-                Thread.Sleep(20)
-            End While
-        End If
+        ' Read on the program's thread: Mono asks the X server through the program's own connection.
+        WaitUntil(Function() Ui(Top, Function() Form.ActiveForm Is Top), Top.Name & " active")
     End Sub
+
+    Private Shared ReadOnly LoadedField As FieldInfo = GetType(Form).GetField("is_loaded", BindingFlags.NonPublic Or BindingFlags.Instance)
+
+    ''' <summary>
+    ''' Waits for a shown form whose Load has finished. Mono shows a form, and runs calls queued from other threads
+    ''' while it shows the controls, before Load has run; what a test sets or reads then, Load overwrites or has not
+    ''' filled yet. Mono marks the form loaded once Load returns (read here without a call into the program's thread).
+    ''' </summary>
+    Public Function Loaded(Of T As Form)(Optional ByVal Match As Func(Of T, Boolean) = Nothing) As T
+        Return DirectCast(WaitFor(Function(f) TypeOf f Is T AndAlso (Match Is Nothing OrElse Match(DirectCast(f, T))) AndAlso CBool(LoadedField.GetValue(f)), GetType(T).Name), T)
+    End Function
 
     ''' <summary>Moves the focus away from a control, as the Tab key does: its Leave and Validating/Validated handlers run.</summary>
     Public Sub Blur(ByVal Target As Form, ByVal Box As Control)
@@ -357,11 +360,21 @@ Public NotInheritable Class AppDriver
                    End Sub)
     End Sub
 
-    ''' <summary>Clicks a button, menu item or tool-strip item of a form without waiting for what it opens.</summary>
+    ''' <summary>
+    ''' Clicks a button, menu item or tool-strip item of a form once it is the active one, without waiting for what
+    ''' it opens. A tool-strip button gets the mouse events of a click on its strip: Mono raises the strip's
+    ''' ItemClicked, which the ledgers and the history handle, only from these; PerformClick raises only the item's Click.
+    ''' </summary>
     Public Sub Click(ByVal Target As Form, ByVal Item As Object)
         Activate(Target)
         Post(Target, Sub()
-                         If TypeOf Item Is ToolStripItem Then
+                         If TypeOf Item Is ToolStripButton Then
+                             Dim Button As ToolStripButton = DirectCast(Item, ToolStripButton)
+                             Dim Args As New MouseEventArgs(MouseButtons.Left, 1, Button.Bounds.X + Button.Bounds.Width \ 2, Button.Bounds.Y + Button.Bounds.Height \ 2, 0)
+                             For Each Handler As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
+                                 GetType(Control).GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Button.Owner, {Args})
+                             Next
+                         ElseIf TypeOf Item Is ToolStripItem Then
                              DirectCast(Item, ToolStripItem).PerformClick()
                          Else
                              DirectCast(Item, Button).PerformClick()

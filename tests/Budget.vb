@@ -62,7 +62,7 @@ Public NotInheritable Class Budget
         Dim Step9 As InitName = NextStep(Of InitName)(App, Setup, Step8)
         App.Type(Step9, Step9.txbName, BudgetName)
         App.Blur(Step9, Step9.txbName)
-        App.Activate(Setup, True)
+        App.Activate(Setup)
         App.Type(Step9, Step9.txbPassword, Password)
         App.Type(Step9, Step9.txbPasswordRpt, Password)
         App.Click(Setup, Setup.cbtNext)
@@ -70,7 +70,7 @@ Public NotInheritable Class Budget
     End Sub
 
     Private Shared Function NextStep(Of T As Form)(ByVal App As AppDriver, ByVal Setup As Initialize, ByVal Current As Form) As T
-        App.Activate(Setup, True)
+        App.Activate(Setup)
         App.Click(Setup, Setup.cbtNext)
         Return DirectCast(App.WaitFor(Function(f) TypeOf f Is T AndAlso f IsNot Current, GetType(T).Name), T)
     End Function
@@ -98,6 +98,8 @@ Public NotInheritable Class Budget
         AppDriver.FreshInstall()
         Using App As New AppDriver
             FirstStart(App)
+            ' Kept as after four openings of Transactions > Post, whose hints the other tests do not expect.
+            App.Ui(App.WaitForm(Of BeginPrompt)(), Sub() PublicRoutines.UpdateSettingsFile("PostCount", Name, "4", SettingsTypeConstant.POSTCOUNTER, False, PublicVariables.pblUsrConfigFile))
             Copy(AppDriver.AppConfigDir, Path.Combine(Snapshot, "app"))
             Copy(AppDriver.ConfigHome, Path.Combine(Snapshot, "user"))
         End Using

@@ -40,10 +40,10 @@ Public Class CalculatorTests
             Dim Calc As Calculator = OpenFromMenu(App)
             Keys(App, Calc, "42")
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-            ReconTests.Press(App, Main, Main.mnuBudMgr)
+            App.Click(Main, Main.mnuBudMgr)
             App.WaitForm(Of BudgetManager)()
             App.Ui(Calc, Sub() Calc.WindowState = FormWindowState.Minimized)
-            ReconTests.Press(App, Main, Main.mnuCalculator)
+            App.Click(Main, Main.mnuCalculator)
             App.WaitUntil(Function() App.Ui(Calc, Function() Calc.WindowState = FormWindowState.Normal), "the calculator restored")
             Assert.Single(App.Ui(Main, Function() Main.MdiChildren.OfType(Of Calculator).ToList))
             Assert.Equal(0, App.Ui(Main, Function() Calc.Parent.Controls.GetChildIndex(Calc)))
@@ -56,23 +56,23 @@ Public Class CalculatorTests
         If AppDriver.InParent() Then Return
         Using App As AppDriver = ReconTests.OpenBudget()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-            Dim Post As TransPost = ReconTests.OpenPost(App, Main)
+            Dim Post As TransPost = TransactionTests.OpenPost(App, Main)
             App.Type(Post, Post.txbAmount, "12")
-            ReconTests.Press(App, Post, Post.cbtCalculator)
+            App.Click(Post, Post.cbtCalculator)
             Dim Calc As Calculator = OpenedCalculator(App)
             Assert.True(App.Ui(Calc, Function() Calc.CalcCapture.Visible))
             ' OK works out the pending multiplication first.
             Keys(App, Calc, "19.99*3")
-            ReconTests.Press(App, Calc, Calc.CalcCapture)
+            App.Click(Calc, Calc.CalcCapture)
             App.WaitGone(Of Calculator)()
             App.WaitUntil(Function() App.Text(Post, Post.txbAmount) = "$59.97", "the result in the Amount box")
-            ReconTests.Press(App, Post, Post.cbtCalculator)
+            App.Click(Post, Post.cbtCalculator)
             Calc = OpenedCalculator(App)
             Keys(App, Calc, "5")
-            ReconTests.Press(App, Calc, Calc.cbtCancel)
+            App.Click(Calc, Calc.cbtCancel)
             App.WaitGone(Of Calculator)()
             Assert.Equal("$59.97", App.Text(Post, Post.txbAmount))
-            ReconTests.Press(App, Post, Post.cbtCalculator)
+            App.Click(Post, Post.cbtCalculator)
             Calc = OpenedCalculator(App)
             Keys(App, Calc, "5")
             App.Ui(Calc, Sub() Calc.Close())
@@ -86,12 +86,12 @@ Public Class CalculatorTests
         If AppDriver.InParent() Then Return
         Using App As AppDriver = ReconTests.OpenBudget()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-            ReconTests.Press(App, Main, Main.mnuRecon)
-            Dim Entry As ReconEntry = ReconTests.Shown(Of ReconEntry)(App)
+            App.Click(Main, Main.mnuRecon)
+            Dim Entry As ReconEntry = App.Loaded(Of ReconEntry)()
             ReconTests.Queue(App, Entry, Sub() ReconTests.Raise(Entry.txbCash, "OnKeyDown", New KeyEventArgs(Windows.Forms.Keys.F8)))
             Dim Calc As Calculator = OpenedCalculator(App)
             Keys(App, Calc, "19.99*3")
-            ReconTests.Press(App, Calc, Calc.CalcCapture)
+            App.Click(Calc, Calc.CalcCapture)
             App.WaitGone(Of Calculator)()
             App.WaitUntil(Function() App.Text(Entry, Entry.txbCash) = "59.97", "the result in the cash box")
         End Using
@@ -119,14 +119,14 @@ Public Class CalculatorTests
     ''' <summary>Tools > Calculator: the calculator as a window of the main window.</summary>
     Private Shared Function OpenFromMenu(ByVal App As AppDriver) As Calculator
         Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-        ReconTests.Press(App, Main, Main.mnuCalculator)
+        App.Click(Main, Main.mnuCalculator)
         Dim Calc As Calculator = OpenedCalculator(App)
         Assert.Same(Main, App.Ui(Calc, Function() Calc.MdiParent))
         Return Calc
     End Function
 
     Private Shared Function OpenedCalculator(ByVal App As AppDriver) As Calculator
-        Return ReconTests.Shown(Of Calculator)(App)
+        Return App.Loaded(Of Calculator)()
     End Function
 
     ''' <summary>Clicks the calculator's buttons for each character: digits, ".", + - * /, =.</summary>
@@ -143,7 +143,7 @@ Public Class CalculatorTests
                                                         Case Else : Return CType(Calc.Controls("cbtDigit" & Key), Button)
                                                     End Select
                                                 End Function)
-            ReconTests.Press(App, Calc, Target)
+            App.Click(Calc, Target)
             App.Idle(Calc)
         Next
     End Sub

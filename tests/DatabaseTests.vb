@@ -17,17 +17,6 @@ Public Class DatabaseTests
         End Using
     End Function
 
-    ''' <summary>
-    ''' A form of the program once its Load has run: Mono shows a dialog as visible before it runs Load
-    ''' (when the window maps), so what the test sets before then Load would overwrite.
-    ''' </summary>
-    Friend Shared Function Loaded(Of T As Form)(ByVal App As AppDriver, Optional ByVal Match As Func(Of T, Boolean) = Nothing) As T
-        Dim Found As T = DirectCast(App.WaitFor(Function(f) TypeOf f Is T AndAlso (Match Is Nothing OrElse Match(DirectCast(f, T))), GetType(T).Name), T)
-        Dim IsLoaded As Reflection.FieldInfo = GetType(Form).GetField("is_loaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        App.WaitUntil(Function() App.Ui(Found, Function() CBool(IsLoaded.GetValue(Found))), GetType(T).Name & " loaded")
-        Return Found
-    End Function
-
     Friend Shared Function Totals(ByVal App As AppDriver, ByVal Main As MainScreen) As String
         Return App.Ui(Main, Function() Main.lblCheckBal.Text & " " & Main.lblCredBal.Text & " " & Main.lblBudgBal.Text)
     End Function
@@ -43,16 +32,16 @@ Public Class DatabaseTests
         If AppDriver.InParent() Then Return
         AppDriver.FreshInstall()
         Using App As New AppDriver
-            Dim Info As GetUserInfo = Loaded(Of GetUserInfo)(App)
+            Dim Info As GetUserInfo = App.Loaded(Of GetUserInfo)()
             App.Type(Info, Info.txbName, Budget.Owner)
             App.Click(Info, Info.cbtContinue)
-            Dim Welcome As Intro = Loaded(Of Intro)(App)
+            Dim Welcome As Intro = App.Loaded(Of Intro)()
             App.Click(Welcome, Welcome.cbtContinue)
             ' The wizard runs beside this thread; its last step is given an empty name first.
             Dim Steps As Task = Task.Run(Sub() Budget.Wizard(App, ""))
             Assert.Equal("You must enter a Name and Filepath.", App.Ok())
-            Dim Setup As Initialize = Loaded(Of Initialize)(App)
-            Dim NameStep As InitName = Loaded(Of InitName)(App)
+            Dim Setup As Initialize = App.Loaded(Of Initialize)()
+            Dim NameStep As InitName = App.Loaded(Of InitName)()
             App.Type(NameStep, NameStep.txbName, Budget.Name)
             App.Blur(NameStep, NameStep.txbName)
             App.Click(Setup, Setup.cbtNext)
@@ -82,7 +71,7 @@ Public Class DatabaseTests
         ' The budget's allotments two weeks back: the start posts the two Mondays since then.
         Query(Budget.FilePath, "UPDATE Allotments SET AlDate = datetime(AlDate, '-14 days')")
         Using App As New AppDriver
-            Dim Entry As PasswordEntry = Loaded(Of PasswordEntry)(App)
+            Dim Entry As PasswordEntry = App.Loaded(Of PasswordEntry)()
             App.Type(Entry, Entry.txbPassword, "wrong")
             App.Click(Entry, Entry.cbtOK)
             Assert.Equal("Incorrect password.", App.Ok())
@@ -138,7 +127,7 @@ Public Class DatabaseTests
 
     ''' <summary>Types the password of an old budget and checks what the main window and the upgraded file hold.</summary>
     Private Shared Sub OpenUpgraded(ByVal App As AppDriver, ByVal Name As String)
-        Dim Entry As PasswordEntry = Loaded(Of PasswordEntry)(App, Function(f) f.txbVersion.Text = Name)
+        Dim Entry As PasswordEntry = App.Loaded(Of PasswordEntry)(Function(f) f.txbVersion.Text = Name)
         App.Type(Entry, Entry.txbPassword, "old")
         App.Click(Entry, Entry.cbtOK)
         Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
@@ -169,7 +158,7 @@ Public Class DatabaseTests
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             For Each Name As String In {"Old21", "Old22"}
                 App.Click(Main, Main.mnuOpen)
-                Dim Pick As SelectVers = Loaded(Of SelectVers)(App)
+                Dim Pick As SelectVers = App.Loaded(Of SelectVers)()
                 App.Ui(Pick, Sub() Pick.lsbVersions.SelectedItem = Name)
                 App.Click(Pick, Pick.cbtSelect)
                 OpenUpgraded(App, Name)

@@ -18,22 +18,22 @@ Public Class ImportTests
 
     ''' <summary>Opens an import from the menu, names the file in its path box, and returns the import grid.</summary>
     Private Shared Function Import(ByVal App As AppDriver, ByVal Main As MainScreen, ByVal Menu As ToolStripItem, ByVal FilePath As String, Optional ByVal Labels As Boolean = False) As UploadTransTemplate
-        TransactionTests.Press(App, Main, Menu)
-        Dim Chooser As Form = TransactionTests.Loaded(App, App.WaitFor(Function(f) TypeOf f Is UploadTXT OrElse TypeOf f Is UploadOFX_QIF, "the import form"))
+        App.Click(Main, Menu)
+        Dim Chooser As Form = App.Loaded(Of Form)(Function(f) TypeOf f Is UploadTXT OrElse TypeOf f Is UploadOFX_QIF)
         If TypeOf Chooser Is UploadTXT Then
             Dim Txt As UploadTXT = DirectCast(Chooser, UploadTXT)
             Assert.StartsWith("Main Checking", App.Text(Txt, Txt.cmbAccounts))
             App.Ui(Txt, Sub() Txt.chbLabelRow.Checked = Labels)
             App.Type(Txt, Txt.txbFilePath, FilePath)
-            TransactionTests.Press(App, Txt, Txt.cbtUpload)
+            App.Click(Txt, Txt.cbtUpload)
         Else
             Dim Ofx As UploadOFX_QIF = DirectCast(Chooser, UploadOFX_QIF)
             Assert.StartsWith("Main Checking", App.Text(Ofx, Ofx.cmbAccounts))
             App.Type(Ofx, Ofx.txbFilePath, FilePath)
-            TransactionTests.Press(App, Ofx, Ofx.cbtUpload)
+            App.Click(Ofx, Ofx.cbtUpload)
         End If
-        Dim Grid As UploadTransTemplate = TransactionTests.Opened(Of UploadTransTemplate)(App)
-        TransactionTests.Focus(App, Grid)
+        Dim Grid As UploadTransTemplate = App.Loaded(Of UploadTransTemplate)()
+        App.Activate(Grid)
         Return Grid
     End Function
 
@@ -57,7 +57,7 @@ Public Class ImportTests
                              Grid.dgvTemplate.EndEdit()
                          End Sub)
         Next
-        TransactionTests.Press(App, Grid, Grid.cbtUpload)
+        App.Click(Grid, Grid.cbtUpload)
         Assert.Equal("Import complete", App.Ok())
         App.WaitGone(Of UploadTransTemplate)()
         App.WaitFor(Function(f) f Is Main AndAlso App.Forms.Count = 1, "the import form closed")
@@ -131,15 +131,15 @@ Public Class ImportTests
                          New With {.Menu = DirectCast(Main.mnuQIF, ToolStripItem), .File = WriteFile("date.qif", "!Type:Bank", "D13/45/2026", "T-20.00", "^"), .Message = "Error in row number 1" & vbLf & "Date is not in correct format or missing."},
                          New With {.Menu = DirectCast(Main.mnuOFX, ToolStripItem), .File = WriteFile("amount.ofx", "<OFX>" & OfxEntry(Day1, "abc", "Grocer", "A1") & "</OFX>"), .Message = "Amount must be a numeric value"}}
             For Each Bad In Cases
-                TransactionTests.Press(App, Main, Bad.Menu)
-                Dim Chooser As Form = TransactionTests.Loaded(App, App.WaitFor(Function(f) TypeOf f Is UploadTXT OrElse TypeOf f Is UploadOFX_QIF, "the import form"))
+                App.Click(Main, Bad.Menu)
+                Dim Chooser As Form = App.Loaded(Of Form)(Function(f) TypeOf f Is UploadTXT OrElse TypeOf f Is UploadOFX_QIF)
                 Dim Box As TextBox = If(TypeOf Chooser Is UploadTXT, DirectCast(Chooser, UploadTXT).txbFilePath, DirectCast(Chooser, UploadOFX_QIF).txbFilePath)
                 App.Type(Chooser, Box, Bad.File)
-                TransactionTests.Press(App, Chooser, If(TypeOf Chooser Is UploadTXT, DirectCast(Chooser, UploadTXT).cbtUpload, DirectCast(Chooser, UploadOFX_QIF).cbtUpload))
+                App.Click(Chooser, If(TypeOf Chooser Is UploadTXT, DirectCast(Chooser, UploadTXT).cbtUpload, DirectCast(Chooser, UploadOFX_QIF).cbtUpload))
                 Assert.Contains(Bad.Message, App.Ok())
                 App.WaitGone(Of UploadTransTemplate)()
                 Assert.True(Chooser.Visible)
-                TransactionTests.Press(App, Chooser, If(TypeOf Chooser Is UploadTXT, DirectCast(Chooser, UploadTXT).cbtCancel, DirectCast(Chooser, UploadOFX_QIF).cbtCancel))
+                App.Click(Chooser, If(TypeOf Chooser Is UploadTXT, DirectCast(Chooser, UploadTXT).cbtCancel, DirectCast(Chooser, UploadOFX_QIF).cbtCancel))
                 App.WaitGone(Function(f) f Is Chooser, "the import form")
             Next
             Assert.Equal(0D, TransactionTests.Db("SELECT COUNT(*) FROM Transactions WHERE Trans_ID > 1004"))

@@ -18,31 +18,31 @@ Public Class ReconTests
         If AppDriver.InParent() Then Return
         Using App As AppDriver = OpenBudget()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-            Press(App, Main, Main.mnuRecon)
-            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App)
+            App.Click(Main, Main.mnuRecon)
+            Dim Entry As ReconEntry = App.Loaded(Of ReconEntry)()
             TypeIn(App, Entry, Entry.txbCash, "abc")
-            Press(App, Entry, Entry.cbtContinue)
+            App.Click(Entry, Entry.cbtContinue)
             Assert.Equal("Cash must be a numeric value.", App.Ok())
             TypeIn(App, Entry, Entry.txbCash, "100")
             TypeIn(App, Entry, Entry.txbEarlyInc, "soon")
-            Press(App, Entry, Entry.cbtContinue)
+            App.Click(Entry, Entry.cbtContinue)
             Assert.Equal("Income Received Early must be a numeric value.", App.Ok())
             TypeIn(App, Entry, Entry.txbEarlyInc, "")
             ' The wizard lists the one income source with an allotment (Salary), with an early and a late box.
-            Press(App, Entry, Entry.cbtEIWizard)
-            Dim Wizard As ReconEarlyIncWizard = Shown(Of ReconEarlyIncWizard)(App)
+            App.Click(Entry, Entry.cbtEIWizard)
+            Dim Wizard As ReconEarlyIncWizard = App.Loaded(Of ReconEarlyIncWizard)()
             Dim Boxes As List(Of TextBox) = App.Ui(Wizard, Function() Wizard.pnlMain.Controls.OfType(Of TextBox).ToList)
             Assert.Equal(2, Boxes.Count)
             TypeIn(App, Wizard, Boxes(0), "x")
-            Press(App, Wizard, Wizard.cbtSelect)
+            App.Click(Wizard, Wizard.cbtSelect)
             Assert.Contains("non-numeric value in the Salary row", App.Ok())
             TypeIn(App, Wizard, Boxes(0), "150")
             TypeIn(App, Wizard, Boxes(1), "40")
-            Press(App, Wizard, Wizard.cbtSelect)
+            App.Click(Wizard, Wizard.cbtSelect)
             App.WaitGone(Of ReconEarlyIncWizard)()
             App.WaitUntil(Function() App.Text(Entry, Entry.txbEarlyInc) = "$110.00", "early less late income in the entry")
-            Press(App, Entry, Entry.cbtContinue)
-            Dim Recon As ReconMain = Shown(Of ReconMain)(App)
+            App.Click(Entry, Entry.cbtContinue)
+            Dim Recon As ReconMain = App.Loaded(Of ReconMain)()
             ' First reconciliation: Free = checking + cash - credit - budgeted - undistributed - to be budgeted - early.
             Dim TBB As Decimal = ExpectedTBB()
             Assert.True(App.Ui(Recon, Function() Recon.lblFirstRecon.Visible))
@@ -64,18 +64,18 @@ Public Class ReconTests
             Assert.Equal(CDec(Free), Db("SELECT FreeAssets FROM Reconciliations"))
             Assert.Equal(1004D, Db("SELECT LastTransID FROM Reconciliations"))
             ' The next reconciliation keeps the cash entered and compares with the saved one: nothing new.
-            Press(App, Main, Main.mnuRecon)
-            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App)
+            App.Click(Main, Main.mnuRecon)
+            Dim Entry As ReconEntry = App.Loaded(Of ReconEntry)()
             Assert.Equal("$100.00", App.Text(Entry, Entry.txbCash))
-            Press(App, Entry, Entry.cbtContinue)
-            Recon = Shown(Of ReconMain)(App)
+            App.Click(Entry, Entry.cbtContinue)
+            Recon = App.Loaded(Of ReconMain)()
             Assert.Equal(Free & "|" & Free & "|$0.00|$0.00|$0.00", Figures(App, Recon))
             Assert.True(App.Ui(Recon, Function() Recon.lbl1.Visible AndAlso Not Recon.lblFirstRecon.Visible))
             ' History lists the saved reconciliation and copies it (header line, then one line per reconciliation).
-            Press(App, Recon, Recon.cbtDtLastFree)
-            Dim History As ReconHistory = Shown(Of ReconHistory)(App)
+            App.Click(Recon, Recon.cbtDtLastFree)
+            Dim History As ReconHistory = App.Loaded(Of ReconHistory)()
             Assert.Equal(1, App.Ui(History, Function() CType(History.dgrRHistory.DataSource, DataTable).Rows.Count))
-            ClickStrip(App, History, History.tsbCopy)
+            App.Click(History, History.tsbCopy)
             App.Idle(History)
             Dim Copied As String = App.Ui(History, Function() Clipboard.GetText())
             Dim Lines() As String = Copied.Split(ControlChars.Cr)
@@ -91,19 +91,19 @@ Public Class ReconTests
         Using App As AppDriver = OpenBudget()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             SaveRecon(App, OpenRecon(App, Main))
-            Dim Post As TransPost = OpenPost(App, Main)
+            Dim Post As TransPost = TransactionTests.OpenPost(App, Main)
             App.Ui(Post, Sub()
                              Post.txbAmount.Text = "25"
                              Post.txbDescription.Text = "Parking fine"
                              Post.cmbCategory.SelectedIndex = Post.cmbCategory.Items.IndexOf("Free")
                          End Sub)
-            Press(App, Post, Post.cbtSave)
+            App.Click(Post, Post.cbtSave)
             Assert.Contains("should not be budgeted", App.Answer("Yes"))
-            ClosePost(App, Post)
+            TransactionTests.ClosePost(App, Post)
             Dim Recon As ReconMain = OpenRecon(App, Main)
             Assert.Equal("$25.00", App.Text(Recon, Recon.txbNewUnbudExp))
-            Press(App, Recon, Recon.cbtDtUnbExp)
-            Dim Details As ReconUnbExp = Shown(Of ReconUnbExp)(App)
+            App.Click(Recon, Recon.cbtDtUnbExp)
+            Dim Details As ReconUnbExp = App.Loaded(Of ReconUnbExp)()
             Assert.Equal("$25.00", App.Text(Details, Details.lblNew))
             Assert.Equal({"1005|Parking fine|($25.00)|Main Checking", "TOTAL|($25.00)|"}, Rows(App, Details, Details.dgvLedger, "TrDesc", "TrExp", "TrAccount").Select(
                          Function(r, i) If(i = 0, App.Ui(Details, Function() CStr(Details.dgvLedger("TrID", 0).FormattedValue)) & "|", "") & r))
@@ -116,36 +116,36 @@ Public Class ReconTests
         Using App As AppDriver = OpenBudget()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             ' A loan of 40 from checking: a receivable.
-            Dim Post As TransPost = OpenPost(App, Main)
+            Dim Post As TransPost = TransactionTests.OpenPost(App, Main)
             App.Ui(Post, Sub()
                              Post.txbAmount.Text = "40"
                              Post.txbDescription.Text = "Lent to Sam"
                              Post.cmbCategory.SelectedIndex = Post.cmbCategory.Items.IndexOf("Loan")
                          End Sub)
-            Press(App, Post, Post.cbtSave)
+            App.Click(Post, Post.cbtSave)
             App.WaitUntil(Function() App.Text(Post, Post.txbDescription) = "", "the loan posted")
-            ClosePost(App, Post)
+            TransactionTests.ClosePost(App, Post)
             Dim Recon As ReconMain = OpenRecon(App, Main, "100")
             Dim TBB As String = Money(ExpectedTBB())
-            Press(App, Recon, Recon.cbtDtFreeAssets)
-            Dim Calc As ReconFreeCalc = Shown(Of ReconFreeCalc)(App)
+            App.Click(Recon, Recon.cbtDtFreeAssets)
+            Dim Calc As ReconFreeCalc = App.Loaded(Of ReconFreeCalc)()
             Assert.Equal("$3,960.00|$100.00|$40.00|$300.00|$3,800.00|$450.00|$50.00|" & TBB & "|$0.00|" & App.Text(Recon, Recon.txbFree),
                          App.Ui(Calc, Function() String.Join("|", {Calc.txbChecking.Text, Calc.txbCash.Text, Calc.txbReceivables.Text, Calc.txbCredit.Text, Calc.txbCurrent.Text,
                                                                    Calc.txbBudgAvail.Text, Calc.txbBudgUndistr.Text, Calc.txbTBBudget.Text, Calc.txbEarlyInc.Text, Calc.txbFree.Text})))
-            Press(App, Calc, Calc.cbtDtChecking)
+            App.Click(Calc, Calc.cbtDtChecking)
             Dim Checking As ReconAccounts = Listing(App, "Checking Accounts")
             Assert.Equal({"Main Checking|$1,460.00", "Savings|$2,500.00", "Total|$3,960.00"}, Rows(App, Checking, Checking.dgvRActs, "ColName", "colBalance"))
-            Press(App, Calc, Calc.cbtDtCred)
+            App.Click(Calc, Calc.cbtDtCred)
             Dim Credit As ReconAccounts = Listing(App, "Credit Accounts")
             Assert.Equal({"Visa|($300.00)", "Other Debt|$0.00", "Total|($300.00)"}, Rows(App, Credit, Credit.dgvRActs, "ColName", "colBalance"))
-            Press(App, Calc, Calc.cbtDtRec)
-            Dim Receivables As AccountLedger = Shown(Of AccountLedger)(App)
+            App.Click(Calc, Calc.cbtDtRec)
+            Dim Receivables As AccountLedger = App.Loaded(Of AccountLedger)()
             Assert.Equal({"1005|Lent to Sam|$40.00|($40.00)"}, Rows(App, Receivables, Receivables.dgvLedger, "colTrNum", "colDescription", "colSubtractions", "colBalance"))
-            Press(App, Calc, Calc.cbtDtBudgAvl)
-            Dim Categories As ReconCategories = Shown(Of ReconCategories)(App)
+            App.Click(Calc, Calc.cbtDtBudgAvl)
+            Dim Categories As ReconCategories = App.Loaded(Of ReconCategories)()
             Assert.Equal({"Groceries|$150.00", "Rent|$300.00", "Fun|$0.00", "Total|$450.00"}, Rows(App, Categories, Categories.dgvRCats, "ColName", "colBalance"))
-            Press(App, Calc, Calc.cbtDtBudgUndInc)
-            Dim Undistributed As ReconUndistribInc = Shown(Of ReconUndistribInc)(App)
+            App.Click(Calc, Calc.cbtDtBudgUndInc)
+            Dim Undistributed As ReconUndistribInc = App.Loaded(Of ReconUndistribInc)()
             ' One row per allotment day, then the totals (its date is painted out).
             Assert.Equal({"$500.00|$450.00|$50.00", "$500.00|$450.00|$50.00"}, Rows(App, Undistributed, Undistributed.dgvBvDInc, "colBudgeted", "colDistributed", "colBalance"))
             Assert.Equal(Format(Today, "M/d/yyyy"), Rows(App, Undistributed, Undistributed.dgvBvDInc, "colDate")(0))
@@ -155,11 +155,11 @@ Public Class ReconTests
                                           Undistributed.dgvBvDInc.CurrentCell = Undistributed.dgvBvDInc("colBudgeted", 0)
                                           Raise(Undistributed.dgvBvDInc, "OnCellContentClick", New DataGridViewCellEventArgs(1, 0))
                                       End Sub)
-            Dim Allotments As TransLedger = Shown(Of TransLedger)(App)
+            Dim Allotments As TransLedger = App.Loaded(Of TransLedger)()
             Assert.Equal({"Expense -- Manual allotment|$150.00|Groceries", "Expense -- Manual allotment|$300.00|Rent", "Income -- Manual allotment|$500.00|Salary"},
                          Rows(App, Allotments, Allotments.dgvLedger, "TrDescr", "TrAmt", "TrCat"))
-            Press(App, Calc, Calc.cbtDtTBBud)
-            Dim ToBudget As ReconTBB = Shown(Of ReconTBB)(App)
+            App.Click(Calc, Calc.cbtDtTBBud)
+            Dim ToBudget As ReconTBB = App.Loaded(Of ReconTBB)()
             Assert.Equal({"Salary|Monthly|" & TBB, "Gifts|Monthly|$0.00", "TOTAL||" & TBB}, Rows(App, ToBudget, ToBudget.dgvRTBB, "colIncome", "colPeriodicity", "colTBBudg"))
         End Using
     End Sub
@@ -171,26 +171,26 @@ Public Class ReconTests
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             SaveRecon(App, OpenRecon(App, Main))
             ' Two receipts after the saved reconciliation; 50 of the first is allotted to Gifts.
-            Dim Post As TransPost = OpenPost(App, Main)
+            Dim Post As TransPost = TransactionTests.OpenPost(App, Main)
             PostIncome(App, Post, "120", "Bonus", "50")
             PostIncome(App, Post, "80", "Refund", "")
-            ClosePost(App, Post)
+            TransactionTests.ClosePost(App, Post)
             Dim Recon As ReconMain = OpenRecon(App, Main)
             Assert.Equal("$150.00", App.Text(Recon, Recon.txbNewUnbudInc))
-            Press(App, Recon, Recon.cbtDtUnbInc)
-            Dim Details As ReconUnbInc = Shown(Of ReconUnbInc)(App)
+            App.Click(Recon, Recon.cbtDtUnbInc)
+            Dim Details As ReconUnbInc = App.Loaded(Of ReconUnbInc)()
             Assert.Equal("$150.00", App.Text(Details, Details.lblNew))
             Dim Listed As String() = Rows(App, Details, Details.dgvLedger, "TrID", "TrDesc", "TrAmt")
             Assert.Equal({"1005|Bonus|$120.00", "1006|Refund|$80.00", "|Allocation of receipt #1005: Gifts|($50.00)", "|TOTAL|$150.00"}, Listed.Take(4))
             Assert.Equal("|New Unbudgeted Income|$150.00", Listed.Last)
             ' Double-clicking a receipt opens it for change.
             Queue(App, Details, Sub() Raise(Details.dgvLedger, "OnCellContentDoubleClick", New DataGridViewCellEventArgs(2, 1)))
-            Dim Change As TransChange = Shown(Of TransChange)(App)
+            Dim Change As TransChange = App.Loaded(Of TransChange)()
             Assert.Equal("Refund", App.Text(Change, Change.txbDescription))
-            Press(App, Change, Change.cbtClose)
+            App.Click(Change, Change.cbtClose)
             App.WaitGone(Of TransChange)()
             ' Show all: every receipt and allotment, less what earlier reconciliations counted; the same total.
-            Press(App, Details, Details.cbtShowAll)
+            App.Click(Details, Details.cbtShowAll)
             App.Idle(Details)
             Listed = Rows(App, Details, Details.dgvLedger, "TrID", "TrDesc", "TrAmt")
             Assert.Contains("|Budget Allocation (manual): Salary|($500.00)", Listed)
@@ -208,7 +208,7 @@ Public Class ReconTests
             Dim Action As ReconAction = Choose(App, Recon, Recon.cbtAdjust)
             Assert.Equal("Adjusting Free Assets", App.Text(Action, Action))
             PressInDialog(App, Action, Action.cbtOption1, Main)
-            Dim Manager As BudgetManager = Shown(Of BudgetManager)(App)
+            Dim Manager As BudgetManager = App.Loaded(Of BudgetManager)()
             Assert.True(App.Ui(Manager, Function() Manager.ShowAllAdj AndAlso Not Manager.ShowExpAdj))
             App.Ui(Manager, Sub() Manager.Close())
             SaveRecon(App, Recon)
@@ -218,13 +218,13 @@ Public Class ReconTests
             Action = Choose(App, Recon, Recon.lbl1)
             Assert.Contains("additional cash expenses totalling $100.00", App.Text(Action, Action.rtbInstructions))
             PressInDialog(App, Action, Action.cbtOption2, Main)
-            ClosePost(App, Shown(Of TransPost)(App))
+            TransactionTests.ClosePost(App, App.Loaded(Of TransPost)())
             Action = Choose(App, Recon, Recon.lbl1)
             PressInDialog(App, Action, Action.cbtOption3, Main)
             App.WaitForm(Of TransSearch)()
             Action = Choose(App, Recon, Recon.lbl1)
             PressInDialog(App, Action, Action.cbtOption1, Main)
-            Manager = Shown(Of BudgetManager)(App)
+            Manager = App.Loaded(Of BudgetManager)()
             Assert.True(App.Ui(Manager, Function() Manager.tabMain.SelectedTab Is Manager.tabExpense AndAlso Manager.ShowExpAdj AndAlso Not Manager.ShowAllAdj))
             ' Step 3 reuses the open Budget Manager, on income allotments.
             Action = Choose(App, Recon, Recon.lbl3)
@@ -238,7 +238,7 @@ Public Class ReconTests
             App.WaitForm(Of ReconUnbExp)()
             Action = Choose(App, Recon, Recon.lbl4)
             PressInDialog(App, Action, Action.cbtOption2, Main)
-            Dim Ledger As CategoryLedger = Shown(Of CategoryLedger)(App)
+            Dim Ledger As CategoryLedger = App.Loaded(Of CategoryLedger)()
             Assert.Contains("Free", App.Text(Ledger, Ledger.lblTitle))
             Assert.Equal({"1003|Initial Balance - Credit|($300.00)|Visa"}, Rows(App, Ledger, Ledger.dgvLedger, "TrID", "TrDesc", "TrExp", "TrAccount"))
         End Using
@@ -251,17 +251,17 @@ Public Class ReconTests
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             SaveRecon(App, OpenRecon(App, Main))
             Dim Recon As ReconMain = OpenRecon(App, Main)
-            Press(App, Recon, Recon.cbtRefresh)
+            App.Click(Recon, Recon.cbtRefresh)
             Assert.Equal("Screen refreshed", App.Ok())
-            Press(App, Recon, Recon.cbtInstructions)
+            App.Click(Recon, Recon.cbtInstructions)
             Assert.StartsWith("Instructions:", App.Text(Recon, Recon.rtbInfo))
-            Press(App, Recon, Recon.cbtHideHelp)
+            App.Click(Recon, Recon.cbtHideHelp)
             App.Idle(Recon)
             Assert.True(App.Ui(Recon, Function() Recon.splMain.Panel1Collapsed AndAlso Recon.cbtShowHelp.Visible))
-            Press(App, Recon, Recon.cbtShowHelp)
+            App.Click(Recon, Recon.cbtShowHelp)
             App.Idle(Recon)
             Assert.False(App.Ui(Recon, Function() Recon.splMain.Panel1Collapsed OrElse Recon.cbtShowHelp.Visible))
-            Press(App, Recon, Recon.cbtUsrManual)
+            App.Click(Recon, Recon.cbtUsrManual)
             App.WaitForm(Of HelpView)()
         End Using
     End Sub
@@ -274,22 +274,22 @@ Public Class ReconTests
         Using App As New AppDriver
             Dim Info As GetUserInfo = App.WaitForm(Of GetUserInfo)()
             App.Type(Info, Info.txbName, Budget.Owner)
-            Press(App, Info, Info.cbtContinue)
+            App.Click(Info, Info.cbtContinue)
             Dim Welcome As Intro = App.WaitForm(Of Intro)()
-            Press(App, Welcome, Welcome.cbtContinue)
+            App.Click(Welcome, Welcome.cbtContinue)
             Budget.Wizard(App, Budget.Name)
             Assert.Contains("reconcile", App.Answer("Yes"))
             ' The set-up's entry asks only for early income; the cash set up is taken as it is.
-            Dim Entry As ReconEntry = Shown(Of ReconEntry)(App)
+            Dim Entry As ReconEntry = App.Loaded(Of ReconEntry)()
             Assert.False(App.Ui(Entry, Function() Entry.txbCash.Visible))
-            Press(App, Entry, Entry.cbtContinue)
-            Dim Recon As ReconMain = Shown(Of ReconMain)(App)
+            App.Click(Entry, Entry.cbtContinue)
+            Dim Recon As ReconMain = App.Loaded(Of ReconMain)()
             Assert.True(App.Ui(Recon, Function() Recon.lblFirstRecon.Visible))
             SaveRecon(App, Recon)
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             Dim Prompt As BeginPrompt = App.WaitForm(Of BeginPrompt)()
             Assert.Same(Main, App.Ui(Prompt, Function() Prompt.MdiParent))
-            Press(App, Prompt, Prompt.cmbClose)
+            App.Click(Prompt, Prompt.cmbClose)
             App.WaitGone(Of BeginPrompt)()
             ' Shown once: closing the next reconciliation does not bring it back.
             Recon = OpenRecon(App, Main)
@@ -311,16 +311,16 @@ Public Class ReconTests
 
     ''' <summary>Tools > Reconciliation; Cash, when given, is typed as cash on hand; Continue.</summary>
     Friend Shared Function OpenRecon(ByVal App As AppDriver, ByVal Main As MainScreen, Optional ByVal Cash As String = Nothing) As ReconMain
-        Press(App, Main, Main.mnuRecon)
-        Dim Entry As ReconEntry = Shown(Of ReconEntry)(App)
+        App.Click(Main, Main.mnuRecon)
+        Dim Entry As ReconEntry = App.Loaded(Of ReconEntry)()
         If Cash IsNot Nothing Then App.Type(Entry, Entry.txbCash, Cash)
-        Press(App, Entry, Entry.cbtContinue)
-        Return Shown(Of ReconMain)(App)
+        App.Click(Entry, Entry.cbtContinue)
+        Return App.Loaded(Of ReconMain)()
     End Function
 
     ''' <summary>Save; the main window has the focus when the message closes, as a window manager gives it back.</summary>
     Private Shared Sub SaveRecon(ByVal App As AppDriver, ByVal Recon As ReconMain)
-        Press(App, Recon, Recon.cbtSave)
+        App.Click(Recon, Recon.cbtSave)
         App.WaitMessage()
         App.Activate(Recon)
         Assert.Equal("Reconciliation Saved", App.Ok())
@@ -340,7 +340,7 @@ Public Class ReconTests
 
     ''' <summary>The accounts listing with that title, once its grid is bound.</summary>
     Private Shared Function Listing(ByVal App As AppDriver, ByVal Title As String) As ReconAccounts
-        Return DirectCast(App.WaitFor(Function(f) f.Text = Title AndAlso CBool(LoadedField.GetValue(f)), Title), ReconAccounts)
+        Return App.Loaded(Of ReconAccounts)(Function(f) f.Text = Title)
     End Function
 
     ''' <summary>Free Assets, Last Free, Missed, New Unbudgeted Expenses and Income as ReconMain shows them.</summary>
@@ -352,7 +352,7 @@ Public Class ReconTests
     Private Shared Function Choose(ByVal App As AppDriver, ByVal Recon As ReconMain, ByVal Item As Control) As ReconAction
         App.Activate(Recon)
         Queue(App, Recon, Sub() Raise(Item, "OnClick", EventArgs.Empty))
-        Return Shown(Of ReconAction)(App)
+        Return App.Loaded(Of ReconAction)()
     End Function
 
     ''' <summary>
@@ -370,17 +370,6 @@ Public Class ReconTests
         Return Format(Amount, "c")
     End Function
 
-    ''' <summary>Transactions > Post.</summary>
-    Friend Shared Function OpenPost(ByVal App As AppDriver, ByVal Main As MainScreen) As TransPost
-        Press(App, Main, Main.mnuPostTran)
-        Return Shown(Of TransPost)(App)
-    End Function
-
-    Friend Shared Sub ClosePost(ByVal App As AppDriver, ByVal Post As TransPost)
-        Press(App, Post, Post.cbtClose)
-        App.WaitGone(Of TransPost)()
-    End Sub
-
     ''' <summary>Posts an income receipt to the preferred account; Allotted (to Gifts) may be empty.</summary>
     Private Shared Sub PostIncome(ByVal App As AppDriver, ByVal Post As TransPost, ByVal Amount As String, ByVal Description As String, ByVal Allotted As String)
         App.Ui(Post, Sub()
@@ -390,7 +379,7 @@ Public Class ReconTests
                          Post.cmbIncomeCat.SelectedItem = "Gifts"
                          Post.txbAllocated.Text = Allotted
                      End Sub)
-        Press(App, Post, Post.cbtSave)
+        App.Click(Post, Post.cbtSave)
         App.WaitUntil(Function() App.Text(Post, Post.txbDescription) = "", "the receipt posted")
     End Sub
 
@@ -409,32 +398,6 @@ Public Class ReconTests
             End Using
         End Using
     End Function
-
-    Private Shared ReadOnly LoadedField As FieldInfo = GetType(Form).GetField("is_loaded", BindingFlags.NonPublic Or BindingFlags.Instance)
-
-    ''' <summary>
-    ''' Waits for a form whose Load has finished. Mono shows a form, and runs calls queued from other threads while
-    ''' it shows the controls, before Load has finished; reading a box then can find it half built. Mono marks the
-    ''' form loaded once Load returns (read here without a call into the program's thread).
-    ''' </summary>
-    Friend Shared Function Shown(Of T As Form)(ByVal App As AppDriver) As T
-        Return DirectCast(App.WaitFor(Function(f) TypeOf f Is T AndAlso CBool(LoadedField.GetValue(f)), GetType(T).Name), T)
-    End Function
-
-    ''' <summary>
-    ''' Clicks as App.Click does, and reports a fault in what the click runs: Mono keeps an exception thrown in a
-    ''' queued call (BeginInvoke) to itself instead of raising it on the program's thread.
-    ''' </summary>
-    Friend Shared Sub Press(ByVal App As AppDriver, ByVal Form As Form, ByVal Item As Object)
-        App.Activate(Form)
-        Queue(App, Form, Sub()
-                             If TypeOf Item Is ToolStripItem Then
-                                 DirectCast(Item, ToolStripItem).PerformClick()
-                             Else
-                                 DirectCast(Item, Button).PerformClick()
-                             End If
-                         End Sub)
-    End Sub
 
     ''' <summary>
     ''' Clicks a button of a modal dialog with the main window focused, as a window manager focuses it again when
@@ -459,18 +422,6 @@ Public Class ReconTests
     ''' <summary>Raises a control's event through its protected On... method, as the user's action does.</summary>
     Friend Shared Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
         Target.GetType.GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {Args.GetType}, Nothing).Invoke(Target, {Args})
-    End Sub
-
-    ''' <summary>
-    ''' Clicks a tool-strip button as the mouse does. On Mono PerformClick raises only the item's Click, not the
-    ''' strip's ItemClicked that the ledgers and the history handle; the strip raises that on the mouse's release.
-    ''' </summary>
-    Friend Shared Sub ClickStrip(ByVal App As AppDriver, ByVal Form As Form, ByVal Item As ToolStripItem)
-        App.Activate(Form)
-        Queue(App, Form, Sub()
-                             Raise(Item.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(Item))
-                             Item.PerformClick()
-                         End Sub)
     End Sub
 
     Private Delegate Function XErrorHandler(ByVal Display As IntPtr, ByVal ErrorEvent As IntPtr) As Integer

@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Runtime.InteropServices
 Imports Mono.Data.Sqlite
 Imports TelleVia
 
@@ -11,64 +10,6 @@ Public Class TransactionTests
     Friend Const AllotSum As String = "SELECT SUM(a.Amount) FROM Allotments a JOIN Categories c ON a.CatInc_ID = c.CatInc_ID WHERE c.Name = @p0"
 
 #Region "Shared steps"
-
-    <DllImport("libX11.so.6")> Private Shared Function XOpenDisplay(ByVal Name As IntPtr) As IntPtr
-    End Function
-    <DllImport("libX11.so.6")> Private Shared Function XDefaultRootWindow(ByVal Display As IntPtr) As IntPtr
-    End Function
-    <DllImport("libX11.so.6")> Private Shared Function XInternAtom(ByVal Display As IntPtr, ByVal Name As String, ByVal OnlyIfExists As Boolean) As IntPtr
-    End Function
-    <DllImport("libX11.so.6")> Private Shared Function XChangeProperty(ByVal Display As IntPtr, ByVal Window As IntPtr, ByVal Prop As IntPtr, ByVal Type As IntPtr, ByVal Format As Integer, ByVal Mode As Integer, ByRef Data As IntPtr, ByVal Count As Integer) As Integer
-    End Function
-    <DllImport("libX11.so.6")> Private Shared Function XFlush(ByVal Display As IntPtr) As Integer
-    End Function
-    Private Shared Display As IntPtr
-
-    ''' <summary>
-    ''' Makes a window the active one as a window manager does: it names it in the root window's
-    ''' _NET_ACTIVE_WINDOW, which Mono follows (X focus alone activates only the first window).
-    ''' </summary>
-    Friend Shared Sub Focus(ByVal App As AppDriver, ByVal Target As Form)
-        Dim Top As Form = App.Ui(Target, Function() If(Target.MdiParent, Target))
-        Dim Handle As IntPtr = App.Ui(Top, Function() Top.Handle)
-        If Display = IntPtr.Zero Then Display = XOpenDisplay(IntPtr.Zero)
-        XChangeProperty(Display, XDefaultRootWindow(Display), XInternAtom(Display, "_NET_ACTIVE_WINDOW", False), New IntPtr(33), 32, 0, Handle, 1)
-        XFlush(Display)
-        ' Read on the program's thread: Mono asks the X server through the program's own connection.
-        App.WaitUntil(Function() App.Ui(Top, Function() Form.ActiveForm Is Top), Top.Name & " active")
-    End Sub
-
-    ''' <summary>
-    ''' Waits until a shown form has run its Load: Mono shows a form (visible, with its handle) before it
-    ''' raises Load, and Load resets what a test may already have set. IsLoaded is Mono's own flag.
-    ''' </summary>
-    Friend Shared Function Loaded(Of T As Form)(ByVal App As AppDriver, ByVal Target As T) As T
-        Dim Flag As PropertyInfo = GetType(Form).GetProperty("IsLoaded", BindingFlags.NonPublic Or BindingFlags.Instance)
-        App.WaitUntil(Function() App.Ui(Target, Function() CBool(Flag.GetValue(Target))), Target.Name & " loaded")
-        Return Target
-    End Function
-
-    Friend Shared Function Opened(Of T As Form)(ByVal App As AppDriver) As T
-        Return Loaded(App, App.WaitForm(Of T)())
-    End Function
-
-    ''' <summary>Clicks a button or menu item of a window once it is the active one, without waiting for what it opens.</summary>
-    Friend Shared Sub Press(ByVal App As AppDriver, ByVal Target As Form, ByVal Item As Object)
-        Focus(App, Target)
-        ' A tool-strip button gets the mouse events of a click on its strip: Mono raises the strip's
-        ' ItemClicked only from these, and PerformClick raises only the button's own Click.
-        If TypeOf Item Is ToolStripButton Then
-            Dim Button As ToolStripButton = DirectCast(Item, ToolStripButton)
-            App.Post(Target, Sub()
-                                 Dim Args As New MouseEventArgs(MouseButtons.Left, 1, Button.Bounds.X + Button.Bounds.Width \ 2, Button.Bounds.Y + Button.Bounds.Height \ 2, 0)
-                                 For Each Handler As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
-                                     GetType(Control).GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Button.Owner, {Args})
-                                 Next
-                             End Sub)
-        Else
-            App.Post(Target, Sub() Item.PerformClick())
-        End If
-    End Sub
 
     ''' <summary>One value from the budget file (a sum is 0 when there is no row).</summary>
     Friend Shared Function Db(ByVal Sql As String, ByVal ParamArray Values() As Object) As Decimal
@@ -101,10 +42,10 @@ Public Class TransactionTests
     End Sub
 
     ''' <summary>Opens Transactions > Post; answers OK to the hint that contains Hint, when given.</summary>
-    Private Shared Function OpenPost(ByVal App As AppDriver, ByVal Main As MainScreen, Optional ByVal Hint As String = "Welcome") As TransPost
-        Press(App, Main, Main.mnuPostTran)
-        Dim Post As TransPost = Opened(Of TransPost)(App)
-        Focus(App, Post)
+    Friend Shared Function OpenPost(ByVal App As AppDriver, ByVal Main As MainScreen, Optional ByVal Hint As String = "") As TransPost
+        App.Click(Main, Main.mnuPostTran)
+        Dim Post As TransPost = App.Loaded(Of TransPost)()
+        App.Activate(Post)
         If Hint <> "" Then Assert.Contains(Hint, App.Ok())
         Return Post
     End Function
@@ -115,12 +56,12 @@ Public Class TransactionTests
         If Category <> "" Then Pick(App, Post, Post.cmbCategory, Category)
         Fill(App, Post, Post.txbAmount, Amount)
         App.Type(Post, Post.txbDescription, Description)
-        Press(App, Post, Post.cbtSave)
+        App.Click(Post, Post.cbtSave)
         App.WaitUntil(Function() App.Text(Post, Post.txbDescription) = "", "the form cleared after Save")
     End Sub
 
-    Private Shared Sub ClosePost(ByVal App As AppDriver, ByVal Post As TransPost)
-        Press(App, Post, Post.cbtClose)
+    Friend Shared Sub ClosePost(ByVal App As AppDriver, ByVal Post As TransPost)
+        App.Click(Post, Post.cbtClose)
         App.WaitGone(Of TransPost)()
     End Sub
 
@@ -194,11 +135,11 @@ Public Class TransactionTests
             Pick(App, Post, Post.cmbCategory, "Debt Payment")
             Fill(App, Post, Post.txbAmount, "75")
             App.Type(Post, Post.txbDescription, "Card")
-            Press(App, Post, Post.cbtSave)
-            Dim Debt As DebtPaymentAccount = Opened(Of DebtPaymentAccount)(App)
+            App.Click(Post, Post.cbtSave)
+            Dim Debt As DebtPaymentAccount = App.Loaded(Of DebtPaymentAccount)()
             Assert.StartsWith("Other Debt", App.Text(Debt, Debt.cmbTargAccount))
             Pick(App, Debt, Debt.cmbTargAccount, "Visa")
-            Press(App, Debt, Debt.cmbOK)
+            App.Click(Debt, Debt.cmbOK)
             App.WaitUntil(Function() App.Text(Post, Post.txbDescription) = "", "the form cleared after Save")
             Assert.Equal(-Budget.Credit + 75D, Db(ActSum, "Visa"))
             Assert.Equal(Budget.Checking1 - 125D, Db(ActSum, "Main Checking"))
@@ -215,22 +156,22 @@ Public Class TransactionTests
             Dim Post As TransPost = OpenPost(App, Main)
             App.Type(Post, Post.txbAmount, "abc")
             App.Type(Post, Post.txbDescription, "Market")
-            Press(App, Post, Post.cbtSave)
+            App.Click(Post, Post.cbtSave)
             Assert.Equal("Amount must be a numeric value.", App.Ok())
             App.Type(Post, Post.txbAmount, "12")
             App.Type(Post, Post.txbDescription, "")
-            Press(App, Post, Post.cbtSave)
+            App.Click(Post, Post.cbtSave)
             Assert.Equal("Enter a description.", App.Ok())
             Assert.Equal(0D, Db(CatSum, "Groceries"))
             ' A negative expense (a refund) asks first; "don't warn again" is kept in the settings.
             Pick(App, Post, Post.cmbCategory, "Groceries")
             App.Type(Post, Post.txbAmount, "-10")
             App.Type(Post, Post.txbDescription, "Refund")
-            Press(App, Post, Post.cbtSave)
-            Dim Warn As CheckNegExp = Opened(Of CheckNegExp)(App)
+            App.Click(Post, Post.cbtSave)
+            Dim Warn As CheckNegExp = App.Loaded(Of CheckNegExp)()
             Assert.Equal("For expenses, this would be a refund.", App.Text(Warn, Warn.lblClarification))
             App.Ui(Warn, Sub() Warn.chbDontShow.Checked = True)
-            Press(App, Warn, Warn.cbtYes)
+            App.Click(Warn, Warn.cbtYes)
             App.WaitUntil(Function() App.Text(Post, Post.txbDescription) = "", "the refund saved")
             Assert.Equal(-10D, Db(CatSum, "Groceries"))
             Assert.Equal("No", App.Ui(Post, Function() PublicRoutines.ReadSettingsFile("WarnNegExpense", PublicVariables.pblVersionName, 3, PublicVariables.pblUsrConfigFile)))
@@ -245,6 +186,8 @@ Public Class TransactionTests
         If AppDriver.InParent() Then Return
         Using App As AppDriver = Budget.Open()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            ' As in a budget never posted to: the kept one counts four openings (Budget.MakeSnapshot).
+            App.Ui(Main, Sub() PublicRoutines.UpdateSettingsFile("PostCount", Budget.Name, "", SettingsTypeConstant.POSTCOUNTER, True, PublicVariables.pblUsrConfigFile))
             For Each Hint As String In {"Welcome", "", "", "Transfers", "", ""}
                 Dim Post As TransPost = OpenPost(App, Main, Hint)
                 App.Idle(Post)
@@ -262,11 +205,11 @@ Public Class TransactionTests
 
     ''' <summary>Transactions > Change: enters the ID and returns the change form it opens.</summary>
     Private Shared Function OpenChange(ByVal App As AppDriver, ByVal Main As MainScreen, ByVal ID As Decimal) As TransChange
-        Press(App, Main, Main.mnuChangeTran)
-        Dim Entry As ChangeTransIDEntry = Opened(Of ChangeTransIDEntry)(App)
+        App.Click(Main, Main.mnuChangeTran)
+        Dim Entry As ChangeTransIDEntry = App.Loaded(Of ChangeTransIDEntry)()
         App.Type(Entry, Entry.txbTransID, ID.ToString)
-        Press(App, Entry, Entry.cbtOK)
-        Return Opened(Of TransChange)(App)
+        App.Click(Entry, Entry.cbtOK)
+        Return App.Loaded(Of TransChange)()
     End Function
 
     <Fact>
@@ -278,21 +221,21 @@ Public Class TransactionTests
             Save(App, Post, "Main Checking", "Groceries", "40", "Market")
             ClosePost(App, Post)
             Dim ID As Decimal = Db(LastID)
-            Press(App, Main, Main.mnuChangeTran)
-            Dim Entry As ChangeTransIDEntry = Opened(Of ChangeTransIDEntry)(App)
+            App.Click(Main, Main.mnuChangeTran)
+            Dim Entry As ChangeTransIDEntry = App.Loaded(Of ChangeTransIDEntry)()
             App.Type(Entry, Entry.txbTransID, "abc")
-            Press(App, Entry, Entry.cbtOK)
+            App.Click(Entry, Entry.cbtOK)
             Assert.Equal("You must enter a numeric transaction ID", App.Ok())
             App.Type(Entry, Entry.txbTransID, ID.ToString)
-            Press(App, Entry, Entry.cbtOK)
-            Dim Change As TransChange = Opened(Of TransChange)(App)
+            App.Click(Entry, Entry.cbtOK)
+            Dim Change As TransChange = App.Loaded(Of TransChange)()
             Assert.Equal("$40.00", App.Text(Change, Change.txbAmount))
             Fill(App, Change, Change.txbAmount, "60")
             Fill(App, Change, Change.txbDocDate, Today.AddDays(-3).ToString("M/d/yyyy"))
             Pick(App, Change, Change.cmbAccount, "Savings")
             Pick(App, Change, Change.cmbCategory, "Rent")
             App.Type(Change, Change.txbTracking, "77")
-            Press(App, Change, Change.cbtSave)
+            App.Click(Change, Change.cbtSave)
             App.WaitGone(Of TransChange)()
             Assert.Equal(-60D, Db("SELECT SUM(a.Amount) FROM Trans_Account a JOIN Accounts c ON a.Act_ID = c.Act_ID WHERE c.Name = 'Savings' AND a.CheckNum = '77' AND a.Trans_ID = @p0", ID))
             Assert.Equal(60D, Db("SELECT SUM(a.Amount) FROM Trans_Category a JOIN Categories c ON a.CatInc_ID = c.CatInc_ID WHERE c.Name = 'Rent' AND a.Trans_ID = @p0", ID))
@@ -318,7 +261,7 @@ Public Class TransactionTests
             Assert.Equal("$5,000.00 $300.00 $450.00", Totals(App, Main))
             Dim ID As Decimal = Db(LastID)
             Dim Change As TransChange = OpenChange(App, Main, ID)
-            Press(App, Change, Change.cmbDelete)
+            App.Click(Change, Change.cmbDelete)
             Assert.Contains("Income allotments connected to", App.Answer("Yes"))
             App.WaitGone(Of TransChange)()
             Assert.Equal("$4,000.00 $300.00 $450.00", Totals(App, Main))
@@ -326,12 +269,12 @@ Public Class TransactionTests
             ' Un-Delete offers to allocate the income again.
             Change = OpenChange(App, Main, ID)
             Assert.Equal("Un-Delete", App.Text(Change, Change.cmbDelete))
-            Press(App, Change, Change.cmbDelete)
-            Dim Alloc As AllocOrNot = Opened(Of AllocOrNot)(App)
+            App.Click(Change, Change.cmbDelete)
+            Dim Alloc As AllocOrNot = App.Loaded(Of AllocOrNot)()
             Assert.Equal("$1,000.00", App.Text(Alloc, Alloc.txbNRIncome))
             Pick(App, Alloc, Alloc.cmbIncome, "Gifts")
             Fill(App, Alloc, Alloc.txbAllocAmt, "400")
-            Press(App, Alloc, Alloc.cbtYes)
+            App.Click(Alloc, Alloc.cbtYes)
             App.WaitGone(Of TransChange)()
             Assert.Equal("$5,000.00 $300.00 $450.00", Totals(App, Main))
             Assert.Equal(400D, Db(AllotSum, "Gifts"))
@@ -345,11 +288,11 @@ Public Class TransactionTests
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             Dim Change As TransChange = OpenChange(App, Main, 1001D)
             App.Type(Change, Change.lblTracking, "Check #")
-            Press(App, Change, Change.cbtClose)
+            App.Click(Change, Change.cbtClose)
             Assert.StartsWith("Changes will not be saved.", App.Answer("Cancel"))
             Assert.True(App.IsOpen(Of TransChange))
             Fill(App, Change, Change.txbAmount, "1600")
-            Press(App, Change, Change.cbtClose)
+            App.Click(Change, Change.cbtClose)
             Assert.StartsWith("Changes will not be saved.", App.Ok())
             App.WaitGone(Of TransChange)()
             Assert.Equal(Budget.Checking1, Db(ActSum, "Main Checking"))
@@ -366,8 +309,8 @@ Public Class TransactionTests
     ''' </summary>
     Private Shared Function Search(ByVal App As AppDriver, ByVal From As Form, ByVal Item As Object, ByVal Criteria As Action(Of TransSearch), ByRef Found As List(Of String)) As TransLedger
         Dim Last As Form = App.Forms.OfType(Of TransLedger).FirstOrDefault
-        Press(App, From, Item)
-        Dim Find As TransSearch = Opened(Of TransSearch)(App)
+        App.Click(From, Item)
+        Dim Find As TransSearch = App.Loaded(Of TransSearch)()
         App.Ui(Find, Sub()
                          For Each Box As TextBox In {Find.txbDateFrom, Find.txbDateTo, Find.txbDescFrom, Find.txbAmtFrom, Find.txbAmtTo}
                              Box.Text = ""
@@ -376,8 +319,8 @@ Public Class TransactionTests
                          Find.cmbType.Text = ""
                          Criteria(Find)
                      End Sub)
-        Press(App, Find, Find.cbtSearch)
-        Dim Ledger As TransLedger = Loaded(App, DirectCast(App.WaitFor(Function(f) TypeOf f Is TransLedger AndAlso f IsNot Last, "TransLedger"), TransLedger))
+        App.Click(Find, Find.cbtSearch)
+        Dim Ledger As TransLedger = App.Loaded(Of TransLedger)(Function(f) f IsNot Last)
         Found = App.Ui(Ledger, Function() Ledger.dgvLedger.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(Ledger.TrDescr.Index).Value)).ToList)
         Return Ledger
     End Function
@@ -431,15 +374,15 @@ Public Class TransactionTests
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             Dim Found As List(Of String) = Nothing
             Dim Ledger As TransLedger = Search(App, Main, Main.mnuDocSrch, Sub(f) f.cmbType.Text = "Expense", Found)
-            Press(App, Ledger, Ledger.tsbCopy)
+            App.Click(Ledger, Ledger.tsbCopy)
             Assert.Equal("Ledger has been copied to your system clipboard", App.Ok())
             Dim Copied As String = App.Ui(Ledger, Function() Clipboard.GetText)
             Assert.Equal(2, Copied.Split(ControlChars.Cr).Length)
             Assert.Contains("Initial Balance - Credit" & vbTab & "($300.00)" & vbTab & "Visa", Copied)
             DoubleClick(App, Ledger, 0, True)
-            Dim Change As TransChange = Opened(Of TransChange)(App)
+            Dim Change As TransChange = App.Loaded(Of TransChange)()
             Assert.Equal("Initial Balance - Credit", App.Text(Change, Change.txbDescription))
-            Press(App, Change, Change.cbtClose)
+            App.Click(Change, Change.cbtClose)
             App.WaitGone(Of TransChange)()
             ' Allotment rows not made by a transaction have no Trans#: Change asks for one, double-click does nothing.
             Ledger = Search(App, Ledger, Ledger.tsbSearch, Sub(f) f.chbAllotments.Checked = True, Found)
@@ -447,10 +390,10 @@ Public Class TransactionTests
             Assert.Equal({"Expense -- Manual allotment", "Expense -- Manual allotment", "Income -- Manual allotment"}, Found.Where(Function(d) d.EndsWith("Manual allotment")))
             DoubleClick(App, Ledger, 0, False)
             Assert.False(App.IsOpen(Of TransChange))
-            Press(App, Ledger, Ledger.tsbChange)
-            Dim Entry As ChangeTransIDEntry = Opened(Of ChangeTransIDEntry)(App)
+            App.Click(Ledger, Ledger.tsbChange)
+            Dim Entry As ChangeTransIDEntry = App.Loaded(Of ChangeTransIDEntry)()
             Assert.Equal("", App.Text(Entry, Entry.txbTransID))
-            Press(App, Entry, Entry.cbtCancel)
+            App.Click(Entry, Entry.cbtCancel)
             App.WaitGone(Of ChangeTransIDEntry)()
         End Using
     End Sub
@@ -485,8 +428,8 @@ Public Class TransactionTests
         If AppDriver.InParent() Then Return
         Using App As AppDriver = Budget.Open()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-            Press(App, Main, Main.mnuPrintLedger)
-            Dim Print As PrintableFormat = Opened(Of PrintableFormat)(App)
+            App.Click(Main, Main.mnuPrintLedger)
+            Dim Print As PrintableFormat = App.Loaded(Of PrintableFormat)()
             Dim Page As Drawing.Bitmap = App.Ui(Print, Function() New Drawing.Bitmap(Print.pcbPrintout.Image))
             ' The left table: one row per expense category under the heading row, 34 rows to the page.
             Dim Row As Single = (Page.Height - 140) / 34
@@ -498,7 +441,7 @@ Public Class TransactionTests
             Assert.False(Shows(Page, "999.00", New Drawing.RectangleF(483, 125 + Row, 234, Row), True))
             Dim Printed As Boolean
             App.Ui(Print, Sub() AddHandler Print.PrintDoc.EndPrint, Sub() Printed = True)
-            Press(App, Print, Print.cbtPPreview)
+            App.Click(Print, Print.cbtPPreview)
             Dim Preview As PrintPreviewDialog = App.WaitForm(Of PrintPreviewDialog)()
             App.WaitUntil(Function() Printed, "the preview drew the page")
             Assert.Same(Print.PrintDoc, App.Ui(Preview, Function() Preview.Document))
