@@ -25,7 +25,9 @@ export STUB_HTTP_PORT STUB_OFX_PORT STUB_STATE_DIR STUB_BANK_DATA STUB_BANK_LIST
 mkdir -p "$STUB_STATE_DIR"
 [ -f "$STUB_BANK_DATA" ] || cp "$stub_root/stubs/server/bank.txt" "$STUB_BANK_DATA"
 if [ ! -f "$STUB_CERT_P12" ]; then
-  openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj /CN=localhost -addext subjectAltName=DNS:localhost \
+  # A subject of its own: Mono's store names a certificate by its subject's hash, and cert-sync would drop this one
+  # together with an earlier run's of the same subject.
+  openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=localhost/O=Stub bank $(date +%s%N)" -addext subjectAltName=DNS:localhost \
     -keyout "$STUB_STATE_DIR/localhost.key" -out "$STUB_STATE_DIR/localhost.pem" 2>/dev/null
   # Mono 6.8 cannot read OpenSSL 3's default PKCS#12 ciphers.
   openssl pkcs12 -export -in "$STUB_STATE_DIR/localhost.pem" -inkey "$STUB_STATE_DIR/localhost.key" -passout pass: \
@@ -34,8 +36,6 @@ fi
 # cert-sync leaves in the store only the certificates it is given, so give it the system's (machine store) or those
 # already there (user store) too.
 if [ "$(id -u)" = 0 ]; then
-  # First without ours: cert-sync keeps a stored certificate of the same subject (an earlier run's) otherwise.
-  cert-sync --quiet /etc/ssl/certs/ca-certificates.crt >/dev/null
   cat /etc/ssl/certs/ca-certificates.crt "$STUB_STATE_DIR/localhost.pem" > "$STUB_STATE_DIR/trust.pem"
   cert-sync --quiet "$STUB_STATE_DIR/trust.pem" >/dev/null
 else
