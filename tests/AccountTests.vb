@@ -320,9 +320,7 @@ Public Class AccountTests
 
     ''' <summary>Posts an expense (or, with a target account, a transfer) through Transactions > Post.</summary>
     Private Shared Sub Post(ByVal App As AppDriver, ByVal Account As String, ByVal Amount As String, ByVal Category As String, ByVal Description As String, Optional ByVal Target As String = Nothing)
-        Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-        App.Click(Main, Main.mnuPostTran)
-        Dim Entry As TransPost = App.WaitForm(Of TransPost)()
+        Dim Entry As TransPost = TransactionTests.OpenPost(App, App.WaitForm(Of MainScreen)())
         Dim Pick = Function(Box As ComboBox, Name As String) Box.Items.Cast(Of String).ToList.FindIndex(Function(i) i.StartsWith(Name & " "))
         App.Ui(Entry, Sub()
                           Entry.rbtTransfer.Checked = Target IsNot Nothing
@@ -338,18 +336,14 @@ Public Class AccountTests
             App.Click(Refund, Refund.cbtYes)
         End If
         App.WaitUntil(Function() App.Text(Entry, Entry.txbDescription) = "", "the transaction saved")
-        App.Post(Entry, Sub() Entry.cbtClose.PerformClick())
-        App.WaitGone(Of TransPost)()
+        TransactionTests.ClosePost(App, Entry)
     End Sub
 
     ''' <summary>The accounts Transactions > Post offers.</summary>
     Private Shared Function PostingAccounts(ByVal App As AppDriver) As List(Of String)
-        Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-        App.Click(Main, Main.mnuPostTran)
-        Dim Entry As TransPost = App.WaitForm(Of TransPost)()
+        Dim Entry As TransPost = TransactionTests.OpenPost(App, App.WaitForm(Of MainScreen)())
         Dim Names As List(Of String) = App.Ui(Entry, Function() Entry.cmbAccount.Items.Cast(Of String).ToList)
-        App.Post(Entry, Sub() Entry.cbtClose.PerformClick())
-        App.WaitGone(Of TransPost)()
+        TransactionTests.ClosePost(App, Entry)
         Return Names
     End Function
 

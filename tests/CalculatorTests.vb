@@ -88,7 +88,7 @@ Public Class CalculatorTests
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             App.Click(Main, Main.mnuRecon)
             Dim Entry As ReconEntry = App.Loaded(Of ReconEntry)()
-            ReconTests.Queue(App, Entry, Sub() ReconTests.Raise(Entry.txbCash, "OnKeyDown", New KeyEventArgs(Windows.Forms.Keys.F8)))
+            App.Post(Entry, Sub() ReconTests.Raise(Entry.txbCash, "OnKeyDown", New KeyEventArgs(Windows.Forms.Keys.F8)))
             Dim Calc As Calculator = OpenedCalculator(App)
             Keys(App, Calc, "19.99*3")
             App.Click(Calc, Calc.CalcCapture)

@@ -151,7 +151,7 @@ Public Class ReconTests
             Assert.Equal(Format(Today, "M/d/yyyy"), Rows(App, Undistributed, Undistributed.dgvBvDInc, "colDate")(0))
             ' Clicking a day lists that day's allotments.
             App.Activate(Undistributed)
-            Queue(App, Undistributed, Sub()
+            App.Post(Undistributed, Sub()
                                           Undistributed.dgvBvDInc.CurrentCell = Undistributed.dgvBvDInc("colBudgeted", 0)
                                           Raise(Undistributed.dgvBvDInc, "OnCellContentClick", New DataGridViewCellEventArgs(1, 0))
                                       End Sub)
@@ -184,7 +184,7 @@ Public Class ReconTests
             Assert.Equal({"1005|Bonus|$120.00", "1006|Refund|$80.00", "|Allocation of receipt #1005: Gifts|($50.00)", "|TOTAL|$150.00"}, Listed.Take(4))
             Assert.Equal("|New Unbudgeted Income|$150.00", Listed.Last)
             ' Double-clicking a receipt opens it for change.
-            Queue(App, Details, Sub() Raise(Details.dgvLedger, "OnCellContentDoubleClick", New DataGridViewCellEventArgs(2, 1)))
+            App.Post(Details, Sub() Raise(Details.dgvLedger, "OnCellContentDoubleClick", New DataGridViewCellEventArgs(2, 1)))
             Dim Change As TransChange = App.Loaded(Of TransChange)()
             Assert.Equal("Refund", App.Text(Change, Change.txbDescription))
             App.Click(Change, Change.cbtClose)
@@ -351,7 +351,7 @@ Public Class ReconTests
     ''' <summary>Clicks a step number or Adjust and returns the ReconAction it opens.</summary>
     Private Shared Function Choose(ByVal App As AppDriver, ByVal Recon As ReconMain, ByVal Item As Control) As ReconAction
         App.Activate(Recon)
-        Queue(App, Recon, Sub() Raise(Item, "OnClick", EventArgs.Empty))
+        App.Post(Recon, Sub() Raise(Item, "OnClick", EventArgs.Empty))
         Return App.Loaded(Of ReconAction)()
     End Function
 
@@ -405,18 +405,7 @@ Public Class ReconTests
     ''' </summary>
     Friend Shared Sub PressInDialog(ByVal App As AppDriver, ByVal Dialog As Form, ByVal Item As Button, ByVal Main As MainScreen)
         App.Activate(Main)
-        Queue(App, Dialog, Sub() Item.PerformClick())
-    End Sub
-
-    ''' <summary>Runs an action on the program's thread without waiting; a fault in it fails the test.</summary>
-    Friend Shared Sub Queue(ByVal App As AppDriver, ByVal Form As Form, ByVal Action As Action)
-        App.Post(Form, Sub()
-                           Try
-                               Action()
-                           Catch ex As Exception
-                               Application.OnThreadException(If(TypeOf ex Is TargetInvocationException AndAlso ex.InnerException IsNot Nothing, ex.InnerException, ex))
-                           End Try
-                       End Sub)
+        App.Post(Dialog, Sub() Item.PerformClick())
     End Sub
 
     ''' <summary>Raises a control's event through its protected On... method, as the user's action does.</summary>

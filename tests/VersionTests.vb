@@ -146,11 +146,9 @@ Public Class VersionTests
             App.WaitGone(Of Initialize)()
             Assert.EndsWith("-- " & Budget.Name, App.Text(Main, Main))
             ' The first version's data is the one in use again: the posting form lists its accounts.
-            App.Click(Main, Main.mnuPostTran)
-            Dim Post As TransPost = App.Loaded(Of TransPost)()
+            Dim Post As TransPost = TransactionTests.OpenPost(App, Main)
             Assert.StartsWith("Main Checking", App.Ui(Post, Function() CStr(Post.cmbAccount.Items(0))))
-            App.Click(Post, Post.cbtClose)
-            App.WaitGone(Of TransPost)()
+            TransactionTests.ClosePost(App, Post)
 
             App.Click(Main, Main.mnuNew)
             Budget.Wizard(App, "Second")
