@@ -21,18 +21,18 @@ Public Class About
         rtbInfo.SelectionFont = New Font("Arial", 9, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
         ' The version is read from the config file on every load, so it replaces the design-time
         ' text in the box.
-        rtbInfo.AppendText(vbCr & vbCr & "Version " & ReadSettingsFile("AppVers", "", 3, pblConfigFile))
-        rtbInfo.AppendText(vbCr & vbCr & "Copyright" & Chr(169) & " 2002-2012 selvoTro.  All rights reserved.")
+        rtbInfo.AppendText(vbLf & vbLf & "Version " & ReadSettingsFile("AppVers", "", 3, pblConfigFile))
+        rtbInfo.AppendText(vbLf & vbLf & "Copyright" & Chr(169) & " 2002-2012 selvoTro.  All rights reserved.")
 
         rtbInfo.SelectionFont = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
-        rtbInfo.AppendText(vbCr & vbCr & "Personal budgeting and accounting application which encompasses the full scope of daily expense management, including checks and balances that ensure validity, and reporting that provides visibility of liquid asset status.")
+        rtbInfo.AppendText(vbLf & vbLf & "Personal budgeting and accounting application which encompasses the full scope of daily expense management, including checks and balances that ensure validity, and reporting that provides visibility of liquid asset status.")
 
         rcsUser = ReadSettingsFile("UserName", "", 3, pblConfigFile)
         rcsKey = ReadSettingsFile("ValCode", "", 3, pblConfigFile)
         rcsLicense = ReadSettingsFile("License", "", 3, pblConfigFile)
 
-        rtbLicense.Text = rcsUser & vbCr & _
-                          "Registration Key:  " & rcsKey & vbCr & _
+        rtbLicense.Text = rcsUser & vbLf & _
+                          "Registration Key:  " & rcsKey & vbLf & _
                           "License #:  " & rcsLicense
         rtbWarning.Text = "WARNING:  This computer program is protected by copyright law and international treaties.  Unauthorized reproduction or distribution of this program, or any portion of it, may result in severe civil and criminal penalties, and will be prosecuted to the maximum extent possible under the law."
     End Sub

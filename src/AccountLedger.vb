@@ -342,7 +342,7 @@ Public Class AccountLedger
     End Sub
 
     Private Sub dgvLedger_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
-                                            Handles dgvLedger.CellContentDoubleClick
+                                            Handles dgvLedger.CellDoubleClick
         'handles a doubleclick to select a row for the change transaction dialog
         If HistTable.Rows.Count > 0 Then
             ' Only columns up to Additions open the dialog, so clicks on the checkbox and balance

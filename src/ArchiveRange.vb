@@ -550,8 +550,8 @@ Public Class ArchiveRange
                             PostCat(NewTransCatID, NewTransID, CInt(Categories(x, 0)), CDec(Categories(x, 3)))
                         Case Else
                             'This code handles the archived balance for all categories except the Unbudgeted Income category
-                            'It simply posts an expense transaction to zero out the balance of the category, and an 
-                            'offsetting income transaction to CASH
+                            'It simply posts an expense transaction to zero out the balance of the category, with a
+                            'Cash line of 0
                             TrName = "Archived expenses - " & Categories(x, 1)
                             ' For example, a balance of 120.00 posts +120.00 to the category and
                             ' 0 to Cash.

@@ -36,9 +36,9 @@ Public Class Calculator
                     Case Else : Accum = CDec(txbDisplay.Text)
                 End Select
                 txbDisplay.Text = Accum.ToString("0.##########")
-            Catch ex As ArithmeticException
-                ' Division by zero or a result too large for a Decimal shows an error instead of a crash.
-                txbDisplay.Text = If(TypeOf ex Is DivideByZeroException, "Error: division by 0", "Error: too large")
+            Catch ex As DivideByZeroException
+                ' Division by zero shows an error instead of a crash.
+                txbDisplay.Text = "Error: division by 0"
                 Errored = True
             End Try
         End If
@@ -79,13 +79,6 @@ Public Class Calculator
         End Select
         e.Handled = True
     End Sub
-
-    Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
-        ' Enter means equals, whichever button has the focus; Delete clears.
-        If keyData = Keys.Enter Then cbtEquals.PerformClick() : Return True
-        If keyData = Keys.Delete Then cbtClear.PerformClick() : Return True
-        Return MyBase.ProcessCmdKey(msg, keyData)
-    End Function
 
     Private Sub Calculator_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         cbtPoint.Text = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator

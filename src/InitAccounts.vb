@@ -339,7 +339,7 @@ txbAcctNotes.Leave, txbAcctName.Leave
 
     Private Sub CheckForChanges()
         ' Any nonblank text field or nonzero balance counts as an unsaved entry.
-        If txbAcctName.Text <> "" Or txbAcctNum.Text <> "" Or txbAcctNotes.Text <> "" Or CDec(txbBalance.Text) <> 0 Then
+        If txbAcctName.Text <> "" Or txbAcctNum.Text <> "" Or txbAcctNotes.Text <> "" OrElse Not IsNumeric(txbBalance.Text) OrElse CDec(txbBalance.Text) <> 0 Then
             pblChanges = True
         Else
             pblChanges = False

@@ -375,7 +375,7 @@ Public Class InitCategories
 
     Private Sub CheckForData()
         ' pblChanges marks that the entry fields hold data that has not been added to the list.
-        If txbCatName.Text <> "" Or txbCatDesc.Text <> "" Or txbCatNotes.Text <> "" Or CType(txbCatAllot.Text, Decimal) <> 0 Then
+        If txbCatName.Text <> "" Or txbCatDesc.Text <> "" Or txbCatNotes.Text <> "" OrElse Not IsNumeric(txbCatAllot.Text) OrElse CType(txbCatAllot.Text, Decimal) <> 0 Then
             pblChanges = True
         Else
             pblChanges = False

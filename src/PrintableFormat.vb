@@ -540,7 +540,7 @@ Public Class PrintableFormat
         Dim BmpSubSet As Rectangle = New Rectangle(0, PageNum * Pg2Pr, pcbBmp.Width, Math.Min(Pg2Pr, pcbBmp.Height - PageNum * Pg2Pr))
         Dim PrntBmp As New Bitmap(pcbBmp.Width, Pg2Pr)
         PrntBmp = pcbBmp.Clone(BmpSubSet, Imaging.PixelFormat.Format32bppArgb)
-        e.Graphics.DrawImage(PrntBmp, LMarg, TMarg)
+        e.Graphics.DrawImage(PrntBmp, LMarg, TMarg, PrntBmp.Width * 96 \ 300, PrntBmp.Height * 96 \ 300)
         ' PageNum advances only while rows remain below this strip, so the next PrintPage call
         ' continues where this one stopped.
         If PageNum * Pg2Pr + PrntBmp.Height < pcbBmp.Height Then

@@ -22,6 +22,8 @@ Public Class ReconEarlyIncWizard
     Dim ScrollWidth As Integer
     'CancelAction is used to abort action when terminating error is detected
     Dim CancelAction As Boolean
+    'Checking is set while the boxes are checked, so that the Leave raised by a message's Focus does not check again
+    Dim Checking As Boolean
     'Tips is the tooltip control
     Dim Tips As New ToolTip()
 
@@ -443,8 +445,11 @@ Public Class ReconEarlyIncWizard
     Private Sub LeavingField(ByVal sender As Object, ByVal e As System.EventArgs)
         ' IncTable must be updated before the total is computed, since the total reads IncTable
         ' and not the textboxes.
+        If Checking Then Exit Sub
+        Checking = True
         GetAdjustments()
         AdjustTotals()
+        Checking = False
     End Sub
 
     ''' <summary>

@@ -452,9 +452,9 @@ Public Class ReconMain
         cbtShowHelp.Visible = True
     End Sub
     Private Sub cbtShowHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbtShowHelp.Click
+        splMain.Panel1Collapsed = False
         ' The 120 floor keeps the pane usable if the remembered width is very small.
         Me.Width = formWidth + Math.Max(pnlWidth, 120) + 4
-        splMain.Panel1Collapsed = False
         MinimumSize = New System.Drawing.Size(MinimumSize.Width + 29, 0)
         cbtShowHelp.Visible = False
     End Sub

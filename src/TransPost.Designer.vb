@@ -306,7 +306,6 @@ Partial Class TransPost
         'rbtExpense
         '
         Me.rbtExpense.AutoSize = True
-        Me.rbtExpense.Checked = True
         Me.rbtExpense.ContextMenuStrip = Me.HelpMenu
         Me.rbtExpense.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.rbtExpense.Location = New System.Drawing.Point(56, 24)
@@ -647,6 +646,7 @@ Partial Class TransPost
         Me.Controls.Add(Me.rbtIncome)
         Me.Controls.Add(Me.rbtTransfer)
         Me.Controls.Add(Me.grbExpIncTr)
+        Me.rbtExpense.Checked = True
         Me.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)

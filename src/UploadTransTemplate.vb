@@ -42,6 +42,9 @@ Public Class UploadTransTemplate
     ''' The other grid handlers reset it to 0.
     ''' </summary>
     Dim errorCounter As Integer
+    'MovingCell is set while dgvTemplate_CellValueChanged moves the current cell: under Mono each move commits the
+    'cell again and raises CellValueChanged again
+    Dim MovingCell As Boolean
     Dim missingDateRecs, missingDescrRecs As String
     Dim duplicates, deleted As Boolean
 
@@ -1182,6 +1185,8 @@ Public Class UploadTransTemplate
 
     Private Sub dgvTemplate_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
 
+        If MovingCell Then Exit Sub
+        MovingCell = True
         errorCounter = 0
         Dim CurRow As Integer = dgvTemplate.CurrentCell.RowIndex
 
@@ -1216,6 +1221,7 @@ Public Class UploadTransTemplate
                 dgvTemplate.CurrentCell = dgvTemplate.Item("colToAccount", CurRow)
                 dgvTemplate.CurrentCell = dgvTemplate.Item("colCategory", CurRow)
         End Select
+        MovingCell = False
 
     End Sub
 

@@ -3,8 +3,7 @@
 ' Visual Basic runtime throws DirectoryNotFoundException for that overload, and a Linux desktop has no
 ' recycle bin but the freedesktop.org Trash. So SendToRecycleBin moves the file to Trash/files under
 ' the user's data folder ($XDG_DATA_HOME, else ~/.local/share) and writes Trash/info/<name>.trashinfo
-' with its original path and deletion date, from where a file manager can restore it. DeletePermanently
-' deletes the file.
+' with its original path and deletion date, from where a file manager can restore it.
 Namespace My
     Partial Friend Class MyComputer
         Public Shadows ReadOnly Property FileSystem As TrashFileSystem
@@ -19,10 +18,6 @@ Namespace My
                               ByVal recycle As Microsoft.VisualBasic.FileIO.RecycleOption)
             ' Paths built with "\" (read through MONO_IOMAP) are made real paths first.
             Dim FullPath As String = IO.Path.GetFullPath(file.Replace("\", "/"))
-            If recycle <> Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin Then
-                IO.File.Delete(FullPath)
-                Return
-            End If
             ' On Mono, LocalApplicationData is $XDG_DATA_HOME, or ~/.local/share when that is unset.
             Dim Trash As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Trash")
             IO.Directory.CreateDirectory(IO.Path.Combine(Trash, "files"))

@@ -3,15 +3,11 @@
 # button) send their pages to. Mono prints through CUPS, so this sets up Debian's CUPS with the
 # cups-pdf backend as the default queue "PDF": every printed job becomes a PDF file in
 #   /var/spool/cups-pdf/<user who printed>/      (root's jobs: /var/spool/cups-pdf/root/)
-# (cups-pdf's Out setting). Run as root; safe to run again: it only does what is missing.
+# (cups-pdf's Out setting). Needs Debian's cups and printer-driver-cups-pdf (the README's install step).
+# Run as root; safe to run again: it only does what is missing.
 set -e
 exec 9>/run/printer-setup.lock
 flock 9
-if ! dpkg -s cups printer-driver-cups-pdf >/dev/null 2>&1; then
-    export DEBIAN_FRONTEND=noninteractive
-    apt-get install -y --no-install-recommends cups printer-driver-cups-pdf >/dev/null ||
-        { apt-get update >/dev/null && apt-get install -y --no-install-recommends cups printer-driver-cups-pdf >/dev/null; }
-fi
 sed -i 's|^Out .*|Out /var/spool/cups-pdf/${USER}|' /etc/cups/cups-pdf.conf
 running() { lpstat -r 2>/dev/null | grep -qx 'scheduler is running'; }
 if ! running; then

@@ -162,8 +162,7 @@ Public Class AccountTests
             AssertRows({"Main Checking **|$1,500.00|"}, App, Mgr, Mgr.dgvChecking)
             Assert.Equal(0L, Scalar("SELECT COUNT(*) FROM Accounts WHERE Name = 'Savings'"))
             Assert.Equal(2500.0, Scalar("SELECT SUM(Amount) FROM Trans_Account WHERE Act_ID = 104"))
-            App.Ui(Mgr, Sub() Mgr.dgvSpecial.CurrentCell = Mgr.dgvSpecial(0, 3))
-            App.Ui(Mgr, Sub() Raise(Mgr.dgvSpecial, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 3)))
+            App.DoubleClickCell(Mgr, Mgr.dgvSpecial, 0, 3)
             Dim Ledger As AccountLedger = App.WaitForm(Of AccountLedger)()
             Assert.Equal("Account Ledger - Checking Deleted", App.Text(Ledger, Ledger))
             Assert.Equal("$2,500.00", App.Ui(Ledger, Function() Ledger.dgvLedger.Item("colBalance", Ledger.dgvLedger.RowCount - 1).FormattedValue))
@@ -182,21 +181,21 @@ Public Class AccountTests
                         "1005|" & Today & "||Coffee|$40.00||False|$1,460.00|$1,500.00|"}, App, Ledger, Ledger.dgvLedger)
             ' A mouse tick, saved, is kept by the next opening (here by double-click in the manager).
             ClickCell(App, Ledger, Ledger.dgvLedger, "colVerified", 1)
-            ClickTool(App, Ledger, Ledger.tsbSave)
+            App.Click(Ledger, Ledger.tsbSave)
             Assert.Equal("Changes saved.", App.Ok())
             Assert.True(CBool(Scalar("SELECT IsVerified FROM Trans_Account WHERE Trans_ID = 1005")))
-            SelectRow(App, Mgr, Mgr.dgvChecking, 0)
-            App.Ui(Mgr, Sub() Raise(Mgr.dgvChecking, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 0)))
+            App.DoubleClickCell(Mgr, Mgr.dgvChecking, 0, 0)
             Ledger = DirectCast(App.WaitFor(Function(f) TypeOf f Is AccountLedger AndAlso f IsNot Ledger, "a second ledger"), AccountLedger)
             AssertRows({"1001|" & Today & "||Initial Balance - Checking||$1,500.00|True|$1,500.00|$1,500.00|*",
                         "1005|" & Today & "||Coffee|$40.00||True|$1,460.00|$1,460.00|*"}, App, Ledger, Ledger.dgvLedger)
             ' The V key on the Verified cell turns it off again.
             App.Ui(Ledger, Sub()
+                               Ledger.dgvLedger.Focus()
                                Ledger.dgvLedger.CurrentCell = Ledger.dgvLedger.Item("colVerified", 1)
-                               Raise(Ledger.dgvLedger, "OnKeyDown", New KeyEventArgs(Keys.V))
                            End Sub)
+            App.Key(Ledger, "v")
             Assert.Equal("1005|" & Today & "||Coffee|$40.00||False|$1,460.00|$1,500.00|", Rows(App, Ledger, Ledger.dgvLedger)(1))
-            ClickTool(App, Ledger, Ledger.tsbSave)
+            App.Click(Ledger, Ledger.tsbSave)
             Assert.Equal("Changes saved.", App.Ok())
             Assert.False(CBool(Scalar("SELECT IsVerified FROM Trans_Account WHERE Trans_ID = 1005")))
         End Using
@@ -207,15 +206,21 @@ Public Class AccountTests
         If AppDriver.InParent() Then Return
         Using App As AppDriver = Budget.Open()
             Dim Ledger As AccountLedger = OpenLedger(App, Nothing)
-            ClickTool(App, Ledger, Ledger.tsbCopy)
+            App.Click(Ledger, Ledger.tsbCopy)
             Assert.Equal("Ledger has been copied to your system clipboard", App.Ok())
             Dim Copied As String() = App.Ui(Ledger, Function() Clipboard.GetText()).Split(vbCr(0))
             Assert.Equal(3, Copied.Length)
             Assert.StartsWith("Trans#" & vbTab, Copied(0))
             Assert.Contains(vbTab & "Coffee" & vbTab & "$40.00" & vbTab & vbTab & "False" & vbTab & "$1,460.00" & vbTab & "$1,500.00" & vbTab, Copied(2))
+            ' A double-click on a transaction opens it for change.
+            App.DoubleClickCell(Ledger, Ledger.dgvLedger, App.Ui(Ledger, Function() Ledger.dgvLedger.Columns("colDescription").Index), 1)
+            Dim Opened As TransChange = App.Loaded(Of TransChange)()
+            Assert.Equal("Coffee", App.Text(Opened, Opened.txbDescription))
+            App.Click(Opened, Opened.cbtClose)
+            App.WaitGone(Of TransChange)()
             ' Change opens the selected transaction.
             App.Ui(Ledger, Sub() Ledger.dgvLedger.CurrentCell = Ledger.dgvLedger.Item("colDescription", 1))
-            ClickTool(App, Ledger, Ledger.tsbChange)
+            App.Click(Ledger, Ledger.tsbChange)
             Dim Entry As ChangeTransIDEntry = App.WaitForm(Of ChangeTransIDEntry)()
             Assert.Equal("1005", App.Text(Entry, Entry.txbTransID))
             App.Click(Entry, Entry.cbtOK)
@@ -224,7 +229,7 @@ Public Class AccountTests
             App.Click(Change, Change.cbtClose)
             App.WaitGone(Of TransChange)()
             ' Help opens the manual at the chapter on balancing.
-            ClickTool(App, Ledger, Ledger.tsbHelp)
+            App.Click(Ledger, Ledger.tsbHelp)
             Dim Help As HelpView = App.WaitForm(Of HelpView)()
             Assert.Equal("User Manual", App.Text(Help, Help))
             Assert.StartsWith("6. Balancing Accounts", App.Ui(Help, Function() Help.rtbDocView.Text.Substring(Help.rtbDocView.SelectionStart)))
@@ -244,8 +249,7 @@ Public Class AccountTests
             SelectRow(App, Mgr, Mgr.dgvChecking, 1)
             App.Click(Mgr, Mgr.cbtImport)
             Dim Kind As UploadType = App.WaitForm(Of UploadType)()
-            App.Ui(Kind, Sub() Kind.lsbTypes.SelectedIndex = 3)
-            App.Post(Kind, Sub() Raise(Kind.lsbTypes, "OnClick", EventArgs.Empty))
+            App.MouseClick(Kind, Kind.lsbTypes, App.Ui(Kind, Function() Kind.lsbTypes.GetItemRectangle(3).Location + New Drawing.Size(10, 5)))
             Dim Import As UploadTXT = App.WaitForm(Of UploadTXT)()
             Assert.StartsWith("Savings ", App.Ui(Import, Function() CStr(Import.cmbAccounts.SelectedItem)))
             App.Type(Import, Import.txbFilePath, TextFile)
@@ -297,6 +301,32 @@ Public Class AccountTests
     End Sub
 
     ''' <summary>Selects an account and opens Change for it.</summary>
+    <Fact>
+    Public Sub ClosedDialogsAreCollectedWithoutEndingTheProgram()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Mgr As AcctManager = OpenManager(App)
+            OpenAndCloseAccounts(App, Mgr)
+            For Pass As Integer = 1 To 2
+                GC.Collect()
+                GC.WaitForPendingFinalizers()
+            Next
+            ' The program goes on: Edit Account opens again.
+            OpenAndCloseAccounts(App, Mgr)
+            Assert.True(App.Running)
+        End Using
+    End Sub
+
+    ''' <summary>Edit Account on each checking account, closed unchanged; nothing here keeps the dialogs.</summary>
+    <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+    Private Shared Sub OpenAndCloseAccounts(ByVal App As AppDriver, ByVal Mgr As AcctManager)
+        For Each Row As Integer In {0, 1, 0, 1}
+            Dim Change As AcctChange = ChangeAccount(App, Mgr, Mgr.dgvChecking, Row)
+            App.Click(Change, Change.cbtClose)
+            App.WaitGone(Of AcctChange)()
+        Next
+    End Sub
+
     Private Shared Function ChangeAccount(ByVal App As AppDriver, ByVal Mgr As AcctManager, ByVal Grid As DataGridView, ByVal Row As Integer) As AcctChange
         SelectRow(App, Mgr, Grid, Row)
         App.Click(Mgr, Mgr.cbtChangeAcct)
@@ -347,29 +377,10 @@ Public Class AccountTests
         Return Names
     End Function
 
-    ''' <summary>Clicks the middle of a grid cell with the mouse (as the grid receives it).</summary>
+    ''' <summary>Clicks the middle of a grid cell with the mouse.</summary>
     Private Shared Sub ClickCell(ByVal App As AppDriver, ByVal Owner As Form, ByVal Grid As DataGridView, ByVal Column As String, ByVal Row As Integer)
-        App.Ui(Owner, Sub()
-                          Dim Box As Drawing.Rectangle = Grid.GetCellDisplayRectangle(Grid.Columns(Column).Index, Row, False)
-                          Dim Point As New Drawing.Point(Box.X + Box.Width \ 2, Box.Y + Box.Height \ 2)
-                          For Each Handler As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
-                              Raise(Grid, Handler, New MouseEventArgs(MouseButtons.Left, 1, Point.X, Point.Y, 0))
-                          Next
-                      End Sub)
-    End Sub
-
-    ''' <summary>
-    ''' Clicks a ledger's tool-strip button as the mouse does. The ledger handles its buttons in the
-    ''' strip's ItemClicked, which Mono's PerformClick (App.Click) does not raise.
-    ''' </summary>
-    Private Shared Sub ClickTool(ByVal App As AppDriver, ByVal Owner As Form, ByVal Item As ToolStripItem)
-        App.Activate(Owner)
-        App.Post(Owner, Sub() Raise(Item.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(Item)))
-    End Sub
-
-    ''' <summary>Raises a control's protected event method, as the control does on user input.</summary>
-    Private Shared Sub Raise(ByVal Target As Control, ByVal Handler As String, ByVal Args As EventArgs)
-        Target.GetType.GetMethod(Handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {Args.GetType}, Nothing).Invoke(Target, {Args})
+        Dim Box As Drawing.Rectangle = App.Ui(Owner, Function() Grid.GetCellDisplayRectangle(Grid.Columns(Column).Index, Row, False))
+        App.MouseClick(Owner, Grid, New Drawing.Point(Box.X + Box.Width \ 2, Box.Y + Box.Height \ 2))
     End Sub
 
     ''' <summary>A control's controls at every depth.</summary>

@@ -76,19 +76,8 @@ Public NotInheritable Class AppDriver
         Return True
     End Function
 
-    ''' <summary>Runs a test method in a child process; returns True when it expected the program to end and it did.</summary>
+    ''' <summary>Runs a test method in a child process; returns True when it expected the program to end and it did (End exits with 0).</summary>
     Public Shared Function RunChild(ByVal TestType As Type, ByVal Method As String) As Boolean
-        ' Window activation and timing under Xvfb with no window manager are not deterministic: a test that
-        ' fails runs once more in a fresh process, and fails only when it fails again.
-        Try
-            Return RunChildOnce(TestType, Method)
-        Catch ex As Exception
-            Console.Error.WriteLine(Method & " failed once, running it again: " & ex.Message)
-            Return RunChildOnce(TestType, Method)
-        End Try
-    End Function
-
-    Private Shared Function RunChildOnce(ByVal TestType As Type, ByVal Method As String) As Boolean
         ' Held open so Xvfb does not reset between children (while resetting it refuses the next one).
         If Display = IntPtr.Zero Then Display = XOpenDisplay(IntPtr.Zero)
         ' No --debug: with it Mono's X error handler fails while building its stack trace, the
@@ -110,7 +99,7 @@ Public NotInheritable Class AppDriver
             Dim Log As String = Output.Result
             If Log.Contains(FailMark) Then Throw New Xunit.Sdk.XunitException(Log.Substring(Log.IndexOf(FailMark) + FailMark.Length))
             If Log.Contains(PassMark) Then Return False
-            If Log.Contains(EndMark) Then Return True
+            If Log.Contains(EndMark) AndAlso CType(Child, Object).ExitCode = 0 Then Return True
             Throw New Xunit.Sdk.XunitException(Method & ": the process ended (exit code " & CType(Child, Object).ExitCode & ") " & Log)
         End Using
     End Function
@@ -320,6 +309,18 @@ Public NotInheritable Class AppDriver
     End Function
     <DllImport("libX11.so.6")> Private Shared Function XFlush(ByVal Display As IntPtr) As Integer
     End Function
+    <DllImport("libX11.so.6")> Private Shared Function XSync(ByVal Display As IntPtr, ByVal Discard As Integer) As Integer
+    End Function
+    <DllImport("libX11.so.6")> Private Shared Function XStringToKeysym(ByVal Name As String) As IntPtr
+    End Function
+    <DllImport("libX11.so.6")> Private Shared Function XKeysymToKeycode(ByVal Display As IntPtr, ByVal Keysym As IntPtr) As Byte
+    End Function
+    <DllImport("libXtst.so.6")> Private Shared Function XTestFakeMotionEvent(ByVal Display As IntPtr, ByVal Screen As Integer, ByVal X As Integer, ByVal Y As Integer, ByVal Delay As ULong) As Integer
+    End Function
+    <DllImport("libXtst.so.6")> Private Shared Function XTestFakeButtonEvent(ByVal Display As IntPtr, ByVal Button As UInteger, ByVal Press As Integer, ByVal Delay As ULong) As Integer
+    End Function
+    <DllImport("libXtst.so.6")> Private Shared Function XTestFakeKeyEvent(ByVal Display As IntPtr, ByVal Keycode As UInteger, ByVal Press As Integer, ByVal Delay As ULong) As Integer
+    End Function
     Private Shared Display As IntPtr
 
     ''' <summary>
@@ -350,31 +351,100 @@ Public NotInheritable Class AppDriver
         Return DirectCast(WaitFor(Function(f) TypeOf f Is T AndAlso (Match Is Nothing OrElse Match(DirectCast(f, T))) AndAlso CBool(LoadedField.GetValue(f)), GetType(T).Name), T)
     End Function
 
-    ''' <summary>Moves the focus away from a control, as the Tab key does: its Leave and Validating/Validated handlers run.</summary>
+    ''' <summary>Leaves a box as the user does: the box gets the focus, then the Tab key moves it on (Leave, Validating, Validated run).</summary>
     Public Sub Blur(ByVal Target As Form, ByVal Box As Control)
-        Ui(Target, Sub()
-                       For Each Handler As String In {"OnLeave", "OnValidating", "OnValidated"}
-                           Dim Args As EventArgs = If(Handler = "OnValidating", New ComponentModel.CancelEventArgs, EventArgs.Empty)
-                           GetType(Control).GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Box, {Args})
-                       Next
-                   End Sub)
+        Ui(Target, Sub() Box.Focus())
+        Key(Target, "Tab")
+    End Sub
+
+    ''' <summary>Presses and releases a key (an X keysym name: "Tab", "Return", "F8", "v") in the active window, through the X server as the keyboard does.</summary>
+    Public Sub Key(ByVal Target As Form, ByVal Name As String)
+        Activate(Target)
+        Dim Code As UInteger = XKeysymToKeycode(Display, XStringToKeysym(Name))
+        XTestFakeKeyEvent(Display, Code, 1, 0)
+        XTestFakeKeyEvent(Display, Code, 0, 0)
+        Delivered(Target)
+    End Sub
+
+    ''' <summary>Clicks into a box with the mouse, types the text with the keyboard (digits, letters, "." and ","), and leaves the box with Tab.</summary>
+    Public Sub KeyIn(ByVal Target As Form, ByVal Box As Control, ByVal Text As String)
+        MouseClick(Target, Box)
+        For Each C As Char In Text
+            Key(Target, If(C = "."c, "period", If(C = ","c, "comma", C.ToString)))
+        Next
+        Key(Target, "Tab")
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the left mouse button Count times at a point of a control (in its client coordinates), through the X
+    ''' server as the mouse does; two clicks make a double-click. Waits for the program to take the input, not for
+    ''' what it opens.
+    ''' </summary>
+    Public Sub MouseClick(ByVal Target As Form, ByVal Ctl As Control, ByVal Where As Drawing.Point, Optional ByVal Count As Integer = 1)
+        ' Clicks closer together than the double-click time would make a double-click.
+        Dim Since As TimeSpan = Now - LastClick
+        If Since.TotalMilliseconds < SystemInformation.DoubleClickTime + 100 Then Thread.Sleep(SystemInformation.DoubleClickTime + 100 - CInt(Since.TotalMilliseconds))
+        Activate(Target)
+        ' A click on a window inside the main window brings it to the front first.
+        Ui(Target, Sub() If Target.IsMdiChild Then Target.Activate())
+        Dim Screen As Drawing.Point = Ui(Target, Function() Ctl.PointToScreen(Where))
+        XTestFakeMotionEvent(Display, -1, Screen.X, Screen.Y, 0)
+        For Click As Integer = 1 To Count
+            XTestFakeButtonEvent(Display, 1, 1, 0)
+            XTestFakeButtonEvent(Display, 1, 0, 0)
+        Next
+        LastClick = Now
+        Delivered(Target)
+    End Sub
+
+    Private LastClick As Date
+
+    ''' <summary>Clicks the middle of a control with the mouse.</summary>
+    Public Sub MouseClick(ByVal Target As Form, ByVal Ctl As Control, Optional ByVal Count As Integer = 1)
+        MouseClick(Target, Ctl, Ui(Target, Function() New Drawing.Point(Ctl.Width \ 2, Ctl.Height \ 2)), Count)
+    End Sub
+
+    ''' <summary>Double-clicks the middle of a grid cell with the mouse, once the cell's row is scrolled into view.</summary>
+    Public Sub DoubleClickCell(ByVal Target As Form, ByVal Grid As DataGridView, ByVal Column As Integer, ByVal Row As Integer)
+        Dim Box As Drawing.Rectangle = Ui(Target, Function()
+                                                      If Not Grid.Rows(Row).Displayed Then Grid.FirstDisplayedScrollingRowIndex = Row
+                                                      Return Grid.GetCellDisplayRectangle(Column, Row, False)
+                                                  End Function)
+        MouseClick(Target, Grid, New Drawing.Point(Box.X + Box.Width \ 2, Box.Y + Box.Height \ 2), 2)
+    End Sub
+
+    ''' <summary>Lets the program's thread take the input sent (the X server has made its events when XSync returns).</summary>
+    Private Sub Delivered(ByVal Target As Form)
+        XSync(Display, 0)
+        ' Mono moves the focus through the X server too, so what the input does comes back in more than one round.
+        For Round As Integer = 1 To 3
+            Thread.Sleep(100)
+            If Not Running Then Return
+            Dim Taken As New ManualResetEvent(False)
+            Post(Target, Sub()
+                             Application.DoEvents()
+                             Taken.Set()
+                         End Sub)
+            ' A window that the input opened runs its own loop inside DoEvents: the input has been taken then too.
+            If Not Taken.WaitOne(1000) Then Return
+        Next
     End Sub
 
     ''' <summary>
     ''' Clicks a button, menu item or tool-strip item of a form once it is the active one, without waiting for what
-    ''' it opens. A tool-strip button gets the mouse events of a click on its strip: Mono raises the strip's
-    ''' ItemClicked, which the ledgers and the history handle, only from these; PerformClick raises only the item's Click.
+    ''' it opens. A tool-strip button is clicked with the mouse on its strip: Mono raises the strip's ItemClicked,
+    ''' which the ledgers and the history handle, only from the mouse; PerformClick raises only the item's Click.
     ''' </summary>
     Public Sub Click(ByVal Target As Form, ByVal Item As Object)
+        If TypeOf Item Is ToolStripButton Then
+            Dim Button As ToolStripButton = DirectCast(Item, ToolStripButton)
+            Dim Bounds As Drawing.Rectangle = Ui(Target, Function() Button.Bounds)
+            MouseClick(Target, Button.Owner, New Drawing.Point(Bounds.X + Bounds.Width \ 2, Bounds.Y + Bounds.Height \ 2))
+            Return
+        End If
         Activate(Target)
         Post(Target, Sub()
-                         If TypeOf Item Is ToolStripButton Then
-                             Dim Button As ToolStripButton = DirectCast(Item, ToolStripButton)
-                             Dim Args As New MouseEventArgs(MouseButtons.Left, 1, Button.Bounds.X + Button.Bounds.Width \ 2, Button.Bounds.Y + Button.Bounds.Height \ 2, 0)
-                             For Each Handler As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
-                                 GetType(Control).GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Button.Owner, {Args})
-                             Next
-                         ElseIf TypeOf Item Is ToolStripItem Then
+                         If TypeOf Item Is ToolStripItem Then
                              DirectCast(Item, ToolStripItem).PerformClick()
                          Else
                              DirectCast(Item, Button).PerformClick()

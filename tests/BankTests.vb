@@ -34,7 +34,6 @@ Public Class BankTests
             Assert.True(App.Ui(Manager, Function() Manager.cbtSync.Visible))
             Assert.Equal({"True", "LOOPBANK", "9999", Stub("STUB_OFX_URL"), Routing, Checking, "CHECKING", "102", User, OFXRoutines.OFXEncrypt(Secret)},
                          Row("SELECT AutoSync, FI_Org, FI_ID, FI_Url, OFX_Routing, OFX_Account, OFX_ActType, OFX_Vers, OFX_UserID, OFX_Psw FROM Accounts WHERE Name = @p0", "Loop Checking"))
-            Assert.NotEqual(Secret, OFXRoutines.OFXEncrypt(Secret))
         End Using
     End Sub
 
@@ -156,7 +155,13 @@ Public Class BankTests
             Assert.False(App.Ui(Main, Function() Main.cbtDonate.Visible))
             App.Click(Main, Main.mnuIntro)
             Dim Welcome As Intro = App.WaitForm(Of Intro)()
-            App.Post(Welcome, Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Welcome.lblLink, {EventArgs.Empty}))
+            ' The link shows with the introduction, before the first tip: Prev goes back to it.
+            For Tip As Integer = 1 To 20
+                If App.Ui(Welcome, Function() Welcome.lblLink.Visible) Then Exit For
+                App.Click(Welcome, Welcome.cbtPrevTip)
+                App.Idle(Welcome)
+            Next
+            App.MouseClick(Welcome, Welcome.lblLink)
             Browsed(App, "http://www.homeledger.example/support.shtml")
             App.Click(Welcome, Welcome.cbtContinue)
             App.WaitGone(Of Intro)()

@@ -22,15 +22,20 @@ Public NotInheritable Class Budget
 
     ''' <summary>Goes through the first start: owner name, Intro ("don't show again"), and the wizard.</summary>
     Public Shared Sub FirstStart(ByVal App As AppDriver)
+        Welcome(App)
+        Wizard(App, Name)
+        Assert.Contains("reconcile", App.Answer("No"))
+        App.WaitForm(Of BeginPrompt)()
+    End Sub
+
+    ''' <summary>The first start up to the wizard: owner name, Intro ("don't show again").</summary>
+    Public Shared Sub Welcome(ByVal App As AppDriver)
         Dim Info As GetUserInfo = App.WaitForm(Of GetUserInfo)()
         App.Type(Info, Info.txbName, Owner)
         App.Click(Info, Info.cbtContinue)
         Dim Welcome As Intro = App.WaitForm(Of Intro)()
         App.Ui(Welcome, Sub() Welcome.chbDontShow.Checked = True)
         App.Click(Welcome, Welcome.cbtContinue)
-        Wizard(App, Name)
-        Assert.Contains("reconcile", App.Answer("No"))
-        App.WaitForm(Of BeginPrompt)()
     End Sub
 
     ''' <summary>The nine steps of Initialize with two checking accounts, a credit account, cash, two income and three expense categories.</summary>

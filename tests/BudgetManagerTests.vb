@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Mono.Data.Sqlite
 Imports TelleVia
 
@@ -225,6 +224,13 @@ Public Class BudgetManagerTests
             Assert.Contains(Rows, Function(r) r(0) = "Budget Allocation (manual)")
             Assert.Contains(Rows, Function(r) r(0) = "Adjustment for: Groceries")
             Assert.Equal(Left, CDec(Rows.Last()(1)))
+            ' A double-click on the spending opens it for change.
+            Dim Spent As Integer = Array.FindIndex(Rows, Function(r) r(0) = "Adjustment for: Groceries")
+            App.DoubleClickCell(Ledger, Ledger.dgvLedger, App.Ui(Ledger, Function() Ledger.dgvLedger.Columns("TrDesc").Index), Spent)
+            Dim Change As TransChange = App.Loaded(Of TransChange)()
+            Assert.Equal("Adjustment for: Groceries", App.Text(Change, Change.txbDescription))
+            App.Click(Change, Change.cbtClose)
+            App.WaitGone(Of TransChange)()
 
             ' Statistics from a month back: whole weeks only, so the start moves to four weeks back.
             App.Ui(Mgr, Sub() CategoryButton(Mgr, "Groceries").Checked = True)
@@ -254,6 +260,15 @@ Public Class BudgetManagerTests
             App.WaitGone(Of PrintPreviewDialog)()
             App.Click(Printable, App.Ui(Printable, Function() Printable.pnlToolbar.Controls.OfType(Of Button).Single(Function(b) b.Text = "Copy")))
             Assert.Contains("copied to your system clipboard", App.Ok())
+            ' Printed, each page holds its strip of the drawn report whole: the image's width and height in inches fit the page.
+            Dim Pdf As String = HelpTests.PrintToPdf(App, Printable)
+            Dim Page As Double() = System.Text.RegularExpressions.Regex.Match(HelpTests.Output("pdfinfo", """" & Pdf & """"), "Page size:\s+([\d.]+) x ([\d.]+) pts").Groups.Cast(Of System.Text.RegularExpressions.Group).Skip(1).Select(Function(g) CDbl(g.Value) / 72).OrderByDescending(Function(d) d).ToArray
+            Dim Images As String()() = HelpTests.Output("pdfimages", "-list """ & Pdf & """").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Skip(2).Select(Function(l) l.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)).ToArray
+            Assert.NotEmpty(Images)
+            For Each Image As String() In Images
+                Assert.InRange(CDbl(Image(3)) / CDbl(Image(12)), 1, Page(0))
+                Assert.InRange(CDbl(Image(4)) / CDbl(Image(13)), 1, Page(1))
+            Next
             Dim Copied As String = App.Ui(Printable, Function() Clipboard.GetText())
             Assert.Contains(vbCr & "Groceries" & vbTab & "0.00" & vbTab & "0.00" & vbTab & Format(Left, "n") & vbTab & "100.00" & vbTab & "Weekly" & vbTab & "100.00", Copied)
             Assert.Contains(vbCr & "Salary" & vbTab & vbTab & "0.00" & vbTab & vbTab & "2,000.00" & vbTab & "Monthly", Copied)
@@ -391,8 +406,7 @@ Public Class BudgetManagerTests
 
     ''' <summary>Double-clicks a control (the user's double-click on a label of a row).</summary>
     Private Shared Sub DoubleClick(ByVal App As AppDriver, ByVal Target As Form, ByVal Item As Control)
-        App.Activate(Target)
-        App.Post(Target, Sub() GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Item, {EventArgs.Empty}))
+        App.MouseClick(Target, Item, 2)
     End Sub
 
     ''' <summary>Types an amount into a category's box of an adjustment column and leaves it, as Tab does.</summary>

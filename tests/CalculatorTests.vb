@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports TelleVia
 
 ''' <summary>The calculator: Tools > Calculator, the Post Transaction button and F8 in the reconciliation's cash box.</summary>
@@ -88,7 +87,8 @@ Public Class CalculatorTests
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             App.Click(Main, Main.mnuRecon)
             Dim Entry As ReconEntry = App.Loaded(Of ReconEntry)()
-            App.Post(Entry, Sub() ReconTests.Raise(Entry.txbCash, "OnKeyDown", New KeyEventArgs(Windows.Forms.Keys.F8)))
+            App.Ui(Entry, Sub() Entry.txbCash.Focus())
+            App.Key(Entry, "F8")
             Dim Calc As Calculator = OpenedCalculator(App)
             Keys(App, Calc, "19.99*3")
             App.Click(Calc, Calc.CalcCapture)
@@ -102,17 +102,13 @@ Public Class CalculatorTests
         If AppDriver.InParent() Then Return
         Using App As AppDriver = ReconTests.OpenBudget()
             Dim Calc As Calculator = OpenFromMenu(App)
-            ' The form previews the keys (KeyPreview): characters go to its KeyPress handler, Enter and Delete to ProcessCmdKey.
-            For Each Key As Char In "12,5+7.25x2"
-                App.Ui(Calc, Sub() ReconTests.Raise(Calc, "OnKeyPress", New KeyPressEventArgs(Key)))
+            ' The form previews the keys (KeyPreview): characters go to its KeyPress handler.
+            For Each Key As String In {"1", "2", "comma", "5", "KP_Add", "7", "period", "2", "5", "x", "2", "equal"}
+                App.Key(Calc, Key)
             Next
-            CommandKey(App, Calc, Windows.Forms.Keys.Enter)
-            Assert.Equal("39.5", App.Text(Calc, Calc.txbDisplay))
-            App.Ui(Calc, Sub() ReconTests.Raise(Calc, "OnKeyPress", New KeyPressEventArgs("c"c)))
-            Assert.Equal("0", App.Text(Calc, Calc.txbDisplay))
-            App.Ui(Calc, Sub() ReconTests.Raise(Calc, "OnKeyPress", New KeyPressEventArgs("8"c)))
-            CommandKey(App, Calc, Windows.Forms.Keys.Delete)
-            Assert.Equal("0", App.Text(Calc, Calc.txbDisplay))
+            App.WaitUntil(Function() App.Text(Calc, Calc.txbDisplay) = "39.5", "39.5 shown")
+            App.Key(Calc, "c")
+            App.WaitUntil(Function() App.Text(Calc, Calc.txbDisplay) = "0", "the display cleared")
         End Using
     End Sub
 
@@ -146,10 +142,6 @@ Public Class CalculatorTests
             App.Click(Calc, Target)
             App.Idle(Calc)
         Next
-    End Sub
-
-    Private Shared Sub CommandKey(ByVal App As AppDriver, ByVal Calc As Calculator, ByVal Key As Windows.Forms.Keys)
-        App.Ui(Calc, Sub() GetType(Calculator).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Calc, {New Message, Key}))
     End Sub
 
 End Class

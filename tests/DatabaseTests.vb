@@ -65,6 +65,25 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub WizardBalanceThatIsNoNumberIsRefusedAndCanBeCorrected()
+        If AppDriver.InParent() Then Return
+        AppDriver.FreshInstall()
+        Using App As New AppDriver
+            Budget.Welcome(App)
+            Dim Setup As Initialize = App.WaitForm(Of Initialize)()
+            App.Click(Setup, Setup.cbtNext)
+            Dim Accounts As InitAccounts = App.Loaded(Of InitAccounts)()
+            App.Type(Accounts, Accounts.txbAcctName, "Test Acct")
+            App.Type(Accounts, Accounts.txbBalance, "abc")
+            App.Blur(Accounts, Accounts.txbBalance)
+            Assert.Equal("Balance must be a numerical value.", App.Ok())
+            App.Type(Accounts, Accounts.txbBalance, "250")
+            App.Click(Accounts, Accounts.cbtSave)
+            App.WaitUntil(Function() App.Ui(Accounts, Function() Accounts.lsbAccounts.Items.Cast(Of String).Contains("Test Acct      ($250.00)")), "the account with the corrected balance")
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NextStartAsksThePasswordAndPostsTheWeeklyAllotments()
         If AppDriver.InParent() Then Return
         Budget.Restore()
@@ -106,14 +125,13 @@ Public Class DatabaseTests
             Sql.AppendFormat("ALTER TABLE {0} DROP COLUMN {1};", Column.Split("."c))
         Next
         If Version = "2.2" Then
-            Sql.Append("UPDATE Vitals SET Val = '2.2'; INSERT INTO Vitals VALUES ('Crystal', 'qnf');")
+            Sql.Append("UPDATE Vitals SET Val = '2.2';")
             Sql.Append("INSERT INTO Reconciliations (Recon_ID, ReconDate, FreeAssets, FAChange, MissedExp, LastTransID) VALUES (1001, @p0, 1000, 125, -25, 1001);")
         Else
             Sql.Append("ALTER TABLE Reconciliations DROP COLUMN BudAssumptions; ALTER TABLE Reconciliations DROP COLUMN MissedExp; ALTER TABLE Reconciliations DROP COLUMN FAChange;")
             Sql.Append("ALTER TABLE Reconciliations ADD COLUMN Difference CURRENCY NOT NULL DEFAULT 0; ALTER TABLE Reconciliations ADD COLUMN ReconAssets CURRENCY NOT NULL DEFAULT 0;")
             Sql.Append("INSERT INTO Reconciliations (Recon_ID, ReconDate, FreeAssets, ReconAssets, Difference, LastTransID) VALUES (1001, @p0, 1000, 900, 25, 1001);")
             Sql.Append(If(Version = "2.1", "UPDATE Vitals SET Val = '2.1';", "DROP TABLE Vitals; ALTER TABLE Categories DROP COLUMN Per_Start;"))
-            UpdateSettingsFile("Crystal", Name, "qnf", 3, False, UserConfigFile)
         End If
         Sql.Append("INSERT INTO Accounts (Act_ID, Name, Type, List_Position, IsPreferred, Created, Modified) VALUES (201, 'Old Checking', 'Checking', 1, 1, @p0, @p0);")
         Sql.Append("INSERT INTO Categories (CatInc_ID, Type, Name, Per_Allotment, Periodicity, List_Position, Created, Modified" & If(Version = "2.0", ")", ", Per_Start)") &
@@ -122,6 +140,9 @@ Public Class DatabaseTests
         Sql.Append("INSERT INTO Trans_Account VALUES (1001, 1001, 201, 600, '', 1, 1); INSERT INTO Trans_Category VALUES (1001, 1001, 101, 600);")
         Sql.Append("INSERT INTO Allotments VALUES (1001, 201, @p1, 70, 1);")
         Query(Db, Sql.ToString, Today.AddDays(-3).ToString("yyyy-MM-dd HH:mm:ss"), Today.ToString("yyyy-MM-dd HH:mm:ss"))
+        ' The password as the program saves it for the file's version: in UserConfig below 2.2, in Vitals from 2.2.
+        PublicVariables.pblUsrConfigFile = UserConfigFile
+        PublicRoutines.SavePassword(Name, Activator.CreateInstance(GetType(PublicRoutines).Assembly.GetType("System.Data.OleDb.OleDbConnection"), "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Db), "old")
         UpdateSettingsFile("BudgetVersion", Name, AppDriver.ConfigHome & "\" & AppDriver.SettingsFolder & "\" & Name & ".mdb", 3, False, UserConfigFile)
     End Sub
 

@@ -3,14 +3,10 @@ Imports TelleVia
 ''' <summary>Help documents, a form's help button, deleting and browsing budget versions, printing.</summary>
 Public Class HelpTests
 
-    ''' <summary>Clicks a line of a help document as the mouse does: the click puts the caret there, then MouseClick runs.</summary>
+    ''' <summary>Clicks a line of a help document with the mouse: the click puts the caret there, then MouseClick runs.</summary>
     Private Shared Sub ClickLine(ByVal App As AppDriver, ByVal View As HelpView, ByVal Line As String)
-        App.Ui(View, Sub()
-                         Dim Box As RichTextBox = View.rtbDocView
-                         Box.Select(Box.Text.IndexOf(Line) + 2, 0)
-                         Dim Where As Drawing.Point = Box.GetPositionFromCharIndex(Box.SelectionStart)
-                         GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Box, {New MouseEventArgs(MouseButtons.Left, 1, Where.X, Where.Y, 0)})
-                     End Sub)
+        Dim Where As Drawing.Point = App.Ui(View, Function() View.rtbDocView.GetPositionFromCharIndex(View.rtbDocView.Text.IndexOf(Line) + 2))
+        App.MouseClick(View, View.rtbDocView, Where + New Drawing.Size(1, 4))
     End Sub
 
     ''' <summary>True when the caret is on the chapter's heading (after the contents) and the heading is in view.</summary>
@@ -123,18 +119,39 @@ Public Class HelpTests
         Using App As AppDriver = Budget.Open()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             App.Click(Main, Main.mnuPrintLedger)
-            Dim Sheet As PrintableFormat = App.WaitForm(Of PrintableFormat)()
-            App.Click(Sheet, Sheet.cbtPrint)
-            Dim Dialog As Form = App.WaitFor(Function(f) f.GetType.Assembly Is GetType(Form).Assembly AndAlso f.Text = "Print", "the print dialog")
-            Assert.Equal("PDF", App.Ui(Dialog, Function() Dialog.Controls.OfType(Of GroupBox).First.Controls.OfType(Of ComboBox).Single.Text))
-            ' The stand-in printer (stubs/printer.sh) writes each job as a PDF file into the printing user's folder.
-            Dim Spool As String = Path.Combine("/var/spool/cups-pdf", Environment.UserName)
-            Dim Before As String() = If(Directory.Exists(Spool), Directory.GetFiles(Spool), {})
-            App.Click(Dialog, App.Ui(Dialog, Function() Dialog.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK")))
-            App.Timeout = TimeSpan.FromSeconds(60)
-            ' A finished PDF whose page carries the drawn ledger sheet (an image).
-            App.WaitUntil(Function() Directory.Exists(Spool) AndAlso Directory.GetFiles(Spool, "*.pdf").Except(Before).Select(AddressOf File.ReadAllText).Any(Function(Pdf) Pdf.Contains("/Image") AndAlso Pdf.Contains("%%EOF")), "a printed PDF")
+            PrintToPdf(App, App.WaitForm(Of PrintableFormat)())
         End Using
     End Sub
+
+    ''' <summary>Prints a printable form through its Print button and the print dialog to the PDF printer; returns the printed file.</summary>
+    Friend Shared Function PrintToPdf(ByVal App As AppDriver, ByVal Sheet As PrintableFormat) As String
+        App.Click(Sheet, Sheet.cbtPrint)
+        Dim Dialog As Form = App.WaitFor(Function(f) f.GetType.Assembly Is GetType(Form).Assembly AndAlso f.Text = "Print", "the print dialog")
+        Assert.Equal("PDF", App.Ui(Dialog, Function() Dialog.Controls.OfType(Of GroupBox).First.Controls.OfType(Of ComboBox).Single.Text))
+        ' The stand-in printer (stubs/printer.sh) writes each job as a PDF file into the printing user's folder.
+        Dim Spool As String = Path.Combine("/var/spool/cups-pdf", Environment.UserName)
+        Dim Before As String() = If(Directory.Exists(Spool), Directory.GetFiles(Spool), {})
+        App.Click(Dialog, App.Ui(Dialog, Function() Dialog.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK")))
+        App.Timeout = TimeSpan.FromSeconds(60)
+        ' A finished PDF whose page carries the drawn sheet (an image).
+        Dim Printed As String = Nothing
+        App.WaitUntil(Function()
+                          If Directory.Exists(Spool) Then Printed = Directory.GetFiles(Spool, "*.pdf").Except(Before).FirstOrDefault(Function(Pdf) File.ReadAllText(Pdf).Contains("/Image") AndAlso File.ReadAllText(Pdf).Contains("%%EOF"))
+                          Return Printed IsNot Nothing
+                      End Function, "a printed PDF")
+        Return Printed
+    End Function
+
+    ''' <summary>What a command of this machine prints (poppler's pdfinfo and pdfimages).</summary>
+    Friend Shared Function Output(ByVal Command As String, ByVal Arguments As String) As String
+        Dim Info As New Diagnostics.ProcessStartInfo(Command, Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        ' The program declares its own System.Diagnostics.Process (stubs/Process.vb), so the runtime's is looked up.
+        Dim Runtime As Type = GetType(Diagnostics.ProcessStartInfo).Assembly.GetType("System.Diagnostics.Process")
+        Using Run As IDisposable = DirectCast(Runtime.GetMethod("Start", {GetType(Diagnostics.ProcessStartInfo)}).Invoke(Nothing, {Info}), IDisposable)
+            Dim Text As String = CType(Run, Object).StandardOutput.ReadToEnd
+            CType(Run, Object).WaitForExit()
+            Return Text
+        End Using
+    End Function
 
 End Class

@@ -23,6 +23,7 @@ Public Class ImportTests
         If TypeOf Chooser Is UploadTXT Then
             Dim Txt As UploadTXT = DirectCast(Chooser, UploadTXT)
             Assert.StartsWith("Main Checking", App.Text(Txt, Txt.cmbAccounts))
+            Assert.NotNull(App.Ui(Txt, Function() Txt.pcbTemplate.Image))
             App.Ui(Txt, Sub() Txt.chbLabelRow.Checked = Labels)
             App.Type(Txt, Txt.txbFilePath, FilePath)
             App.Click(Txt, Txt.cbtUpload)
@@ -85,6 +86,25 @@ Public Class ImportTests
             Post(App, Main, Import(App, Main, Main.mnuTXT, WriteFile("bank.txt", Lines)))
             Dim Labelled As String = WriteFile("labelled.txt", {"Date" & vbTab & "Tracking" & vbTab & "Description" & vbTab & "Amount"}.Concat(Lines).ToArray)
             Again(App, Main, Main.mnuTXT, Labelled, True)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RowTickedSkipIsLeftOut()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            Dim Grid As UploadTransTemplate = Import(App, Main, Main.mnuTXT, WriteFile("skip.txt", TextLine(Day1, "101", "Grocer", "-20.00"), TextLine(Day2, "", "Paycheck", "500.00")))
+            ' Skip ticked on the expense with the mouse, then on to another row's cell.
+            For Each Cell In {New With {.Col = Grid.colSkip, .Row = 0}, New With {.Col = Grid.colDescription, .Row = 1}}
+                Dim Box As Drawing.Rectangle = App.Ui(Grid, Function() Grid.dgvTemplate.GetCellDisplayRectangle(Cell.Col.Index, Cell.Row, False))
+                App.MouseClick(Grid, Grid.dgvTemplate, New Drawing.Point(Box.X + Box.Width \ 2, Box.Y + Box.Height \ 2))
+            Next
+            Assert.Equal({"True", "False"}, Column(App, Grid, Grid.colSkip))
+            App.Click(Grid, Grid.cbtUpload)
+            Assert.Equal("Import complete", App.Ok())
+            App.WaitGone(Of UploadTransTemplate)()
+            Assert.Equal(Budget.Checking1 + 500D, TransactionTests.Db(TransactionTests.ActSum, "Main Checking"))
         End Using
     End Sub
 

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Runtime.InteropServices
 Imports Mono.Data.Sqlite
 Imports TelleVia
@@ -48,6 +47,31 @@ Public Class ReconTests
             Assert.True(App.Ui(Recon, Function() Recon.lblFirstRecon.Visible))
             Assert.Equal(Money(CheckingBal + 100 - CreditBal - Budgeted - Undistributed - TBB - 110) & "|$0.00|$0.00|" &
                          Money(FreeExpenses) & "|" & Money(Receipts - IncomeAllotted - TBB - 110), Figures(App, Recon))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WizardNonNumberIsReportedOnceAndCanBeCorrected()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = OpenBudget()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            App.Click(Main, Main.mnuRecon)
+            Dim Entry As ReconEntry = App.Loaded(Of ReconEntry)()
+            App.Click(Entry, Entry.cbtEIWizard)
+            Dim Wizard As ReconEarlyIncWizard = App.Loaded(Of ReconEarlyIncWizard)()
+            Dim Boxes As List(Of TextBox) = App.Ui(Wizard, Function() Wizard.pnlMain.Controls.OfType(Of TextBox).ToList)
+            TypeIn(App, Wizard, Boxes(0), "2000")
+            TypeIn(App, Wizard, Boxes(1), "x1")
+            App.MouseClick(Wizard, Boxes(0))
+            Assert.Contains("non-numeric value in the Salary row", App.Ok())
+            ' Once: the bad box has the focus for its correction, and no message follows.
+            Threading.Thread.Sleep(500)
+            App.Idle(Wizard)
+            Assert.DoesNotContain(App.Forms, Function(f) f.GetType.Name = "MessageBoxForm")
+            Assert.True(App.Ui(Wizard, Function() Boxes(1).Focused))
+            App.Type(Wizard, Boxes(1), "40")
+            App.MouseClick(Wizard, Boxes(0))
+            App.WaitUntil(Function() App.Text(Wizard, Wizard.txbTotalEarly) = "$1,960.00", "the corrected total")
         End Using
     End Sub
 
@@ -107,6 +131,10 @@ Public Class ReconTests
             Assert.Equal("$25.00", App.Text(Details, Details.lblNew))
             Assert.Equal({"1005|Parking fine|($25.00)|Main Checking", "TOTAL|($25.00)|"}, Rows(App, Details, Details.dgvLedger, "TrDesc", "TrExp", "TrAccount").Select(
                          Function(r, i) If(i = 0, App.Ui(Details, Function() CStr(Details.dgvLedger("TrID", 0).FormattedValue)) & "|", "") & r))
+            ' A double-click on the expense opens it for change.
+            App.DoubleClickCell(Details, Details.dgvLedger, App.Ui(Details, Function() Details.dgvLedger.Columns("TrDesc").Index), 0)
+            Dim Change As TransChange = App.Loaded(Of TransChange)()
+            Assert.Equal("Parking fine", App.Text(Change, Change.txbDescription))
         End Using
     End Sub
 
@@ -150,17 +178,18 @@ Public Class ReconTests
             Assert.Equal({"$500.00|$450.00|$50.00", "$500.00|$450.00|$50.00"}, Rows(App, Undistributed, Undistributed.dgvBvDInc, "colBudgeted", "colDistributed", "colBalance"))
             Assert.Equal(Format(Today, "M/d/yyyy"), Rows(App, Undistributed, Undistributed.dgvBvDInc, "colDate")(0))
             ' Clicking a day lists that day's allotments.
-            App.Activate(Undistributed)
-            App.Post(Undistributed, Sub()
-                                          Undistributed.dgvBvDInc.CurrentCell = Undistributed.dgvBvDInc("colBudgeted", 0)
-                                          Raise(Undistributed.dgvBvDInc, "OnCellContentClick", New DataGridViewCellEventArgs(1, 0))
-                                      End Sub)
+            Dim Day As Drawing.Rectangle = App.Ui(Undistributed, Function() Undistributed.dgvBvDInc.GetCellDisplayRectangle(1, 0, False))
+            App.MouseClick(Undistributed, Undistributed.dgvBvDInc, New Drawing.Point(Day.X + 8, Day.Y + Day.Height \ 2))
             Dim Allotments As TransLedger = App.Loaded(Of TransLedger)()
             Assert.Equal({"Expense -- Manual allotment|$150.00|Groceries", "Expense -- Manual allotment|$300.00|Rent", "Income -- Manual allotment|$500.00|Salary"},
                          Rows(App, Allotments, Allotments.dgvLedger, "TrDescr", "TrAmt", "TrCat"))
             App.Click(Calc, Calc.cbtDtTBBud)
             Dim ToBudget As ReconTBB = App.Loaded(Of ReconTBB)()
             Assert.Equal({"Salary|Monthly|" & TBB, "Gifts|Monthly|$0.00", "TOTAL||" & TBB}, Rows(App, ToBudget, ToBudget.dgvRTBB, "colIncome", "colPeriodicity", "colTBBudg"))
+            ' A double-click on an income source opens it for change.
+            App.DoubleClickCell(ToBudget, ToBudget.dgvRTBB, App.Ui(ToBudget, Function() ToBudget.dgvRTBB.Columns("colIncome").Index), 0)
+            Dim Source As CategChange = App.Loaded(Of CategChange)()
+            Assert.Equal("Salary", App.Text(Source, Source.txbCatName))
         End Using
     End Sub
 
@@ -184,7 +213,7 @@ Public Class ReconTests
             Assert.Equal({"1005|Bonus|$120.00", "1006|Refund|$80.00", "|Allocation of receipt #1005: Gifts|($50.00)", "|TOTAL|$150.00"}, Listed.Take(4))
             Assert.Equal("|New Unbudgeted Income|$150.00", Listed.Last)
             ' Double-clicking a receipt opens it for change.
-            App.Post(Details, Sub() Raise(Details.dgvLedger, "OnCellContentDoubleClick", New DataGridViewCellEventArgs(2, 1)))
+            App.DoubleClickCell(Details, Details.dgvLedger, 2, 1)
             Dim Change As TransChange = App.Loaded(Of TransChange)()
             Assert.Equal("Refund", App.Text(Change, Change.txbDescription))
             App.Click(Change, Change.cbtClose)
@@ -255,13 +284,15 @@ Public Class ReconTests
             Assert.Equal("Screen refreshed", App.Ok())
             App.Click(Recon, Recon.cbtInstructions)
             Assert.StartsWith("Instructions:", App.Text(Recon, Recon.rtbInfo))
-            App.Click(Recon, Recon.cbtHideHelp)
-            App.Idle(Recon)
+            ' Hidden and shown again, the help pane and the form have their widths back.
+            Dim Widths As Func(Of String) = Function() App.Ui(Recon, Function() Recon.Width & " " & Recon.splMain.Panel1.Width & " " & Recon.splMain.Panel2.Width)
+            Dim Before As String = Widths()
+            App.MouseClick(Recon, Recon.cbtHideHelp)
             Assert.True(App.Ui(Recon, Function() Recon.splMain.Panel1Collapsed AndAlso Recon.cbtShowHelp.Visible))
-            App.Click(Recon, Recon.cbtShowHelp)
-            App.Idle(Recon)
+            App.MouseClick(Recon, Recon.cbtShowHelp)
             Assert.False(App.Ui(Recon, Function() Recon.splMain.Panel1Collapsed OrElse Recon.cbtShowHelp.Visible))
-            App.Click(Recon, Recon.cbtUsrManual)
+            Assert.Equal(Before, Widths())
+            VersionTests.ClickShown(App, Recon, Recon.cbtUsrManual, New Drawing.Size(26, 26))
             App.WaitForm(Of HelpView)()
         End Using
     End Sub
@@ -350,8 +381,7 @@ Public Class ReconTests
 
     ''' <summary>Clicks a step number or Adjust and returns the ReconAction it opens.</summary>
     Private Shared Function Choose(ByVal App As AppDriver, ByVal Recon As ReconMain, ByVal Item As Control) As ReconAction
-        App.Activate(Recon)
-        App.Post(Recon, Sub() Raise(Item, "OnClick", EventArgs.Empty))
+        App.MouseClick(Recon, Item)
         Return App.Loaded(Of ReconAction)()
     End Function
 
@@ -406,11 +436,6 @@ Public Class ReconTests
     Friend Shared Sub PressInDialog(ByVal App As AppDriver, ByVal Dialog As Form, ByVal Item As Button, ByVal Main As MainScreen)
         App.Activate(Main)
         App.Post(Dialog, Sub() Item.PerformClick())
-    End Sub
-
-    ''' <summary>Raises a control's event through its protected On... method, as the user's action does.</summary>
-    Friend Shared Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
-        Target.GetType.GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {Args.GetType}, Nothing).Invoke(Target, {Args})
     End Sub
 
     Private Delegate Function XErrorHandler(ByVal Display As IntPtr, ByVal ErrorEvent As IntPtr) As Integer

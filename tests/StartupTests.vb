@@ -197,11 +197,12 @@ Public Class StartupTests
 
             App.Click(Main, Main.mnuAbout)
             Dim Info As About = App.WaitForm(Of About)()
-            Assert.Contains("Version 2.2.7", App.Text(Info, Info.rtbInfo))
-            Dim Licence As String = App.Text(Info, Info.rtbLicense)
-            Assert.Contains(Budget.Owner, Licence)
-            Assert.Contains("Registration Key:  " & Setting("ValCode"), Licence)
-            Assert.Contains("License #:  30-day Trial", Licence)
+            ' Each of the code's lines on a line of its own.
+            Dim Lines As String() = App.Ui(Info, Function() Info.rtbInfo.Lines)
+            Assert.EndsWith("(personal budgeting software)", Lines(0))
+            Assert.Equal({"", "Version 2.2.7", "", "Copyright"}, {Lines(1), Lines(2), Lines(3), Lines(4).Substring(0, 9)})
+            Assert.StartsWith("Personal budgeting", Lines(6))
+            Assert.Equal({Budget.Owner, "Registration Key:  " & Setting("ValCode"), "License #:  30-day Trial"}, App.Ui(Info, Function() Info.rtbLicense.Lines))
             App.Click(Info, Info.cbtReadMe)
             Dim ReadMe As HelpView = DirectCast(App.WaitFor(Function(f) f.Text = "Read Me", "Read Me"), HelpView)
             Assert.Contains("Read Me", App.Text(ReadMe, ReadMe.rtbDocView))

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Mono.Data.Sqlite
 Imports TelleVia
 
@@ -105,14 +104,14 @@ Public Class TransactionTests
             Save(App, Post, "Main Checking", "", "100", "Card payment")
             Assert.Equal(Budget.Checking1 + 900D, Db(ActSum, "Main Checking"))
             Assert.Equal(-Budget.Credit + 100D, Db(ActSum, "Visa"))
-            ' Expense of 90 split: Groceries 30 (the remainder), Rent 40, Fun 20.
+            ' Expense of 90 split: Groceries 30 (the remainder), Rent 40, Fun 20, typed into the amount boxes that Multiple shows.
             Pick(App, Post, Post.cmbCategory, "Groceries")
-            App.Ui(Post, Sub() Post.chbSubdivide.Checked = True)
+            App.MouseClick(Post, Post.chbSubdivide)
             Pick(App, Post, Post.cmbSubCategory2, "Rent")
             Pick(App, Post, Post.cmbSubCategory3, "Fun")
             Fill(App, Post, Post.txbAmount, "90")
-            Fill(App, Post, Post.txbSubAmount2, "40")
-            Fill(App, Post, Post.txbSubAmount3, "20")
+            App.KeyIn(Post, Post.txbSubAmount2, "40")
+            App.KeyIn(Post, Post.txbSubAmount3, "20")
             Assert.Equal("$30.00", App.Text(Post, Post.txbSubAmount1))
             Save(App, Post, "Main Checking", "", "90", "Shopping")
             Assert.Equal({30D, 40D, 20D}, {"Groceries", "Rent", "Fun"}.Select(Function(c) Db(CatSum, c)))
@@ -327,11 +326,8 @@ Public Class TransactionTests
 
     ''' <summary>Double-clicks a ledger row, as the mouse does; waits for what it does unless it opens a window.</summary>
     Private Shared Sub DoubleClick(ByVal App As AppDriver, ByVal Ledger As TransLedger, ByVal Row As Integer, ByVal Opens As Boolean)
-        Dim Act As Action = Sub()
-                                Ledger.dgvLedger.CurrentCell = Ledger.dgvLedger(Ledger.TrDescr.Index, Row)
-                                GetType(DataGridView).GetMethod("OnCellContentDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Ledger.dgvLedger, {New DataGridViewCellEventArgs(Ledger.TrDescr.Index, Row)})
-                            End Sub
-        If Opens Then App.Post(Ledger, Act) Else App.Ui(Ledger, Act)
+        App.DoubleClickCell(Ledger, Ledger.dgvLedger, Ledger.TrDescr.Index, Row)
+        If Not Opens Then App.Idle(Ledger)
     End Sub
 
     <Fact>

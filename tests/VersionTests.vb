@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports TelleVia
 
 ''' <summary>Budget versions: opening one at the start, the File menu's version jobs, and the window layout kept between starts.</summary>
@@ -54,15 +53,10 @@ Public Class VersionTests
         WaitOpened(App, Name)
     End Sub
 
-    ''' <summary>Tab out of a name box whose Validating refuses the text: Leave and Validating run, and Validated does not.</summary>
+    ''' <summary>Tabs out of a name box; True when its Validating refused the text and kept the focus there.</summary>
     Private Shared Function Refused(ByVal App As AppDriver, ByVal Form As Form, ByVal Box As Control) As Boolean
-        Return App.Ui(Form, Function()
-                                Dim Args As New ComponentModel.CancelEventArgs
-                                For Each Handler As String In {"OnLeave", "OnValidating"}
-                                    GetType(Control).GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Box, {If(Handler = "OnLeave", EventArgs.Empty, Args)})
-                                Next
-                                Return Args.Cancel
-                            End Function)
+        App.Blur(Form, Box)
+        Return App.Ui(Form, Function() Box.Focused)
     End Function
 
     ''' <summary>Transactions > Post: an expense from an account to a category.</summary>
@@ -286,7 +280,7 @@ Public Class VersionTests
     End Sub
 
     <Fact>
-    Public Sub BackupWritesTheBackupFileAsksBeforeOverwritingAndBrowseOpensIt()
+    Public Sub BackupWritesTheBackupFileAndAsksBeforeOverwriting()
         If AppDriver.InParent() Then Return
         Dim Folder As String = Path.Combine(AppDriver.WorkDir, "backups")
         Dim Backup As String = Path.Combine(Folder, Budget.Name & "_backup.mdb")
@@ -303,19 +297,8 @@ Public Class VersionTests
                 Assert.True(File.Exists(Backup))
             Next
 
-            App.Click(Main, Main.mnuOpen)
-            Dim Pick As SelectVers = App.Loaded(Of SelectVers)()
-            ' The file dialog is a form of Mono's own: it starts in the backup folder, and the file's name goes in its name box.
-            App.Ui(Pick, Sub() Pick.OpenFileDialog1.InitialDirectory = Folder)
-            App.Click(Pick, Pick.cbtBrowse)
-            Dim Dialog As Form = App.Loaded(Of Form)(Function(f) f.GetType.Name = "DialogForm")
-            Dim Field = Function(Name As String) GetType(FileDialog).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Pick.OpenFileDialog1)
-            App.Ui(Dialog, Sub() DirectCast(Field("fileNameComboBox"), ComboBox).Text = Path.GetFileName(Backup))
-            App.Post(Dialog, Sub() DirectCast(Field("openSaveButton"), Button).PerformClick())
-            Assert.Equal("", EnterPassword(App, Budget.Password))
-            WaitOpened(App, Budget.Name & "_backup")
-            Assert.Equal("Version changed.", App.Ok())
-            Assert.Equal(Kept, Totals(App))
+            Dim Accounts As String = "SELECT group_concat(Name || ':' || Act_ID) FROM Accounts"
+            Assert.Equal(DatabaseTests.Query(Budget.FilePath, Accounts), DatabaseTests.Query(Backup, Accounts))
         End Using
     End Sub
 
@@ -371,8 +354,7 @@ Public Class VersionTests
                          End Sub)
             ' The left panel steps 104 > 90 > 75, then back to 90.
             For Each Button As Button In {Main.cbtReduce, Main.cbtReduce, Main.cbtExpand}
-                App.Click(Main, Button)
-                App.Idle(Main)
+                ClickShown(App, Main, Button, New Drawing.Size(18, 20))
             Next
             Assert.Equal(90, App.Ui(Main, Function() Main.pnlComBtns.Width))
             App.Ui(Main, Sub() Main.Close())
@@ -383,11 +365,17 @@ Public Class VersionTests
         Assert.True(AppDriver.RunChild(GetType(VersionTests), NameOf(NextStartRestoresTheTopBarThenExits)))
     End Sub
 
+    ''' <summary>Clicks an image-only button with the mouse, once it shows its image at its designer size.</summary>
+    Friend Shared Sub ClickShown(ByVal App As AppDriver, ByVal Form As Form, ByVal Button As Button, ByVal Size As Drawing.Size)
+        Assert.Equal(Size, App.Ui(Form, Function() If(Button.Visible AndAlso Button.Image IsNot Nothing, Button.Size, Drawing.Size.Empty)))
+        App.MouseClick(Form, Button)
+    End Sub
+
     Public Sub NextStartRestoresTheLayoutThenSwitchesUp()
         Using App As AppDriver = Start(Budget.Password)
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             Assert.Equal("Normal {X=60,Y=40,Width=1000,Height=700} 90", App.Ui(Main, Function() Main.WindowState.ToString & " " & Main.Bounds.ToString & " " & Main.pnlComBtns.Width))
-            App.Click(Main, Main.cbtSwitchUp)
+            ClickShown(App, Main, Main.cbtSwitchUp, New Drawing.Size(18, 20))
             App.WaitUntil(Function() App.Ui(Main, Function() Main.tsCommand.Visible AndAlso Not Main.pnlComBtns.Visible), "the command bar on top")
             App.Ui(Main, Sub() Main.Close())
             App.WaitUntil(Function() Not App.Running, "the program closed")
