@@ -445,11 +445,14 @@ Public Class ReconEarlyIncWizard
     Private Sub LeavingField(ByVal sender As Object, ByVal e As System.EventArgs)
         ' IncTable must be updated before the total is computed, since the total reads IncTable
         ' and not the textboxes.
+        ' The check runs once the focus has moved on, so that the Focus of its message is the last move.
         If Checking Then Exit Sub
         Checking = True
-        GetAdjustments()
-        AdjustTotals()
-        Checking = False
+        BeginInvoke(New MethodInvoker(Sub()
+                                          GetAdjustments()
+                                          AdjustTotals()
+                                          Checking = False
+                                      End Sub))
     End Sub
 
     ''' <summary>

@@ -421,10 +421,13 @@ Public NotInheritable Class AppDriver
             Thread.Sleep(100)
             If Not Running Then Return
             Dim Taken As New ManualResetEvent(False)
-            Post(Target, Sub()
-                             Application.DoEvents()
-                             Taken.Set()
-                         End Sub)
+            Dim Shown As Form = If(Target.IsHandleCreated AndAlso Not Target.IsDisposed, Target, Forms.FirstOrDefault)
+            ' The input closed the window (and the program, when none is left).
+            If Shown Is Nothing Then Return
+            Post(Shown, Sub()
+                            Application.DoEvents()
+                            Taken.Set()
+                        End Sub)
             ' A window that the input opened runs its own loop inside DoEvents: the input has been taken then too.
             If Not Taken.WaitOne(1000) Then Return
         Next
