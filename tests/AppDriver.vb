@@ -386,7 +386,12 @@ Public NotInheritable Class AppDriver
         If Since.TotalMilliseconds < SystemInformation.DoubleClickTime + 100 Then Thread.Sleep(SystemInformation.DoubleClickTime + 100 - CInt(Since.TotalMilliseconds))
         Activate(Target)
         ' A click on a window inside the main window brings it to the front first.
-        Ui(Target, Sub() If Target.IsMdiChild Then Target.Activate())
+        Ui(Target, Sub()
+                       If Target.IsMdiChild Then
+                           Target.Activate()
+                           Target.BringToFront()
+                       End If
+                   End Sub)
         Dim Screen As Drawing.Point = Ui(Target, Function() Ctl.PointToScreen(Where))
         XTestFakeMotionEvent(Display, -1, Screen.X, Screen.Y, 0)
         For Click As Integer = 1 To Count
@@ -408,7 +413,7 @@ Public NotInheritable Class AppDriver
     Public Sub DoubleClickCell(ByVal Target As Form, ByVal Grid As DataGridView, ByVal Column As Integer, ByVal Row As Integer)
         Dim Box As Drawing.Rectangle = Ui(Target, Function()
                                                       If Not Grid.Rows(Row).Displayed Then Grid.FirstDisplayedScrollingRowIndex = Row
-                                                      Return Grid.GetCellDisplayRectangle(Column, Row, False)
+                                                      Return Grid.GetCellDisplayRectangle(Column, Row, True)
                                                   End Function)
         MouseClick(Target, Grid, New Drawing.Point(Box.X + Box.Width \ 2, Box.Y + Box.Height \ 2), 2)
     End Sub

@@ -245,6 +245,8 @@ Public Class BudgetManagerTests
             Assert.Equal({"Groceries", "$100.00 / Weekly", Format(Today.AddDays(-28), "M/d/yyyy"), "4", "$40.00", "$10.00", Format(Left, "c")},
                          App.Ui(Stats, Function() {Stats.lblCatInfo.Text, Stats.lblCurAmtInfo.Text, Stats.lblSDateInfo.Text, Stats.lblPeriodsInfo.Text, Stats.lblTotExpInfo.Text, Stats.lblAvgExpInfo.Text, Stats.lblCurAvlInfo.Text}))
             Assert.StartsWith("Start date adjusted", App.Text(Stats, Stats.lblSpNote))
+            App.Ui(Stats, Sub() Stats.Close())
+            App.WaitGone(Of CategoryStats)()
             ' Income has none.
             App.Ui(Mgr, Sub() CategoryButton(Mgr, "Salary").Checked = True)
             App.Click(Mgr, Mgr.tsbStat)
@@ -404,9 +406,9 @@ Public Class BudgetManagerTests
         App.Click(Dialog, Dialog.cbtContinue)
     End Sub
 
-    ''' <summary>Double-clicks a control (the user's double-click on a label of a row).</summary>
+    ''' <summary>Double-clicks a label of a row near its left end (a wide note runs past the window's edge).</summary>
     Private Shared Sub DoubleClick(ByVal App As AppDriver, ByVal Target As Form, ByVal Item As Control)
-        App.MouseClick(Target, Item, 2)
+        App.MouseClick(Target, Item, New Drawing.Point(8, App.Ui(Target, Function() Item.Height \ 2)), 2)
     End Sub
 
     ''' <summary>Types an amount into a category's box of an adjustment column and leaves it, as Tab does.</summary>

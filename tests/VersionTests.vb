@@ -365,9 +365,11 @@ Public Class VersionTests
         Assert.True(AppDriver.RunChild(GetType(VersionTests), NameOf(NextStartRestoresTheTopBarThenExits)))
     End Sub
 
-    ''' <summary>Clicks an image-only button with the mouse, once it shows its image at its designer size.</summary>
+    ''' <summary>Clicks an image-only button with the mouse, once it shows its image at its designer size (Mono scales the main window's height by its font).</summary>
     Friend Shared Sub ClickShown(ByVal App As AppDriver, ByVal Form As Form, ByVal Button As Button, ByVal Size As Drawing.Size)
-        Assert.Equal(Size, App.Ui(Form, Function() If(Button.Visible AndAlso Button.Image IsNot Nothing, Button.Size, Drawing.Size.Empty)))
+        Dim Shown As Drawing.Size = App.Ui(Form, Function() If(Button.Visible AndAlso Button.Image IsNot Nothing, Button.Size, Drawing.Size.Empty))
+        Assert.Equal(Size.Width, Shown.Width)
+        Assert.InRange(Shown.Height, Size.Height * 4 \ 5, Size.Height)
         App.MouseClick(Form, Button)
     End Sub
 
