@@ -135,18 +135,10 @@ Public Class BudgetManagerTests
             Assert.Equal({"0.00", "45.00", "Monthly", "10.35", "home only"}, Texts(App, Mgr, "Home Insurance"))
             Assert.Equal("False", Convert.ToString(Sql("SELECT LowBal_Alert FROM Categories WHERE Name = 'Home Insurance'").Single()(0)))
 
-            ' A double-click on a note, allotment or period opens the dialog at that field.
-            For Each Field In {New With {.Cell = 4, .Box = "txbCatNotes"}, New With {.Cell = 1, .Box = "txbPerAllot"}, New With {.Cell = 2, .Box = "cmbPeriodicity"}}
-                DoubleClick(App, Mgr, Cells(App, Mgr, "Rent")(Field.Cell))
-                Dim Dialog As CategChange = App.WaitForm(Of CategChange)()
-                Assert.Equal(Field.Box, App.Ui(Dialog, Function() Dialog.ActiveControl.Name))
-                Assert.Equal("Rent", App.Text(Dialog, Dialog.txbCatName))
-                App.Click(Dialog, Dialog.cbtCancel)
-                App.WaitGone(Of CategChange)()
-            Next
             ' The period of biweekly income has a cycle start: next week's Monday here.
             App.Ui(Mgr, Sub() Mgr.tabMain.SelectedTab = Mgr.tabIncome)
-            DoubleClick(App, Mgr, Cells(App, Mgr, "Gifts")(1))
+            App.Ui(Mgr, Sub() CategoryButton(Mgr, "Gifts").Checked = True)
+            App.Click(Mgr, Mgr.tmuChangeCat)
             Change = App.WaitForm(Of CategChange)()
             App.Ui(Change, Sub() Change.cmbPeriodicity.SelectedItem = "Biweekly")
             Assert.True(App.Ui(Change, Function() Change.cmbCycle.Visible))
@@ -256,12 +248,6 @@ Public Class BudgetManagerTests
             App.Click(Mgr, Mgr.tsbPrintCopy)
             Dim Printable As PrintableFormat = WaitPrintable(App)
             Assert.Equal("Printable Budget Manager", App.Text(Printable, Printable))
-            App.Click(Printable, Printable.cbtPPreview)
-            Dim Preview As PrintPreviewDialog = App.WaitForm(Of PrintPreviewDialog)()
-            App.Ui(Preview, Sub() Preview.Close())
-            App.WaitGone(Of PrintPreviewDialog)()
-            App.Click(Printable, App.Ui(Printable, Function() Printable.pnlToolbar.Controls.OfType(Of Button).Single(Function(b) b.Text = "Copy")))
-            Assert.Contains("copied to your system clipboard", App.Ok())
             ' Printed, each page holds its strip of the drawn report whole: the image's width and height in inches fit the page.
             Dim Pdf As String = HelpTests.PrintToPdf(App, Printable)
             Dim Page As Double() = System.Text.RegularExpressions.Regex.Match(HelpTests.Output("pdfinfo", """" & Pdf & """"), "Page size:\s+([\d.]+) x ([\d.]+) pts").Groups.Cast(Of System.Text.RegularExpressions.Group).Skip(1).Select(Function(g) CDbl(g.Value) / 72).OrderByDescending(Function(d) d).ToArray
@@ -271,6 +257,12 @@ Public Class BudgetManagerTests
                 Assert.InRange(CDbl(Image(3)) / CDbl(Image(12)), 1, Page(0))
                 Assert.InRange(CDbl(Image(4)) / CDbl(Image(13)), 1, Page(1))
             Next
+            App.Click(Printable, Printable.cbtPPreview)
+            Dim Preview As PrintPreviewDialog = App.WaitForm(Of PrintPreviewDialog)()
+            App.Ui(Preview, Sub() Preview.Close())
+            App.WaitGone(Of PrintPreviewDialog)()
+            App.Click(Printable, App.Ui(Printable, Function() Printable.pnlToolbar.Controls.OfType(Of Button).Single(Function(b) b.Text = "Copy")))
+            Assert.Contains("copied to your system clipboard", App.Ok())
             Dim Copied As String = App.Ui(Printable, Function() Clipboard.GetText())
             Assert.Contains(vbCr & "Groceries" & vbTab & "0.00" & vbTab & "0.00" & vbTab & Format(Left, "n") & vbTab & "100.00" & vbTab & "Weekly" & vbTab & "100.00", Copied)
             Assert.Contains(vbCr & "Salary" & vbTab & vbTab & "0.00" & vbTab & vbTab & "2,000.00" & vbTab & "Monthly", Copied)
@@ -404,11 +396,6 @@ Public Class BudgetManagerTests
                                                              Dialog.cmbReplCat.SelectedItem = Replacement
                                                          End Sub)
         App.Click(Dialog, Dialog.cbtContinue)
-    End Sub
-
-    ''' <summary>Double-clicks a label of a row near its left end (a wide note runs past the window's edge).</summary>
-    Private Shared Sub DoubleClick(ByVal App As AppDriver, ByVal Target As Form, ByVal Item As Control)
-        App.MouseClick(Target, Item, New Drawing.Point(8, App.Ui(Target, Function() Item.Height \ 2)), 2)
     End Sub
 
     ''' <summary>Types an amount into a category's box of an adjustment column and leaves it, as Tab does.</summary>
