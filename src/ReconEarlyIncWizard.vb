@@ -22,7 +22,7 @@ Public Class ReconEarlyIncWizard
     Dim ScrollWidth As Integer
     'CancelAction is used to abort action when terminating error is detected
     Dim CancelAction As Boolean
-    'Checking is set while the boxes are checked, so that the Leave raised by a message's Focus does not check again
+    'Checking is set from a box's Leave until its check has run, so that the Leave raised by a message's Focus does not check again
     Dim Checking As Boolean
     'Tips is the tooltip control
     Dim Tips As New ToolTip()

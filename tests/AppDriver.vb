@@ -88,9 +88,7 @@ Public NotInheritable Class AppDriver
         Info.EnvironmentVariables(ChildVariable) = "1"
         Info.EnvironmentVariables("MONO_IOMAP") = "all"
         Info.EnvironmentVariables("LANG") = "en_US.UTF-8"
-        ' The program declares its own System.Diagnostics.Process (stubs/Process.vb), so the runtime's is looked up.
-        Dim Runtime As Type = GetType(ProcessStartInfo).Assembly.GetType("System.Diagnostics.Process")
-        Using Child As IDisposable = DirectCast(Runtime.GetMethod("Start", {GetType(ProcessStartInfo)}).Invoke(Nothing, {Info}), IDisposable)
+        Using Child As IDisposable = StartProcess(Info)
             Dim Output As Task(Of String) = CType(Child, Object).StandardOutput.ReadToEndAsync
             If Not CType(Child, Object).WaitForExit(CInt(ChildTimeout.TotalMilliseconds)) Then
                 CType(Child, Object).Kill()
@@ -102,6 +100,12 @@ Public NotInheritable Class AppDriver
             If Log.Contains(EndMark) AndAlso CType(Child, Object).ExitCode = 0 Then Return True
             Throw New Xunit.Sdk.XunitException(Method & ": the process ended (exit code " & CType(Child, Object).ExitCode & ") " & Log)
         End Using
+    End Function
+
+    ''' <summary>Starts a process; the program declares its own System.Diagnostics.Process (stubs/Process.vb), so the runtime's is looked up.</summary>
+    Friend Shared Function StartProcess(ByVal Info As ProcessStartInfo) As IDisposable
+        Dim Runtime As Type = GetType(ProcessStartInfo).Assembly.GetType("System.Diagnostics.Process")
+        Return DirectCast(Runtime.GetMethod("Start", {GetType(ProcessStartInfo)}).Invoke(Nothing, {Info}), IDisposable)
     End Function
 
     ''' <summary>The child process's entry: runs one test method, then ends the process with its result.</summary>

@@ -85,8 +85,7 @@ Public Class CalculatorTests
         If AppDriver.InParent() Then Return
         Using App As AppDriver = ReconTests.OpenBudget()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-            App.Click(Main, Main.mnuRecon)
-            Dim Entry As ReconEntry = App.Loaded(Of ReconEntry)()
+            Dim Entry As ReconEntry = ReconTests.OpenEntry(App, Main)
             App.Ui(Entry, Sub() Entry.txbCash.Focus())
             App.Key(Entry, "F8")
             Dim Calc As Calculator = OpenedCalculator(App)

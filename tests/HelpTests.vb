@@ -145,9 +145,7 @@ Public Class HelpTests
     ''' <summary>What a command of this machine prints (poppler's pdfinfo and pdfimages).</summary>
     Friend Shared Function Output(ByVal Command As String, ByVal Arguments As String) As String
         Dim Info As New Diagnostics.ProcessStartInfo(Command, Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        ' The program declares its own System.Diagnostics.Process (stubs/Process.vb), so the runtime's is looked up.
-        Dim Runtime As Type = GetType(Diagnostics.ProcessStartInfo).Assembly.GetType("System.Diagnostics.Process")
-        Using Run As IDisposable = DirectCast(Runtime.GetMethod("Start", {GetType(Diagnostics.ProcessStartInfo)}).Invoke(Nothing, {Info}), IDisposable)
+        Using Run As IDisposable = AppDriver.StartProcess(Info)
             Dim Text As String = CType(Run, Object).StandardOutput.ReadToEnd
             CType(Run, Object).WaitForExit()
             Return Text

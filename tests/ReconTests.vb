@@ -17,8 +17,7 @@ Public Class ReconTests
         If AppDriver.InParent() Then Return
         Using App As AppDriver = OpenBudget()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-            App.Click(Main, Main.mnuRecon)
-            Dim Entry As ReconEntry = App.Loaded(Of ReconEntry)()
+            Dim Entry As ReconEntry = OpenEntry(App, Main)
             TypeIn(App, Entry, Entry.txbCash, "abc")
             App.Click(Entry, Entry.cbtContinue)
             Assert.Equal("Cash must be a numeric value.", App.Ok())
@@ -55,8 +54,7 @@ Public Class ReconTests
         If AppDriver.InParent() Then Return
         Using App As AppDriver = OpenBudget()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-            App.Click(Main, Main.mnuRecon)
-            Dim Entry As ReconEntry = App.Loaded(Of ReconEntry)()
+            Dim Entry As ReconEntry = OpenEntry(App, Main)
             App.Click(Entry, Entry.cbtEIWizard)
             Dim Wizard As ReconEarlyIncWizard = App.Loaded(Of ReconEarlyIncWizard)()
             Dim Boxes As List(Of TextBox) = App.Ui(Wizard, Function() Wizard.pnlMain.Controls.OfType(Of TextBox).ToList)
@@ -88,8 +86,7 @@ Public Class ReconTests
             Assert.Equal(CDec(Free), Db("SELECT FreeAssets FROM Reconciliations"))
             Assert.Equal(1004D, Db("SELECT LastTransID FROM Reconciliations"))
             ' The next reconciliation keeps the cash entered and compares with the saved one: nothing new.
-            App.Click(Main, Main.mnuRecon)
-            Dim Entry As ReconEntry = App.Loaded(Of ReconEntry)()
+            Dim Entry As ReconEntry = OpenEntry(App, Main)
             Assert.Equal("$100.00", App.Text(Entry, Entry.txbCash))
             App.Click(Entry, Entry.cbtContinue)
             Recon = App.Loaded(Of ReconMain)()
@@ -340,10 +337,15 @@ Public Class ReconTests
         Return Budget.Open()
     End Function
 
+    ''' <summary>Tools > Reconciliation: the entry of cash and early income.</summary>
+    Friend Shared Function OpenEntry(ByVal App As AppDriver, ByVal Main As MainScreen) As ReconEntry
+        App.Click(Main, Main.mnuRecon)
+        Return App.Loaded(Of ReconEntry)()
+    End Function
+
     ''' <summary>Tools > Reconciliation; Cash, when given, is typed as cash on hand; Continue.</summary>
     Friend Shared Function OpenRecon(ByVal App As AppDriver, ByVal Main As MainScreen, Optional ByVal Cash As String = Nothing) As ReconMain
-        App.Click(Main, Main.mnuRecon)
-        Dim Entry As ReconEntry = App.Loaded(Of ReconEntry)()
+        Dim Entry As ReconEntry = OpenEntry(App, Main)
         If Cash IsNot Nothing Then App.Type(Entry, Entry.txbCash, Cash)
         App.Click(Entry, Entry.cbtContinue)
         Return App.Loaded(Of ReconMain)()
