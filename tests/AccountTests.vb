@@ -302,32 +302,6 @@ Public Class AccountTests
     End Sub
 
     ''' <summary>Selects an account and opens Change for it.</summary>
-    <Fact>
-    Public Sub ClosedDialogsAreCollectedWithoutEndingTheProgram()
-        If AppDriver.InParent() Then Return
-        Using App As AppDriver = Budget.Open()
-            Dim Mgr As AcctManager = OpenManager(App)
-            OpenAndCloseAccounts(App, Mgr)
-            For Pass As Integer = 1 To 2
-                GC.Collect()
-                GC.WaitForPendingFinalizers()
-            Next
-            ' The program goes on: Edit Account opens again.
-            OpenAndCloseAccounts(App, Mgr)
-            Assert.True(App.Running)
-        End Using
-    End Sub
-
-    ''' <summary>Edit Account on each checking account, closed unchanged; nothing here keeps the dialogs.</summary>
-    <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
-    Private Shared Sub OpenAndCloseAccounts(ByVal App As AppDriver, ByVal Mgr As AcctManager)
-        For Each Row As Integer In {0, 1, 0, 1}
-            Dim Change As AcctChange = ChangeAccount(App, Mgr, Mgr.dgvChecking, Row)
-            App.Click(Change, Change.cbtClose)
-            App.WaitGone(Of AcctChange)()
-        Next
-    End Sub
-
     Private Shared Function ChangeAccount(ByVal App As AppDriver, ByVal Mgr As AcctManager, ByVal Grid As DataGridView, ByVal Row As Integer) As AcctChange
         SelectRow(App, Mgr, Grid, Row)
         App.Click(Mgr, Mgr.cbtChangeAcct)

@@ -316,6 +316,39 @@ Public Class BudgetManagerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ClosedDialogsAreCollectedWithoutEndingTheProgram()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            RefuseHistoryDates(App, Main)
+            For Pass As Integer = 1 To 2
+                GC.Collect()
+                GC.WaitForPendingFinalizers()
+            Next
+            ' The program goes on: History Analysis opens again.
+            RefuseHistoryDates(App, Main)
+            Assert.True(App.Running)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' History Analysis with a refused date, then Cancel, four times. Mono makes the message box a form the dialog owns;
+    ''' a finalizer that removes it lays out the dialog, whose fonts may be finalized already. Nothing here keeps the dialogs.
+    ''' </summary>
+    <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+    Private Shared Sub RefuseHistoryDates(ByVal App As AppDriver, ByVal Main As MainScreen)
+        For Pass As Integer = 1 To 4
+            App.Click(Main, Main.mnuHistory)
+            Dim Dates As HistoryDates = App.WaitForm(Of HistoryDates)()
+            App.Type(Dates, Dates.txbDateFrom, "someday")
+            App.Click(Dates, Dates.cbtOK)
+            App.Ok()
+            App.Click(Dates, Dates.cbtCancel)
+            App.WaitGone(Of HistoryDates)()
+        Next
+    End Sub
+
     ''' <summary>Tools > Budget Manager on the main window.</summary>
     Private Shared Function OpenManager(ByVal App As AppDriver) As BudgetManager
         Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
