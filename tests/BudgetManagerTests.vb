@@ -276,7 +276,7 @@ Public Class BudgetManagerTests
             Spend(App, "Groceries", "30", "Rent", "10")
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             App.Click(Main, Main.mnuHistory)
-            Dim Dates As HistoryDates = App.WaitForm(Of HistoryDates)()
+            Dim Dates As HistoryDates = App.Loaded(Of HistoryDates)()
             ' Not a date, or a date to come, is refused.
             For Each Refused In {New With {.From = "someday", .Message = "You must enter a valid date."},
                                  New With {.From = Today.AddDays(1).ToShortDateString, .Message = "Dates must be in the past"}}
@@ -340,7 +340,7 @@ Public Class BudgetManagerTests
     Private Shared Sub RefuseHistoryDates(ByVal App As AppDriver, ByVal Main As MainScreen)
         For Pass As Integer = 1 To 4
             App.Click(Main, Main.mnuHistory)
-            Dim Dates As HistoryDates = App.WaitForm(Of HistoryDates)()
+            Dim Dates As HistoryDates = App.Loaded(Of HistoryDates)()
             App.Type(Dates, Dates.txbDateFrom, "someday")
             App.Click(Dates, Dates.cbtOK)
             App.Ok()

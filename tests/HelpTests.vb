@@ -136,7 +136,10 @@ Public Class HelpTests
         ' A finished PDF whose page carries the drawn sheet (an image).
         Dim Printed As String = Nothing
         App.WaitUntil(Function()
-                          If Directory.Exists(Spool) Then Printed = Directory.GetFiles(Spool, "*.pdf").Except(Before).FirstOrDefault(Function(Pdf) File.ReadAllText(Pdf).Contains("/Image") AndAlso File.ReadAllText(Pdf).Contains("%%EOF"))
+                          For Each Pdf As String In If(Directory.Exists(Spool), Directory.GetFiles(Spool, "*.pdf").Except(Before), {})
+                              Dim Text As String = File.ReadAllText(Pdf)
+                              If Text.Contains("/Image") AndAlso Text.Contains("%%EOF") Then Printed = Pdf
+                          Next
                           Return Printed IsNot Nothing
                       End Function, "a printed PDF")
         Return Printed
