@@ -101,11 +101,13 @@ Public Class CalculatorTests
         If AppDriver.InParent() Then Return
         Using App As AppDriver = ReconTests.OpenBudget()
             Dim Calc As Calculator = OpenFromMenu(App)
-            ' The form previews the keys (KeyPreview): characters go to its KeyPress handler.
+            ' The user clicks into the calculator, then types. The form previews the keys (KeyPreview): characters go
+            ' to its KeyPress handler.
+            App.MouseClick(Calc, Calc.txbDisplay)
             For Each Key As String In {"1", "2", "comma", "5", "KP_Add", "7", "period", "2", "5", "x", "2", "equal"}
                 App.Key(Calc, Key)
             Next
-            App.WaitUntil(Function() App.Text(Calc, Calc.txbDisplay) = "39.5", "39.5 shown")
+            Assert.Equal("39.5", App.Text(Calc, Calc.txbDisplay))
             App.Key(Calc, "c")
             App.WaitUntil(Function() App.Text(Calc, Calc.txbDisplay) = "0", "the display cleared")
         End Using
