@@ -556,6 +556,8 @@ Public Class PrintableFormat
         ' second print would start partway down the bitmap.
         PageNum = 0
         If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            ' A preview leaves its own controller on the document (under Mono), so printing gets the printer's back.
+            PrintDoc.PrintController = New Printing.StandardPrintController
             PrintDoc.Print()
         End If
     End Sub
