@@ -1399,6 +1399,17 @@ Public Class UploadTransTemplate
 
     End Sub
 
+    Private Sub dgvTemplate_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgvTemplate.EditingControlShowing
+
+        ' The money columns are edited as plain numbers: under Mono leaving a cell parses its text again even when
+        ' nothing was typed, and a currency text such as "($18.60)" does not parse.
+        Select Case dgvTemplate.CurrentCell.ColumnIndex
+            Case colAmount.Index, colReimburse.Index, colAllocation.Index
+                e.Control.Text = dgvTemplate.CurrentCell.Value.ToString
+        End Select
+
+    End Sub
+
     Private Sub dgvTemplate_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgvTemplate.DataError
 
         ' Only the first error since the last user action shows a message, which stops a failed

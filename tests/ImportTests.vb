@@ -96,15 +96,49 @@ Public Class ImportTests
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             Dim Grid As UploadTransTemplate = Import(App, Main, Main.mnuTXT, WriteFile("skip.txt", TextLine(Day1, "101", "Grocer", "-20.00"), TextLine(Day2, "", "Paycheck", "500.00")))
             ' Skip ticked on the expense with the mouse, then on to another row's cell.
-            For Each Cell In {New With {.Col = Grid.colSkip, .Row = 0}, New With {.Col = Grid.colDescription, .Row = 1}}
-                Dim Box As Drawing.Rectangle = App.Ui(Grid, Function() Grid.dgvTemplate.GetCellDisplayRectangle(Cell.Col.Index, Cell.Row, False))
-                App.MouseClick(Grid, Grid.dgvTemplate, New Drawing.Point(Box.X + Box.Width \ 2, Box.Y + Box.Height \ 2))
-            Next
+            ClickCell(App, Grid, Grid.colSkip, 0)
+            ClickCell(App, Grid, Grid.colDescription, 1)
             Assert.Equal({"True", "False"}, Column(App, Grid, Grid.colSkip))
             App.Click(Grid, Grid.cbtUpload)
             Assert.Equal("Import complete", App.Ok())
             App.WaitGone(Of UploadTransTemplate)()
             Assert.Equal(Budget.Checking1 + 500D, TransactionTests.Db(TransactionTests.ActSum, "Main Checking"))
+        End Using
+    End Sub
+
+    Private Shared Sub ClickCell(ByVal App As AppDriver, ByVal Grid As UploadTransTemplate, ByVal Col As DataGridViewColumn, ByVal Row As Integer)
+        Dim Box As Drawing.Rectangle = App.Ui(Grid, Function() Grid.dgvTemplate.GetCellDisplayRectangle(Col.Index, Row, False))
+        App.MouseClick(Grid, Grid.dgvTemplate, New Drawing.Point(Box.X + Box.Width \ 2, Box.Y + Box.Height \ 2))
+    End Sub
+
+    <Fact>
+    Public Sub AmountCellsKeepTheirValueAndTakeTypedNumbers()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            Dim Grid As UploadTransTemplate = Import(App, Main, Main.mnuTXT, WriteFile("amounts.txt", TextLine(Day1, "101", "Grocer", "-20.00"), TextLine(Day2, "", "Paycheck", "500.00")))
+            ' Into the expense's amount and out with the mouse, nothing typed: no message, and the click moved on.
+            ClickCell(App, Grid, Grid.colAmount, 0)
+            ClickCell(App, Grid, Grid.colDescription, 1)
+            Assert.Equal(Grid.colDescription.Index, App.Ui(Grid, Function() Grid.dgvTemplate.CurrentCell.ColumnIndex))
+            ' A new amount typed into the income's cell.
+            ClickCell(App, Grid, Grid.colAmount, 1)
+            For Each C As String In {"4", "5", "0"}
+                App.Key(Grid, C)
+            Next
+            ClickCell(App, Grid, Grid.colDescription, 0)
+            Assert.Equal({"($20.00)", "$450.00"}, Column(App, Grid, Grid.colAmount))
+            ' A word typed into an amount gets the program's message; Escape takes back what was typed.
+            ClickCell(App, Grid, Grid.colAmount, 0)
+            App.Key(Grid, "x")
+            ClickCell(App, Grid, Grid.colDescription, 1)
+            Assert.StartsWith("You must enter a numeric value.", App.Ok())
+            App.Key(Grid, "Escape")
+            ClickCell(App, Grid, Grid.colDescription, 1)
+            App.Click(Grid, Grid.cbtUpload)
+            Assert.Equal("Import complete", App.Ok())
+            App.WaitGone(Of UploadTransTemplate)()
+            Assert.Equal(Budget.Checking1 - 20D + 450D, TransactionTests.Db(TransactionTests.ActSum, "Main Checking"))
         End Using
     End Sub
 
