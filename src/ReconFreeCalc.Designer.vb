@@ -284,9 +284,9 @@ Partial Class ReconFreeCalc
         'Label1
         '
         Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label1.Location = New System.Drawing.Point(221, 252)
+        Me.Label1.Location = New System.Drawing.Point(221, 251)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(24, 24)
+        Me.Label1.Size = New System.Drawing.Size(24, 26)
         Me.Label1.TabIndex = 242
         Me.Label1.Text = "-"
         Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -294,9 +294,9 @@ Partial Class ReconFreeCalc
         'Label2
         '
         Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label2.Location = New System.Drawing.Point(221, 284)
+        Me.Label2.Location = New System.Drawing.Point(221, 283)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(24, 24)
+        Me.Label2.Size = New System.Drawing.Size(24, 26)
         Me.Label2.TabIndex = 241
         Me.Label2.Text = "-"
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -304,9 +304,9 @@ Partial Class ReconFreeCalc
         'Label3
         '
         Me.Label3.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label3.Location = New System.Drawing.Point(221, 316)
+        Me.Label3.Location = New System.Drawing.Point(221, 315)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(24, 24)
+        Me.Label3.Size = New System.Drawing.Size(24, 26)
         Me.Label3.TabIndex = 240
         Me.Label3.Text = "-"
         Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -314,9 +314,9 @@ Partial Class ReconFreeCalc
         'Label4
         '
         Me.Label4.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label4.Location = New System.Drawing.Point(221, 220)
+        Me.Label4.Location = New System.Drawing.Point(221, 219)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(24, 24)
+        Me.Label4.Size = New System.Drawing.Size(24, 26)
         Me.Label4.TabIndex = 239
         Me.Label4.Text = "-"
         Me.Label4.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -522,9 +522,9 @@ Partial Class ReconFreeCalc
         'lblSign2
         '
         Me.lblSign2.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblSign2.Location = New System.Drawing.Point(221, 57)
+        Me.lblSign2.Location = New System.Drawing.Point(221, 56)
         Me.lblSign2.Name = "lblSign2"
-        Me.lblSign2.Size = New System.Drawing.Size(24, 24)
+        Me.lblSign2.Size = New System.Drawing.Size(24, 26)
         Me.lblSign2.TabIndex = 228
         Me.lblSign2.Text = "+"
         Me.lblSign2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -545,9 +545,9 @@ Partial Class ReconFreeCalc
         'lblSign3
         '
         Me.lblSign3.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblSign3.Location = New System.Drawing.Point(221, 89)
+        Me.lblSign3.Location = New System.Drawing.Point(221, 88)
         Me.lblSign3.Name = "lblSign3"
-        Me.lblSign3.Size = New System.Drawing.Size(24, 24)
+        Me.lblSign3.Size = New System.Drawing.Size(24, 26)
         Me.lblSign3.TabIndex = 227
         Me.lblSign3.Text = "+"
         Me.lblSign3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -568,9 +568,9 @@ Partial Class ReconFreeCalc
         'lblSign4
         '
         Me.lblSign4.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblSign4.Location = New System.Drawing.Point(221, 121)
+        Me.lblSign4.Location = New System.Drawing.Point(221, 120)
         Me.lblSign4.Name = "lblSign4"
-        Me.lblSign4.Size = New System.Drawing.Size(24, 24)
+        Me.lblSign4.Size = New System.Drawing.Size(24, 26)
         Me.lblSign4.TabIndex = 226
         Me.lblSign4.Text = "-"
         Me.lblSign4.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -591,9 +591,9 @@ Partial Class ReconFreeCalc
         'lblSign5
         '
         Me.lblSign5.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblSign5.Location = New System.Drawing.Point(221, 155)
+        Me.lblSign5.Location = New System.Drawing.Point(221, 154)
         Me.lblSign5.Name = "lblSign5"
-        Me.lblSign5.Size = New System.Drawing.Size(24, 24)
+        Me.lblSign5.Size = New System.Drawing.Size(24, 26)
         Me.lblSign5.TabIndex = 225
         Me.lblSign5.Text = "="
         Me.lblSign5.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -601,9 +601,9 @@ Partial Class ReconFreeCalc
         'lblSign1
         '
         Me.lblSign1.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblSign1.Location = New System.Drawing.Point(221, 25)
+        Me.lblSign1.Location = New System.Drawing.Point(221, 24)
         Me.lblSign1.Name = "lblSign1"
-        Me.lblSign1.Size = New System.Drawing.Size(24, 24)
+        Me.lblSign1.Size = New System.Drawing.Size(24, 26)
         Me.lblSign1.TabIndex = 222
         Me.lblSign1.Text = "+"
         Me.lblSign1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -611,9 +611,9 @@ Partial Class ReconFreeCalc
         'lblSign10
         '
         Me.lblSign10.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblSign10.Location = New System.Drawing.Point(221, 359)
+        Me.lblSign10.Location = New System.Drawing.Point(221, 358)
         Me.lblSign10.Name = "lblSign10"
-        Me.lblSign10.Size = New System.Drawing.Size(24, 24)
+        Me.lblSign10.Size = New System.Drawing.Size(24, 26)
         Me.lblSign10.TabIndex = 223
         Me.lblSign10.Text = "="
         Me.lblSign10.TextAlign = System.Drawing.ContentAlignment.MiddleCenter

@@ -86,9 +86,9 @@ Partial Class ReconMain
         Me.lbl4.Cursor = System.Windows.Forms.Cursors.Hand
         Me.lbl4.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl4.ForeColor = System.Drawing.Color.Blue
-        Me.lbl4.Location = New System.Drawing.Point(27, 231)
+        Me.lbl4.Location = New System.Drawing.Point(27, 229)
         Me.lbl4.Name = "lbl4"
-        Me.lbl4.Size = New System.Drawing.Size(16, 16)
+        Me.lbl4.Size = New System.Drawing.Size(16, 20)
         Me.lbl4.TabIndex = 205
         Me.lbl4.Text = "4"
         Me.lbl4.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -98,9 +98,9 @@ Partial Class ReconMain
         Me.lbl2.Cursor = System.Windows.Forms.Cursors.Hand
         Me.lbl2.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl2.ForeColor = System.Drawing.Color.Blue
-        Me.lbl2.Location = New System.Drawing.Point(27, 139)
+        Me.lbl2.Location = New System.Drawing.Point(27, 137)
         Me.lbl2.Name = "lbl2"
-        Me.lbl2.Size = New System.Drawing.Size(16, 16)
+        Me.lbl2.Size = New System.Drawing.Size(16, 20)
         Me.lbl2.TabIndex = 204
         Me.lbl2.Text = "2"
         Me.lbl2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -110,9 +110,9 @@ Partial Class ReconMain
         Me.lbl3.Cursor = System.Windows.Forms.Cursors.Hand
         Me.lbl3.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl3.ForeColor = System.Drawing.Color.Blue
-        Me.lbl3.Location = New System.Drawing.Point(27, 169)
+        Me.lbl3.Location = New System.Drawing.Point(27, 167)
         Me.lbl3.Name = "lbl3"
-        Me.lbl3.Size = New System.Drawing.Size(16, 16)
+        Me.lbl3.Size = New System.Drawing.Size(16, 20)
         Me.lbl3.TabIndex = 203
         Me.lbl3.Text = "3"
         Me.lbl3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -122,9 +122,9 @@ Partial Class ReconMain
         Me.lbl1.Cursor = System.Windows.Forms.Cursors.Hand
         Me.lbl1.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl1.ForeColor = System.Drawing.Color.Blue
-        Me.lbl1.Location = New System.Drawing.Point(27, 109)
+        Me.lbl1.Location = New System.Drawing.Point(27, 107)
         Me.lbl1.Name = "lbl1"
-        Me.lbl1.Size = New System.Drawing.Size(16, 16)
+        Me.lbl1.Size = New System.Drawing.Size(16, 20)
         Me.lbl1.TabIndex = 202
         Me.lbl1.Text = "1"
         Me.lbl1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -213,9 +213,9 @@ Partial Class ReconMain
         'lblSign10
         '
         Me.lblSign10.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblSign10.Location = New System.Drawing.Point(237, 227)
+        Me.lblSign10.Location = New System.Drawing.Point(237, 226)
         Me.lblSign10.Name = "lblSign10"
-        Me.lblSign10.Size = New System.Drawing.Size(24, 24)
+        Me.lblSign10.Size = New System.Drawing.Size(24, 26)
         Me.lblSign10.TabIndex = 180
         Me.lblSign10.Text = "="
         Me.lblSign10.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -371,9 +371,9 @@ Partial Class ReconMain
         '
         Me.lblSign12.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblSign12.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.lblSign12.Location = New System.Drawing.Point(237, 105)
+        Me.lblSign12.Location = New System.Drawing.Point(237, 104)
         Me.lblSign12.Name = "lblSign12"
-        Me.lblSign12.Size = New System.Drawing.Size(24, 24)
+        Me.lblSign12.Size = New System.Drawing.Size(24, 26)
         Me.lblSign12.TabIndex = 213
         Me.lblSign12.Text = "-"
         Me.lblSign12.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -382,9 +382,9 @@ Partial Class ReconMain
         '
         Me.lblSign13.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblSign13.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.lblSign13.Location = New System.Drawing.Point(237, 135)
+        Me.lblSign13.Location = New System.Drawing.Point(237, 134)
         Me.lblSign13.Name = "lblSign13"
-        Me.lblSign13.Size = New System.Drawing.Size(24, 24)
+        Me.lblSign13.Size = New System.Drawing.Size(24, 26)
         Me.lblSign13.TabIndex = 214
         Me.lblSign13.Text = "-"
         Me.lblSign13.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -393,9 +393,9 @@ Partial Class ReconMain
         '
         Me.lblSign14.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblSign14.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.lblSign14.Location = New System.Drawing.Point(237, 165)
+        Me.lblSign14.Location = New System.Drawing.Point(237, 164)
         Me.lblSign14.Name = "lblSign14"
-        Me.lblSign14.Size = New System.Drawing.Size(24, 24)
+        Me.lblSign14.Size = New System.Drawing.Size(24, 26)
         Me.lblSign14.TabIndex = 215
         Me.lblSign14.Text = "+"
         Me.lblSign14.TextAlign = System.Drawing.ContentAlignment.MiddleCenter

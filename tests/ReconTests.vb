@@ -154,6 +154,8 @@ Public Class ReconTests
             Dim TBB As String = Money(ExpectedTBB())
             App.Click(Recon, Recon.cbtDtFreeAssets)
             Dim Calc As ReconFreeCalc = App.Loaded(Of ReconFreeCalc)()
+            ' Its signs are drawn (but the last, lblSign10, which lies below xvfb-run's 640x480 screen).
+            Drawn(App, Calc, Calc.lblSign1, Calc.lblSign2, Calc.lblSign3, Calc.lblSign4, Calc.lblSign5, Calc.Label4, Calc.Label1, Calc.Label2, Calc.Label3)
             Assert.Equal("$3,960.00|$100.00|$40.00|$300.00|$3,800.00|$450.00|$50.00|" & TBB & "|$0.00|" & App.Text(Recon, Recon.txbFree),
                          App.Ui(Calc, Function() String.Join("|", {Calc.txbChecking.Text, Calc.txbCash.Text, Calc.txbReceivables.Text, Calc.txbCredit.Text, Calc.txbCurrent.Text,
                                                                    Calc.txbBudgAvail.Text, Calc.txbBudgUndistr.Text, Calc.txbTBBudget.Text, Calc.txbEarlyInc.Text, Calc.txbFree.Text})))
@@ -241,6 +243,8 @@ Public Class ReconTests
             ' Without the 100 of cash the next one misses 100 of expenses.
             Recon = OpenRecon(App, Main, "0")
             Assert.Equal("$100.00", App.Text(Recon, Recon.txbMissed))
+            ' The step numbers, and the signs between the figures, are drawn.
+            Drawn(App, Recon, Recon.lbl1, Recon.lbl2, Recon.lbl3, Recon.lbl4, Recon.lblSign10, Recon.lblSign12, Recon.lblSign13, Recon.lblSign14)
             Action = Choose(App, Recon, Recon.lbl1)
             Assert.Contains("additional cash expenses totalling $100.00", App.Text(Action, Action.rtbInstructions))
             PressInDialog(App, Action, Action.cbtOption2, Main)
@@ -380,6 +384,22 @@ Public Class ReconTests
     Private Shared Function Figures(ByVal App As AppDriver, ByVal Recon As ReconMain) As String
         Return App.Ui(Recon, Function() String.Join("|", {Recon.txbFree.Text, Recon.txbLastFree.Text, Recon.txbMissed.Text, Recon.txbNewUnbudExp.Text, Recon.txbNewUnbudInc.Text}))
     End Function
+
+    ''' <summary>Waits until the screen shows each label's text colour within the label, as the X server shows the window.</summary>
+    Private Shared Sub Drawn(ByVal App As AppDriver, ByVal Form As Form, ByVal ParamArray Labels() As Label)
+        App.Activate(Form)
+        For Each Item As Label In Labels
+            App.WaitUntil(Function()
+                              Dim Box As Drawing.Rectangle = App.Ui(Form, Function() Item.RectangleToScreen(Item.ClientRectangle))
+                              Using Shot As New Drawing.Bitmap(Box.Width, Box.Height)
+                                  Using Screen As Drawing.Graphics = Drawing.Graphics.FromImage(Shot)
+                                      Screen.CopyFromScreen(Box.Location, Drawing.Point.Empty, Box.Size)
+                                  End Using
+                                  Return Enumerable.Range(0, Box.Width * Box.Height).Any(Function(i) Shot.GetPixel(i Mod Box.Width, i \ Box.Width).ToArgb = Item.ForeColor.ToArgb)
+                              End Using
+                          End Function, Item.Name & " drawn")
+        Next
+    End Sub
 
     ''' <summary>Clicks a step number or Adjust and returns the ReconAction it opens.</summary>
     Private Shared Function Choose(ByVal App As AppDriver, ByVal Recon As ReconMain, ByVal Item As Control) As ReconAction
