@@ -249,10 +249,7 @@ Public Class BudgetManagerTests
             Dim Printable As PrintableFormat = WaitPrintable(App)
             Assert.Equal("Printable Budget Manager", App.Text(Printable, Printable))
             ' The user looks at the preview first, then prints: the print still reaches the printer.
-            App.Click(Printable, Printable.cbtPPreview)
-            Dim Preview As PrintPreviewDialog = App.WaitForm(Of PrintPreviewDialog)()
-            App.Ui(Preview, Sub() Preview.Close())
-            App.WaitGone(Of PrintPreviewDialog)()
+            HelpTests.PreviewPages(App, Printable)
             ' Printed, each page holds its strip of the drawn report whole: the image's width and height in inches fit the page.
             Dim Pdf As String = HelpTests.PrintToPdf(App, Printable)
             Dim Page As Double() = System.Text.RegularExpressions.Regex.Match(HelpTests.Output("pdfinfo", """" & Pdf & """"), "Page size:\s+([\d.]+) x ([\d.]+) pts").Groups.Cast(Of System.Text.RegularExpressions.Group).Skip(1).Select(Function(g) CDbl(g.Value) / 72).OrderByDescending(Function(d) d).ToArray
@@ -263,13 +260,7 @@ Public Class BudgetManagerTests
                 Assert.InRange(CDbl(Image(4)) / CDbl(Image(13)), 1, Page(1))
             Next
             ' A preview after the print still draws the pages into the preview, not to the printer.
-            Dim Previewed As Boolean
-            App.Ui(Printable, Sub() AddHandler Printable.PrintDoc.EndPrint, Sub() Previewed = Printable.PrintDoc.PrintController.IsPreview)
-            App.Click(Printable, Printable.cbtPPreview)
-            Preview = App.WaitForm(Of PrintPreviewDialog)()
-            App.WaitUntil(Function() Previewed, "the preview drew the pages")
-            App.Ui(Preview, Sub() Preview.Close())
-            App.WaitGone(Of PrintPreviewDialog)()
+            HelpTests.PreviewPages(App, Printable)
             App.Click(Printable, App.Ui(Printable, Function() Printable.pnlToolbar.Controls.OfType(Of Button).Single(Function(b) b.Text = "Copy")))
             Assert.Contains("copied to your system clipboard", App.Ok())
             Dim Copied As String = App.Ui(Printable, Function() Clipboard.GetText())

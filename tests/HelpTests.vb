@@ -145,6 +145,18 @@ Public Class HelpTests
         Return Printed
     End Function
 
+    ''' <summary>Clicks Print Preview, waits until the pages are drawn into the preview (not to the printer), and closes it.</summary>
+    Friend Shared Sub PreviewPages(ByVal App As AppDriver, ByVal Sheet As PrintableFormat)
+        Dim Previewed As Boolean
+        App.Ui(Sheet, Sub() AddHandler Sheet.PrintDoc.EndPrint, Sub() Previewed = Sheet.PrintDoc.PrintController.IsPreview)
+        App.Click(Sheet, Sheet.cbtPPreview)
+        Dim Preview As PrintPreviewDialog = App.WaitForm(Of PrintPreviewDialog)()
+        App.WaitUntil(Function() Previewed, "the preview drew the pages")
+        Assert.Same(Sheet.PrintDoc, App.Ui(Preview, Function() Preview.Document))
+        App.Ui(Preview, Sub() Preview.Close())
+        App.WaitGone(Of PrintPreviewDialog)()
+    End Sub
+
     ''' <summary>What a command of this machine prints (poppler's pdfinfo and pdfimages).</summary>
     Friend Shared Function Output(ByVal Command As String, ByVal Arguments As String) As String
         Dim Info As New Diagnostics.ProcessStartInfo(Command, Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True}

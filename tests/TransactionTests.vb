@@ -435,14 +435,7 @@ Public Class TransactionTests
                 Assert.True(Shows(Page, Lines(i - 1)(1), New Drawing.RectangleF(483, 125 + i * Row, 234, Row), True), Lines(i - 1)(1))
             Next
             Assert.False(Shows(Page, "999.00", New Drawing.RectangleF(483, 125 + Row, 234, Row), True))
-            Dim Printed As Boolean
-            App.Ui(Print, Sub() AddHandler Print.PrintDoc.EndPrint, Sub() Printed = True)
-            App.Click(Print, Print.cbtPPreview)
-            Dim Preview As PrintPreviewDialog = App.WaitForm(Of PrintPreviewDialog)()
-            App.WaitUntil(Function() Printed, "the preview drew the page")
-            Assert.Same(Print.PrintDoc, App.Ui(Preview, Function() Preview.Document))
-            App.Ui(Preview, Sub() Preview.Close())
-            App.WaitGone(Of PrintPreviewDialog)()
+            HelpTests.PreviewPages(App, Print)
         End Using
     End Sub
 
