@@ -80,6 +80,14 @@ Public Class Calculator
         e.Handled = True
     End Sub
 
+    Private Sub Calculator_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        ' The number pad's keys are taken by their key code, since Mono started without an X input method
+        ' gives them no character; the character that may follow is then suppressed.
+        If e.KeyCode < Keys.NumPad0 Or e.KeyCode > Keys.Divide Then Exit Sub
+        Calculator_KeyPress(sender, New KeyPressEventArgs("0123456789*+,-./"(e.KeyCode - Keys.NumPad0)))
+        e.SuppressKeyPress = True
+    End Sub
+
     Private Sub Calculator_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         cbtPoint.Text = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
         txbDisplay.Text = "0"

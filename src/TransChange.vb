@@ -489,6 +489,9 @@ Public Class TransChange
     End Sub
 
     Private Sub cbtClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbtClose.Click
+        ' Under Mono the button's own DialogResult has already raised Closing, which asked; a Cancel there left
+        ' None, and closing again here would ask twice more.
+        If Me.DialogResult = Windows.Forms.DialogResult.None Then Exit Sub
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub

@@ -264,6 +264,9 @@ Public NotInheritable Class AppDriver
         If Btn Is Nothing Then Throw New Exception("No button " & ButtonText & " in message: " & Text)
         Post(Box, Sub() Btn.PerformClick())
         WaitGone(Function(f) f Is Box, "Message '" & Text & "'")
+        ' Mono hides the box while it still runs queued calls and input inside the program's MsgBox, before the
+        ' code after it; the call returns once the box's window is destroyed (read without a call into the program).
+        WaitUntil(Function() Not Box.IsHandleCreated, "the message box's call returned")
         Return Text
     End Function
 
@@ -363,6 +366,7 @@ Public NotInheritable Class AppDriver
 
     ''' <summary>Presses and releases a key (an X keysym name: "Tab", "Return", "F8", "v") in the active window, through the X server as the keyboard does.</summary>
     Public Sub Key(ByVal Target As Form, ByVal Name As String)
+        WaitEnabled(Target, Target)
         Activate(Target)
         Dim Code As UInteger = XKeysymToKeycode(Display, XStringToKeysym(Name))
         XTestFakeKeyEvent(Display, Code, 1, 0)
@@ -373,6 +377,7 @@ Public NotInheritable Class AppDriver
     ''' <summary>Clicks into a box with the mouse, types the text with the keyboard (digits, letters, "." and ","), and leaves the box with Tab.</summary>
     Public Sub KeyIn(ByVal Target As Form, ByVal Box As Control, ByVal Text As String)
         MouseClick(Target, Box)
+        WaitUntil(Function() Ui(Target, Function() Box.Focused), Box.Name & " focused")
         For Each C As Char In Text
             Key(Target, If(C = "."c, "period", If(C = ","c, "comma", C.ToString)))
         Next
@@ -388,6 +393,7 @@ Public NotInheritable Class AppDriver
         ' Clicks closer together than the double-click time would make a double-click.
         Dim Since As TimeSpan = Now - LastClick
         If Since.TotalMilliseconds < SystemInformation.DoubleClickTime + 100 Then Thread.Sleep(SystemInformation.DoubleClickTime + 100 - CInt(Since.TotalMilliseconds))
+        WaitEnabled(Target, Ctl)
         Activate(Target)
         ' A click on a window inside the main window brings it to the front first.
         Ui(Target, Sub()
@@ -454,6 +460,7 @@ Public NotInheritable Class AppDriver
             MouseClick(Target, Button.Owner, New Drawing.Point(Bounds.X + Bounds.Width \ 2, Bounds.Y + Bounds.Height \ 2))
             Return
         End If
+        WaitEnabled(Target, Item)
         Activate(Target)
         Post(Target, Sub()
                          If TypeOf Item Is ToolStripItem Then
@@ -462,6 +469,18 @@ Public NotInheritable Class AppDriver
                              DirectCast(Item, Button).PerformClick()
                          End If
                      End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Waits until a control or item takes input, as a user waits for its window: Mono drops the clicks and keys of
+    ''' a disabled window (the others, while a dialog is open), and a button's PerformClick needs CanSelect.
+    ''' </summary>
+    Private Sub WaitEnabled(ByVal Target As Form, ByVal Item As Object)
+        WaitUntil(Function() Ui(Target, Function()
+                                            If TypeOf Item Is ToolStripItem Then Return DirectCast(Item, ToolStripItem).Enabled
+                                            If TypeOf Item Is Button Then Return DirectCast(Item, Button).CanSelect
+                                            Return DirectCast(Item, Control).Enabled
+                                        End Function), Target.Name & " taking input")
     End Sub
 
     ''' <summary>Sets a control's text on the program's thread.</summary>

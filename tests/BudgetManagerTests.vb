@@ -80,9 +80,11 @@ Public Class BudgetManagerTests
             ' Allocating more than the unbudgeted income is warned about when saved.
             Unbudgeted = UnbudgetedIncome(App, Mgr)
             Enter(App, Mgr, Mgr.dyntxbAvlAdj, "Fun", (Unbudgeted + 10).ToString)
+            ' The total shows -10 as typed; the rows built again after the message are waited for.
+            Dim Typed As Control = App.Ui(Mgr, Function() Mgr.pnlTotals.Controls(0))
             App.Click(Mgr, Mgr.tsbSave)
             Assert.Contains("Unbudgeted Income should not be negative", App.Ok())
-            WaitBuilt(App, Mgr, Function() UnbudgetedIncome(App, Mgr) = -10, "unbudgeted income -10")
+            WaitBuilt(App, Mgr, Function() UnbudgetedIncome(App, Mgr) = -10, "unbudgeted income -10", Typed)
 
             ' The show/hide buttons of the adjustment columns.
             Rebuild(App, Mgr, Mgr.cbtHideExpAdj, Function() Mgr.dyntxbExpAdj(0) Is Nothing AndAlso Mgr.cbtShowExpAdj.Visible, "expense adjustments hidden")

@@ -369,10 +369,10 @@ Public Class ReconTests
     ''' leaves it, and put it back into a box they refuse.
     ''' </summary>
     Private Shared Sub TypeIn(ByVal App As AppDriver, ByVal Form As Form, ByVal Box As TextBox, ByVal Text As String)
-        App.Ui(Form, Sub()
-                         Box.Focus()
-                         Box.Text = Text
-                     End Sub)
+        App.Ui(Form, Sub() Box.Focus())
+        ' The box left posts its check of all rows; it runs before the text is typed, as when a user types.
+        App.Idle(Form)
+        App.Type(Form, Box, Text)
     End Sub
 
     ''' <summary>The accounts listing with that title, once its grid is bound.</summary>
