@@ -419,13 +419,18 @@ Public NotInheritable Class AppDriver
         MouseClick(Target, Ctl, Ui(Target, Function() New Drawing.Point(Ctl.Width \ 2, Ctl.Height \ 2)), Count)
     End Sub
 
-    ''' <summary>Double-clicks the middle of a grid cell with the mouse, once the cell's row is scrolled into view.</summary>
-    Public Sub DoubleClickCell(ByVal Target As Form, ByVal Grid As DataGridView, ByVal Column As Integer, ByVal Row As Integer)
+    ''' <summary>Clicks the middle of a grid cell with the mouse Count times, once the cell's row is scrolled into view.</summary>
+    Public Sub ClickCell(ByVal Target As Form, ByVal Grid As DataGridView, ByVal Column As Integer, ByVal Row As Integer, Optional ByVal Count As Integer = 1)
         Dim Box As Drawing.Rectangle = Ui(Target, Function()
                                                       If Not Grid.Rows(Row).Displayed Then Grid.FirstDisplayedScrollingRowIndex = Row
                                                       Return Grid.GetCellDisplayRectangle(Column, Row, True)
                                                   End Function)
-        MouseClick(Target, Grid, New Drawing.Point(Box.X + Box.Width \ 2, Box.Y + Box.Height \ 2), 2)
+        MouseClick(Target, Grid, New Drawing.Point(Box.X + Box.Width \ 2, Box.Y + Box.Height \ 2), Count)
+    End Sub
+
+    ''' <summary>Double-clicks the middle of a grid cell with the mouse, once the cell's row is scrolled into view.</summary>
+    Public Sub DoubleClickCell(ByVal Target As Form, ByVal Grid As DataGridView, ByVal Column As Integer, ByVal Row As Integer)
+        ClickCell(Target, Grid, Column, Row, 2)
     End Sub
 
     ''' <summary>Lets the program's thread take the input sent (the X server has made its events when XSync returns).</summary>

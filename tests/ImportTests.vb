@@ -107,8 +107,7 @@ Public Class ImportTests
     End Sub
 
     Private Shared Sub ClickCell(ByVal App As AppDriver, ByVal Grid As UploadTransTemplate, ByVal Col As DataGridViewColumn, ByVal Row As Integer)
-        Dim Box As Drawing.Rectangle = App.Ui(Grid, Function() Grid.dgvTemplate.GetCellDisplayRectangle(Col.Index, Row, False))
-        App.MouseClick(Grid, Grid.dgvTemplate, New Drawing.Point(Box.X + Box.Width \ 2, Box.Y + Box.Height \ 2))
+        App.ClickCell(Grid, Grid.dgvTemplate, Col.Index, Row)
     End Sub
 
     <Fact>
