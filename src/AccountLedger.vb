@@ -155,7 +155,9 @@ Public Class AccountLedger
         ' OLE DB ignores the parameter name and binds by position.
         HistCmd.Parameters.AddWithValue("@ActID", SelectedActID).OleDbType = OleDbType.Integer
 
-        Dim HistReader As OleDbDataReader = HistCmd.ExecuteReader()
+        Dim HistReader As OleDbDataReader = Nothing
+        Try
+        HistReader = HistCmd.ExecuteReader()
 
         Do While HistReader.Read
             HistRow = HistTable.NewRow()
@@ -188,8 +190,10 @@ Public Class AccountLedger
 
         ' The shared connection is closed here, before the early exit below, because the next Open
         ' on it would fail if it were left open.
-        HistReader.Close()
-        PublicVariables.pblConnectionObject.Close()
+        Finally
+            If HistReader IsNot Nothing Then HistReader.Close()
+            PublicVariables.pblConnectionObject.Close()
+        End Try
 
         'verify if any data
         If HistTable.Rows.Count <= 0 Then
