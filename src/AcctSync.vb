@@ -34,9 +34,9 @@ Public Class AcctSync
         txbOrg.Text = FI_Org
         txbID.Text = FI_ID
         txbUrl.Text = FI_Url
-        ' This replaces the version passed to GetInput on every load. Only a choice from the bank
-        ' list changes it afterwards.
-        ofx_vers = "102"
+        ' This keeps the version passed to GetInput, defaulting only when none was given. A choice
+        ' from the bank list changes it afterwards.
+        If String.IsNullOrEmpty(ofx_vers) Then ofx_vers = "102"
         txbRouting.Text = OFX_Routing
         txbAccount.Text = OFX_Account
         txbUser.Text = OFX_UserID
