@@ -43,6 +43,7 @@ Public Class AllocOrNot
                     cmbIncome.SelectedIndex = x
                 End If
             Next
+            txbAllocAmt.Text = Format(AllocAmt, "c")
             cbtYes.TabIndex = 0
 
         End If
