@@ -224,7 +224,9 @@ Public Class ArchiveRange
         Dim FileName As String = Path & "\Budget_" & pblVersionName & "_archive_to_" & _
                                     Format(ArchiveTo, "yyyy-M-d") & ".txt"
         ' FileName (True for an existing file, False for a new file)
-        Dim FileWrite As New System.IO.StreamWriter(FileName, False)
+        Dim FileWrite As System.IO.StreamWriter = Nothing
+        Try
+        FileWrite = New System.IO.StreamWriter(FileName, False)
         Dim Line As String
         'Write column headings for all fields in the transaction record, account record and category record
         Dim Columns As String() = {"Trans ID", "Type", "Date", "Description", "Amount", "Account", _
@@ -465,7 +467,10 @@ Public Class ArchiveRange
         pbrArchProgress.Increment(5)
         ' The closing entries below are built only from the arrays captured earlier, not from the
         ' database.
-        pblConnectionObject.Close()
+        Finally
+            If FileWrite IsNot Nothing Then FileWrite.Close()
+            pblConnectionObject.Close()
+        End Try
 
         ' The three IDs are fetched once and then advanced together, one per closing transaction,
         ' while nothing else inserts.
