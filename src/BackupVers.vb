@@ -25,7 +25,13 @@ Public Class BackupVers
         Me.Cursor = Cursors.WaitCursor
         Dim strOldFile As String = ReadSettingsFile("BudgetVersion", pblVersionName, 3, pblUsrConfigFile)
         ' Overwrite is True because replacing an existing file was already confirmed above.
-        IO.File.Copy(strOldFile, strNewFile, True)
+        Try
+            IO.File.Copy(strOldFile, strNewFile, True)
+        Catch ex As Exception When TypeOf ex Is IO.IOException OrElse TypeOf ex Is UnauthorizedAccessException
+            Me.Cursor = Cursors.Default
+            MsgBox("The backup could not be made: " & ex.Message, MsgBoxStyle.Exclamation, "Backup failed")
+            Exit Sub
+        End Try
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
