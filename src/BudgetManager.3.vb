@@ -189,18 +189,27 @@ Partial Public Class BudgetManager
     Private Sub RemoveDynamicControls()
 
         With Me
-            pnlExpCat.Controls.Clear()
-            pnlExpCatData.Controls.Clear()
-            pnlExpCatTot.Controls.Clear()
-            pnlExpCatTotals.Controls.Clear()
-            pnlIncCat.Controls.Clear()
-            pnlIncCatData.Controls.Clear()
-            pnlIncCatTot.Controls.Clear()
-            pnlIncCatTotals.Controls.Clear()
-            pnlTot.Controls.Clear()
-            pnlTotals.Controls.Clear()
+            ClearAndDisposeControls(pnlExpCat)
+            ClearAndDisposeControls(pnlExpCatData)
+            ClearAndDisposeControls(pnlExpCatTot)
+            ClearAndDisposeControls(pnlExpCatTotals)
+            ClearAndDisposeControls(pnlIncCat)
+            ClearAndDisposeControls(pnlIncCatData)
+            ClearAndDisposeControls(pnlIncCatTot)
+            ClearAndDisposeControls(pnlIncCatTotals)
+            ClearAndDisposeControls(pnlTot)
+            ClearAndDisposeControls(pnlTotals)
         End With
 
+    End Sub
+
+    Private Sub ClearAndDisposeControls(ByVal pnl As System.Windows.Forms.Control)
+        Dim removed(pnl.Controls.Count - 1) As System.Windows.Forms.Control
+        pnl.Controls.CopyTo(removed, 0)
+        pnl.Controls.Clear()
+        For Each ctl As System.Windows.Forms.Control In removed
+            ctl.Dispose()
+        Next
     End Sub
 
 End Class
