@@ -426,22 +426,30 @@ Partial Public Class BudgetManager
 
             ' Delete old category and switch any transactions to new replacement category
             pblConnectionObject.Open()
-            Dim CmmdT As OleDbCommand = New OleDbCommand("UPDATE Trans_Category Set CatInc_ID = @ReplCat WHERE CatInc_ID = @CatIncID", pblConnectionObject)
-            CmmdT.Parameters.AddWithValue("@ReplCat", NewFrm.ReplCat).OleDbType = OleDbType.Integer
-            CmmdT.Parameters.AddWithValue("@CatIncID", SelectedCat).OleDbType = OleDbType.Integer
-            CmmdT.ExecuteNonQuery()
+            Dim Trans As OleDbTransaction = pblConnectionObject.BeginTransaction()
+            Try
+                Dim CmmdT As OleDbCommand = New OleDbCommand("UPDATE Trans_Category Set CatInc_ID = @ReplCat WHERE CatInc_ID = @CatIncID", pblConnectionObject, Trans)
+                CmmdT.Parameters.AddWithValue("@ReplCat", NewFrm.ReplCat).OleDbType = OleDbType.Integer
+                CmmdT.Parameters.AddWithValue("@CatIncID", SelectedCat).OleDbType = OleDbType.Integer
+                CmmdT.ExecuteNonQuery()
 
-            ' Replace existing section allotments with new category
-            Dim CmmdA As OleDbCommand = New OleDbCommand("UPDATE Allotments Set CatInc_ID = @ReplCat WHERE CatInc_ID = @CatIncID", pblConnectionObject)
-            CmmdA.Parameters.AddWithValue("@ReplCat", NewFrm.ReplCat).OleDbType = OleDbType.Integer
-            CmmdA.Parameters.AddWithValue("@CatIncID", SelectedCat).OleDbType = OleDbType.Integer
-            CmmdA.ExecuteNonQuery()
+                ' Replace existing section allotments with new category
+                Dim CmmdA As OleDbCommand = New OleDbCommand("UPDATE Allotments Set CatInc_ID = @ReplCat WHERE CatInc_ID = @CatIncID", pblConnectionObject, Trans)
+                CmmdA.Parameters.AddWithValue("@ReplCat", NewFrm.ReplCat).OleDbType = OleDbType.Integer
+                CmmdA.Parameters.AddWithValue("@CatIncID", SelectedCat).OleDbType = OleDbType.Integer
+                CmmdA.ExecuteNonQuery()
 
-            ' Delete existing category
-            Dim Cmmd1 As OleDbCommand = New OleDbCommand("DELETE FROM Categories WHERE CatInc_ID = @CatIncID", pblConnectionObject)
-            Cmmd1.Parameters.AddWithValue("@CatIncID", SelectedCat).OleDbType = OleDbType.Integer
-            Cmmd1.ExecuteNonQuery()
-            pblConnectionObject.Close()
+                ' Delete existing category
+                Dim Cmmd1 As OleDbCommand = New OleDbCommand("DELETE FROM Categories WHERE CatInc_ID = @CatIncID", pblConnectionObject, Trans)
+                Cmmd1.Parameters.AddWithValue("@CatIncID", SelectedCat).OleDbType = OleDbType.Integer
+                Cmmd1.ExecuteNonQuery()
+                Trans.Commit()
+            Catch
+                Trans.Rollback()
+                Throw
+            Finally
+                pblConnectionObject.Close()
+            End Try
 
         End If
 

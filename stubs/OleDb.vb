@@ -55,6 +55,10 @@ Namespace Global.System.Data.OleDb
             Sqlite = Nothing
         End Sub
 
+        Public Function BeginTransaction() As OleDbTransaction
+            Return New OleDbTransaction(Sqlite.BeginTransaction())
+        End Function
+
         ''' <summary>Only the Tables schema: one row per table whose name matches restrictions(2) when given.</summary>
         Public Function GetOleDbSchemaTable(ByVal schema As Guid, ByVal restrictions As Object()) As DataTable
             Dim Result As New DataTable("Tables")
@@ -68,6 +72,23 @@ Namespace Global.System.Data.OleDb
             End Using
             Return Result
         End Function
+    End Class
+
+    ''' <summary>SQLite's transaction belongs to the connection, so every command run on it takes part.</summary>
+    Public Class OleDbTransaction
+        Private ReadOnly Inner As SqliteTransaction
+
+        Friend Sub New(ByVal Transaction As SqliteTransaction)
+            Inner = Transaction
+        End Sub
+
+        Public Sub Commit()
+            Inner.Commit()
+        End Sub
+
+        Public Sub Rollback()
+            Inner.Rollback()
+        End Sub
     End Class
 
     Public Class OleDbParameter
@@ -98,6 +119,10 @@ Namespace Global.System.Data.OleDb
         Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection)
             Sql = cmdText
             Conn = connection
+        End Sub
+
+        Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection, ByVal transaction As OleDbTransaction)
+            Me.New(cmdText, connection)
         End Sub
 
         Public Function ExecuteNonQuery() As Integer
