@@ -272,6 +272,7 @@ Partial Public Class BudgetManager
                     ' the current culture.
                     txController.Text = Format(NewCalc.AcceptedVal, "n")
                 End If
+                NewCalc.Dispose()
                 txController.Focus()
         End Select
 
@@ -514,8 +515,8 @@ Partial Public Class BudgetManager
         If DraggingNote Then Exit Sub
 
         DraggingNote = True
-        MouseX = e.X
-        MouseY = e.Y
+        MouseX = MousePosition.X
+        MouseY = MousePosition.Y
         ' The panel's position at the press is stored so each move is applied as an offset from
         ' it.
         pnlAdX = pnlAdjNote.Left
@@ -529,8 +530,8 @@ Partial Public Class BudgetManager
                       Handles pnlAdjNote.MouseMove, lblAdjNote.MouseMove
 
         If DraggingNote Then
-            pnlAdjNote.Left = pnlAdX + (e.X - MouseX)
-            pnlAdjNote.Top = pnlAdY + (e.Y - MouseY)
+            pnlAdjNote.Left = pnlAdX + (MousePosition.X - MouseX)
+            pnlAdjNote.Top = pnlAdY + (MousePosition.Y - MouseY)
         End If
     End Sub
 
@@ -554,8 +555,8 @@ Partial Public Class BudgetManager
         If DraggingNote Then Exit Sub
 
         DraggingNote = True
-        MouseX = e.X
-        MouseY = e.Y
+        MouseX = MousePosition.X
+        MouseY = MousePosition.Y
         pnlFAX = pnlFreeAssetNote.Left
         pnlFAY = pnlFreeAssetNote.Top
         Beep()
@@ -567,8 +568,8 @@ Partial Public Class BudgetManager
                       Handles pnlFreeAssetNote.MouseMove, lblFreeAssetNote.MouseMove
 
         If DraggingNote Then
-            pnlFreeAssetNote.Left = pnlFAX + (e.X - MouseX)
-            pnlFreeAssetNote.Top = pnlFAY + (e.Y - MouseY)
+            pnlFreeAssetNote.Left = pnlFAX + (MousePosition.X - MouseX)
+            pnlFreeAssetNote.Top = pnlFAY + (MousePosition.Y - MouseY)
         End If
     End Sub
 
