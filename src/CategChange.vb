@@ -182,8 +182,11 @@ Public Class CategChange
       com.Parameters.AddWithValue("@LowBal", LowBal).OleDbType = OleDbType.Currency
       com.Parameters.AddWithValue("@CatInc_ID", SelectedCat)
       pblConnectionObject.Open()
-      com.ExecuteNonQuery()
-      pblConnectionObject.Close()
+      Try
+        com.ExecuteNonQuery()
+      Finally
+        pblConnectionObject.Close()
+      End Try
       ' Runs after the update so the main screen shows the new allotment and alert.
       My.Forms.MainScreen.UpdateBalances()
       Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -252,8 +255,8 @@ Public Class CategChange
       ' Stays disabled after unarchiving, so a category cannot be made preferred in the same edit
       ' that unarchives it.
       chbPreferred.Enabled = False
-      lblLowBalance.Visible = True
-      txbLowBalance.Visible = True
+      lblLowBalance.Visible = (txbCatType.Text = "Expense")
+      txbLowBalance.Visible = (txbCatType.Text = "Expense")
     End If
   End Sub
 
