@@ -111,8 +111,11 @@ Public Class CategNew
             Dim SetPref As New OleDbCommand("UPDATE Categories SET IsPreferred = False WHERE IsPreferred = True AND Type = @Type", pblConnectionObject)
             SetPref.Parameters.AddWithValue("@Type", CatType)
             pblConnectionObject.Open()
-            SetPref.ExecuteNonQuery()
-            pblConnectionObject.Close()
+            Try
+                SetPref.ExecuteNonQuery()
+            Finally
+                pblConnectionObject.Close()
+            End Try
         Else
             PrefType = False
         End If
