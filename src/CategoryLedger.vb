@@ -286,6 +286,7 @@ Public Class CategoryLedger
                 Dim TChange As New TransChange
                 TChange.GetInput(transID)
                 TChange.ShowDialog()
+                TChange.Dispose()
             End If
         End If
     End Sub
@@ -306,6 +307,7 @@ Public Class CategoryLedger
             BAlloc.HeaderText & ControlChars.Tab & _
             Balance.HeaderText
 
+        If Not SortedView Is Nothing Then
         For Each DRV2 In SortedView
             ' The heading line is never empty, so every data row is preceded by a Cr (not CrLf).
             If sLine <> "" Then sLine &= ControlChars.Cr
@@ -327,6 +329,7 @@ Public Class CategoryLedger
                 sLine &= s
             Next
         Next
+        End If
         Clipboard.SetDataObject(sLine)
         MsgBox("Ledger has been copied to your system clipboard")
     End Sub
