@@ -22,6 +22,7 @@ Public Class CategoryStats
         Dim Allotment As Decimal
 
         PublicVariables.pblConnectionObject.Open()
+        Try
 
         'Get and display the category name
         SelStr = "SELECT Type, Name, Per_Allotment, Periodicity FROM Categories WHERE CatInc_ID = @CatID"
@@ -126,6 +127,10 @@ Public Class CategoryStats
         lblAvgExpInfo.Text = Format(AvgExpNum, "c")
         lblCurAvlInfo.Text = Format(CurrentLeft, "c")
 
+        Finally
+            If Reader IsNot Nothing Then Reader.Close()
+            PublicVariables.pblConnectionObject.Close()
+        End Try
     End Sub
 
 End Class
