@@ -30,17 +30,19 @@ Public Class CategoryStatsDate
         '------------------------------------
         'Check date entered
         '------------------------------------
+        Dim EnteredDate As Date
         If IsDate(txbDate.Text) Then
             ' Rewrites the entry in the same format used on load, so the caller always reads
-            ' M/d/yyyy.
-            txbDate.Text = Format(CDate(txbDate.Text), "M/d/yyyy")
+            ' the short date format.
+            EnteredDate = CDate(txbDate.Text).Date
+            txbDate.Text = Format(EnteredDate, "d")
         Else
             MsgBox("You must enter a valid date.", , "Invalid entry")
             txbDate.Focus()
             Exit Sub
         End If
-        ' The text is converted to Date for this comparison, and today itself is accepted.
-        If txbDate.Text <= Today Then
+        ' The entered date is compared with today, and today itself is accepted.
+        If EnteredDate <= Today Then
             Me.DialogResult = DialogResult.OK
             Me.Close()
             Exit Sub
@@ -58,7 +60,7 @@ Public Class CategoryStatsDate
         'Initialize the date entry text box
         '-----------------------------------
 
-        txbDate.Text = Format(PromptDate, "M/d/yyyy")
+        txbDate.Text = Format(PromptDate, "d")
 
     End Sub
 
