@@ -23,13 +23,14 @@ Public Class DebtPaymentAccount
 
         Dim SqlCountCmd As System.Data.OleDb.OleDbCommand                 ' ADO command object.
         Dim SqlQuery As System.Data.OleDb.OleDbCommand                    ' ADO command object.
-        Dim CurrentRow As System.Data.OleDb.OleDbDataReader
+        Dim CurrentRow As System.Data.OleDb.OleDbDataReader = Nothing
         Dim Lp As Integer = 0
         Dim AccountName As String
 
         ' Open database connection, preparing data retrieval.
         ' --------------------------------------------------------------------
         pblConnectionObject.Open()
+        Try
 
         SqlCountCmd = New System.Data.OleDb.OleDbCommand("SELECT COUNT(*) FROM Accounts WHERE Type <> 'Checking' AND IsArchived = False", pblConnectionObject)
         ' VB array bounds are upper bounds, so a count of 5 gives rows 0 to 5, each with columns 0
@@ -65,9 +66,11 @@ Public Class DebtPaymentAccount
 
         End While
 
+        Finally
         ' Close database connection.
-        CurrentRow.Close()
+        If CurrentRow IsNot Nothing Then CurrentRow.Close()
         pblConnectionObject.Close()
+        End Try
 
         ' Set active check to the same as is currently set.
         ' --------------------------------------------------------------------
@@ -85,7 +88,9 @@ Public Class DebtPaymentAccount
     Private Sub cmbOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbOK.Click
 
         ' The stored Act_ID string is converted back to Integer on assignment.
-        PayToActID = AccountList(cmbTargAccount.SelectedIndex, 0)
+        If cmbTargAccount.SelectedIndex >= 0 Then
+            PayToActID = AccountList(cmbTargAccount.SelectedIndex, 0)
+        End If
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
 
