@@ -4,29 +4,32 @@
 Public Class HistoryDates
     Private Sub HistoryDates_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' By default the range is the year ending today.
-        txbDateTo.Text = Format(Today, "M/d/yyyy")
-        txbDateFrom.Text = Format(Today.AddYears(-1), "M/d/yyyy")
+        txbDateTo.Text = Format(Today, "d")
+        txbDateFrom.Text = Format(Today.AddYears(-1), "d")
     End Sub
     Private Sub cbtOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbtOK.Click
         If IsDate(txbDateFrom.Text) = True Then
-            ' A valid entry is rewritten in M/d/yyyy, so the box shows the date as it was parsed.
-            txbDateFrom.Text = Format(CDate(txbDateFrom.Text), "M/d/yyyy")
+            ' A valid entry is rewritten in the short date format, so the box shows the date as it was parsed.
+            txbDateFrom.Text = Format(CDate(txbDateFrom.Text), "d")
         Else
             MsgBox("You must enter a valid date.", MsgBoxStyle.OkOnly, "Invalid entry")
             txbDateFrom.Focus()
             Exit Sub
         End If
         If IsDate(txbDateTo.Text) = True Then
-            txbDateTo.Text = Format(CDate(txbDateTo.Text), "M/d/yyyy")
+            txbDateTo.Text = Format(CDate(txbDateTo.Text), "d")
         Else
             MsgBox("You must enter a valid date.", MsgBoxStyle.OkOnly, "Invalid entry")
             txbDateTo.Focus()
             Exit Sub
         End If
-        ' Both dates must be today or earlier before the dialog closes with OK.
-        If CDate(txbDateFrom.Text) <= Today And CDate(txbDateTo.Text) <= Today Then
+        ' Both dates must be today or earlier, and the start no later than the end, before the dialog closes with OK.
+        If CDate(txbDateFrom.Text) <= Today And CDate(txbDateTo.Text) <= Today And CDate(txbDateFrom.Text) <= CDate(txbDateTo.Text) Then
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
+        ElseIf CDate(txbDateFrom.Text) <= Today And CDate(txbDateTo.Text) <= Today Then
+            MsgBox("The start date must not be after the end date", MsgBoxStyle.OkOnly, "Invalid entry")
+            txbDateFrom.Focus()
         Else
             MsgBox("Dates must be in the past", MsgBoxStyle.OkOnly, "Invalid entry")
             ' Focus returns to the From box whichever date was in the future.
