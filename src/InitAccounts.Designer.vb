@@ -82,7 +82,6 @@ Partial Class InitAccounts
         Me.pnlNew.Controls.Add(Me.txbAcctNum)
         Me.pnlNew.Controls.Add(Me.lblAcctName)
         Me.pnlNew.Controls.Add(Me.txbAcctName)
-        Me.pnlNew.Controls.Add(Me.pnlAccounts)
         Me.pnlNew.Location = New System.Drawing.Point(0, 0)
         Me.pnlNew.Name = "pnlNew"
         Me.pnlNew.Size = New System.Drawing.Size(520, 256)
@@ -310,6 +309,7 @@ Partial Class InitAccounts
         Me.Controls.Add(Me.cbtChangeAcct)
         Me.Controls.Add(Me.lsbAccounts)
         Me.Controls.Add(Me.pnlNew)
+        Me.Controls.Add(Me.pnlAccounts)
         Me.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Location = New System.Drawing.Point(15, 13)
