@@ -48,6 +48,8 @@ Public Class InitAllocate
 
     Private IncTotal, ExpTotal As Decimal
     Private IncCount, ExpCount As Integer
+    Private IncValid As Boolean = True 'False while an income box holds a non-numeric entry
+    Private ExpValid As Boolean = True 'False while an expense box holds a non-numeric entry
     Private Avail As Decimal 'Available funds that can be allocated
 
     Private Tips As New ToolTip
@@ -297,6 +299,7 @@ Public Class InitAllocate
             If dyntxbIncAlloc(Index).Text = "" Then
                 tempdec = 0D
             ElseIf Not IsNumeric(dyntxbIncAlloc(Index).Text) Then
+                IncValid = False
                 MsgBox("Allocation amounts must be numeric values", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, "Invalid entry")
                 txbAllocated.Text = "ERROR"
                 txbUnallocated.Text = "ERROR"
@@ -315,6 +318,7 @@ Public Class InitAllocate
             ' without anything being returned.
             InTable.Rows(Index).Item("Bal") = tempdec
         Next
+        IncValid = True
 
         UpdateTotals()
 
@@ -332,6 +336,7 @@ Public Class InitAllocate
             If dyntxbExpAlloc(Index).Text = "" Then
                 tempdec = 0D
             ElseIf Not IsNumeric(dyntxbExpAlloc(Index).Text) Then
+                ExpValid = False
                 MsgBox("Allocation amounts must be numeric values", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, "Invalid entry")
                 txbBudgeted.Text = "ERROR"
                 txbUnbudgeted.Text = "ERROR"
@@ -346,6 +351,7 @@ Public Class InitAllocate
             ExpTotal += tempdec
             ExTable.Rows(Index).Item("Bal") = tempdec
         Next
+        ExpValid = True
 
         UpdateTotals()
 
@@ -356,27 +362,45 @@ Public Class InitAllocate
         'This routine handles updating the total boxes at the bottom of the form and 
         'accompanies the individual category update routines
 
-        txbAllocated.Text = Format(IncTotal, "c")
-        ' For example, 450 available with 500 allocated shows -50, which turns red below.
-        txbUnallocated.Text = Format(Avail - IncTotal, "c")
+        If IncValid Then
+            txbAllocated.Text = Format(IncTotal, "c")
+            ' For example, 450 available with 500 allocated shows -50, which turns red below.
+            txbUnallocated.Text = Format(Avail - IncTotal, "c")
 
-        txbAllocated2.Text = Format(IncTotal, "c")
-        txbBudgeted.Text = Format(ExpTotal, "c")
-        ' Budgeted amounts are limited by allocated income, not by available funds.
-        txbUnbudgeted.Text = Format(IncTotal - ExpTotal, "c")
+            txbAllocated2.Text = Format(IncTotal, "c")
+        Else
+            txbAllocated.Text = "ERROR"
+            txbUnallocated.Text = "ERROR"
+            txbAllocated2.Text = "ERROR"
+        End If
+        If ExpValid Then
+            txbBudgeted.Text = Format(ExpTotal, "c")
+        Else
+            txbBudgeted.Text = "ERROR"
+        End If
+        If IncValid And ExpValid Then
+            ' Budgeted amounts are limited by allocated income, not by available funds.
+            txbUnbudgeted.Text = Format(IncTotal - ExpTotal, "c")
+        Else
+            txbUnbudgeted.Text = "ERROR"
+        End If
 
         ' The sign is read back from the text just written, so the text boxes must be filled
         ' before these checks, and the "c" format must stay parseable by CDec.
-        If CDec(txbUnallocated.Text) < 0 Then
-            txbUnallocated.BackColor = Color.Red
-        Else
-            txbUnallocated.BackColor = Color.LimeGreen
+        If IncValid Then
+            If CDec(txbUnallocated.Text) < 0 Then
+                txbUnallocated.BackColor = Color.Red
+            Else
+                txbUnallocated.BackColor = Color.LimeGreen
+            End If
         End If
 
-        If CDec(txbUnbudgeted.Text) < 0 Then
-            txbUnbudgeted.BackColor = Color.Red
-        Else
-            txbUnbudgeted.BackColor = Color.LimeGreen
+        If IncValid And ExpValid Then
+            If CDec(txbUnbudgeted.Text) < 0 Then
+                txbUnbudgeted.BackColor = Color.Red
+            Else
+                txbUnbudgeted.BackColor = Color.LimeGreen
+            End If
         End If
 
     End Sub
