@@ -192,7 +192,7 @@ Public Class InitCategories
         Dim MarkPref As String
         ' All existing rows are unmarked before the new row is added, so at most one row stays
         ' preferred.
-        If chbPreferred.Checked Then
+        If chbPreferred.Checked And (txbCatAllot.Text = "" Or IsNumeric(txbCatAllot.Text)) Then
             MarkPref = " **"
             Dim LocalRow As DataRow
             For Each LocalRow In CatTable.Rows
