@@ -554,6 +554,7 @@ Public Class MainScreen
         ' is kept here so it can be restored if setup is cancelled.
         Dim KeptConnection As OleDb.OleDbConnection = pblConnectionObject
 
+        CancelAction = False
         InitializeNew()
 
         If CancelAction Then
