@@ -35,10 +35,12 @@ Public Class OFXBankList
         BankList.Columns.Add("BID")
         BankList.Columns.Add("BVrs")
         Dim NewRow As DataRow
-        Do While ResponseReader.Peek >= 0   ' foreach row...
+        Do   ' foreach row...
             ResponseString = ResponseReader.ReadLine
+            If ResponseString Is Nothing Then Exit Do
             Dim SplitString As String()
             SplitString = ResponseString.Split(delim, 5)
+            If SplitString.Length < 5 Then Continue Do
             lsbBanks.Items.Add(SplitString(0))
             NewRow = BankList.NewRow
             NewRow.Item("BName") = SplitString(0)
@@ -68,12 +70,13 @@ Public Class OFXBankList
     End Sub
 
     Private Sub cbtReport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbtReport.Click
-        Dim brf As New OFXBankRequest
-        brf.ShowDialog()
-        If brf.DialogResult = Windows.Forms.DialogResult.OK Then
-            DialogResult = Windows.Forms.DialogResult.None
-            Close()
-        End If
+        Using brf As New OFXBankRequest
+            brf.ShowDialog()
+            If brf.DialogResult = Windows.Forms.DialogResult.OK Then
+                DialogResult = Windows.Forms.DialogResult.None
+                Close()
+            End If
+        End Using
     End Sub
 
     Private Sub cbtClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbtClose.Click
