@@ -58,6 +58,8 @@ Public Class OFXBankRequest
             requestReader = New StreamReader(responseStream)
 
             requestResult = requestReader.ReadToEnd()
+            requestReader.Close()
+            requestResponse.Close()
 
             ' Only an exact "Success" body counts; anything else leaves the dialog open so the
             ' user can retry.
