@@ -113,9 +113,13 @@ Public Class OFXNewPsw
         PinchRq.AppendLine("</SIGNONMSGSRQV1>") 'close message set
         PinchRq.AppendLine("</OFX>") 'close OFX message
 
-        ' ASCII turns any non-ASCII password character into "?", so the bank would receive a
-        ' different password.
-        PinchRqData = System.Text.Encoding.ASCII.GetBytes(PinchRq.ToString())
+        ' The SGML header declares CHARSET 1252 and the XML header declares no encoding, so the
+        ' body is encoded to match, keeping accented password characters intact.
+        If vrs >= 200 Then
+            PinchRqData = System.Text.Encoding.UTF8.GetBytes(PinchRq.ToString())
+        Else
+            PinchRqData = System.Text.Encoding.GetEncoding(1252).GetBytes(PinchRq.ToString())
+        End If
 
         'OPEN AN HTTP CONNECTION
         'create the request to the OFX server, return an HTTP response
@@ -140,6 +144,8 @@ Public Class OFXNewPsw
             responseStream = PinchResponse.GetResponseStream() 'grab the response stream
             strStreamReader = New StreamReader(responseStream) 'create a reader
             newPsw = strStreamReader.ReadToEnd() 'read the entire response
+            strStreamReader.Close()
+            PinchResponse.Close()
         Catch ex2 As Exception
             MsgBox("3D Budget was unable to connect to your bank ." + _
                    "  The following error message was returned: " + _
