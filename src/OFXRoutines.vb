@@ -184,6 +184,8 @@ Module OFXRoutines
                 ReceiveStream = response.GetResponseStream 'sets the response stream
                 Dim readStream As New StreamReader(ReceiveStream)
                 ResponseString = readStream.ReadToEnd
+                readStream.Close()
+                response.Close()
             Catch ex As Exception
                 MsgBox("3D Budget was unable to connect to your bank for " & ActRow("ActName") & ".  The following error message was returned: " & vbCr & ex.Message & vbCr & vbCr & "Check the AutoSync settings for this account and check your internet connection.  Contact your bank " & "if the problem persists.", MsgBoxStyle.Critical, "Unable to connect with bank")
                 If Not PostStream Is Nothing Then PostStream.Close()
