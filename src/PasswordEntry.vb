@@ -61,8 +61,9 @@ Public Class PasswordEntry
             Exit Sub
         End If
 
-        Dim PassForm As New TelleVia.PasswordChange(DesiredVers, DBConnection)
-        PassForm.ShowDialog()
+        Using PassForm As New TelleVia.PasswordChange(DesiredVers, DBConnection)
+            PassForm.ShowDialog()
+        End Using
         txbPassword.Focus()
 
     End Sub
