@@ -178,6 +178,8 @@ Public Class PrintableFormat
         'Transfer to the PictureBox
         pcbPrintout.Height = System.Math.Max(pcbPrintout.Height, CInt((gTMargin + (CatTab.Rows.Count + 3) * RowHeight) * 96 / 300))
         pcbPrintout.Image = pcbBmp
+        gStrip.Dispose() : myBrush.Dispose() : PageFrame.Dispose() : RowCol.Dispose()
+        PrnTitleFont.Dispose() : PrntFont.Dispose() : ShotFont.Dispose()
         ' These margins are read only by PrintDoc_PrintPage. TMarg and BMarg shorten each strip,
         ' and LMarg and TMarg offset it on the page.
         PrintDoc.DefaultPageSettings.Landscape = True
@@ -383,6 +385,8 @@ Public Class PrintableFormat
 
         pcbPrintout.Height = Math.Max(CDbl(pcbPrintout.Height), (gRow + gCatColWidth) * 96 / 300)
         pcbPrintout.Image = pcbBmp
+        gStrip.Dispose() : myBrush.Dispose() : PageFrame.Dispose() : RowCol.Dispose()
+        PrnTitleFont.Dispose() : PrntFont.Dispose() : ShotFont.Dispose()
         PrintDoc.DefaultPageSettings.Landscape = True
         LMarg = 58 ' .4 inches
         RMarg = 70
@@ -477,7 +481,8 @@ Public Class PrintableFormat
         gStrip.DrawString("Expense History Analysis from " & Format(SavedDataSet.Tables("Dates").Rows(0).Item("Dt"), "M/d/yyyy") & _
             " to " & Format(SavedDataSet.Tables("Dates").Rows(1).Item("Dt"), "M/d/yyyy"), PrnTitleFont, myBrush, 100!, 50)
         Dim sidedeg As Single, sum As Decimal
-        sum = SavedDataSet.Tables("CatTot").Compute("Sum(Tot)", "ID > 0")
+        Dim CatSum As Object = SavedDataSet.Tables("CatTot").Compute("Sum(Tot)", "ID > 0")
+        If CatSum IsNot DBNull.Value Then sum = CatSum
         ' Degrees per currency unit. A sum of 1200 gives 0.3, so a 300 total sweeps 90 degrees. A
         ' zero or negative sum gives every slice a zero sweep instead of a division by zero.
         If sum > 0 Then sidedeg = 360 / sum Else sidedeg = 0 ' Define the side lengths in degrees.
@@ -517,10 +522,13 @@ Public Class PrintableFormat
             Dim s As New Rectangle(ColWidth - Tab1ColWidth, IdealHeight + RowHeight * c + 10, Tab1ColWidth, RowHeight - 20)
             gStrip.DrawRectangle(RowCol, s)
             gStrip.FillRectangle(myBrush2, s)
+            myBrush2.Dispose()
         Next
         'Transfer to the PictureBox
         pcbPrintout.Height = Math.Max(CType(pcbPrintout.Height, Single), (IdealHeight + RowHeight * (c + 1)) * 96 / 300)
         pcbPrintout.Image = pcbBmp
+        gStrip.Dispose() : myBrush.Dispose() : PageFrame.Dispose() : RowCol.Dispose()
+        PrnTitleFont.Dispose() : PrntFont.Dispose() : ShotFont.Dispose()
         PrintDoc.DefaultPageSettings.Landscape = True
         LMarg = 58 ' .4 inches
         RMarg = 70
@@ -538,8 +546,7 @@ Public Class PrintableFormat
         ' is clipped to the rows that remain, so the last page is shorter. The check below stops
         ' before the start row can reach the bottom of the bitmap.
         Dim BmpSubSet As Rectangle = New Rectangle(0, PageNum * Pg2Pr, pcbBmp.Width, Math.Min(Pg2Pr, pcbBmp.Height - PageNum * Pg2Pr))
-        Dim PrntBmp As New Bitmap(pcbBmp.Width, Pg2Pr)
-        PrntBmp = pcbBmp.Clone(BmpSubSet, Imaging.PixelFormat.Format32bppArgb)
+        Dim PrntBmp As Bitmap = pcbBmp.Clone(BmpSubSet, Imaging.PixelFormat.Format32bppArgb)
         e.Graphics.DrawImage(PrntBmp, LMarg, TMarg, PrntBmp.Width * 96 \ 300, PrntBmp.Height * 96 \ 300)
         ' PageNum advances only while rows remain below this strip, so the next PrintPage call
         ' continues where this one stopped.
@@ -548,7 +555,9 @@ Public Class PrintableFormat
             e.HasMorePages = True
         Else
             e.HasMorePages = False
+            PageNum = 0
         End If
+        PrntBmp.Dispose()
     End Sub
 
     Private Sub cbtPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbtPrint.Click
