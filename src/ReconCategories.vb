@@ -37,7 +37,7 @@ Public Class ReconCategories
 
     Private Sub ReconCategories_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         ' Runs on every activation and only restyles the last row.
-        dgvRCats.Rows(dgvRCats.Rows.Count - 1).DefaultCellStyle.Font = New Font(dgvRCats.Font, FontStyle.Bold)                     'Total Line
+        If dgvRCats.Rows(dgvRCats.Rows.Count - 1).DefaultCellStyle.Font Is Nothing Then dgvRCats.Rows(dgvRCats.Rows.Count - 1).DefaultCellStyle.Font = New Font(dgvRCats.Font, FontStyle.Bold)                     'Total Line
         dgvRCats.Rows(dgvRCats.Rows.Count - 1).DefaultCellStyle.BackColor = Color.PowderBlue
     End Sub
 
@@ -49,10 +49,10 @@ Public Class ReconCategories
 
         ' The Total row is the last row, so it never opens a ledger. The view order matches the
         ' grid because the columns are not sortable.
-        If dgvRCats.CurrentCell.ColumnIndex >= 0 And dgvRCats.CurrentCell.ColumnIndex <= dgvRCats("colBalance", 0).ColumnIndex And dgvRCats.CurrentCell.RowIndex < dgvRCats.Rows.Count - 1 Then
-            PassedID = CInt(CatTable.DefaultView(dgvRCats.CurrentCell.RowIndex).Item("ID"))
+        If e.ColumnIndex >= 0 And e.ColumnIndex <= dgvRCats("colBalance", 0).ColumnIndex And e.RowIndex >= 0 And e.RowIndex < dgvRCats.Rows.Count - 1 Then
+            PassedID = CInt(CatTable.DefaultView(e.RowIndex).Item("ID"))
             PassedCatType = Me.CatType
-            PassedCatName = CStr(CatTable.DefaultView(dgvRCats.CurrentCell.RowIndex).Item("Name"))
+            PassedCatName = CStr(CatTable.DefaultView(e.RowIndex).Item("Name"))
             ' Each click opens a new ledger window.
             NCLedger1 = New CategoryLedger
             NCLedger1.GetInput(PassedCatName, PassedID, PassedCatType)
