@@ -48,6 +48,9 @@ Public Class ReconEarlyIncWizard
 
     Private Sub RemoveDynamicControls()
 
+        For I As Integer = pnlMain.Controls.Count - 1 To 0 Step -1
+            pnlMain.Controls(I).Dispose()
+        Next
         pnlMain.Controls.Clear()
 
     End Sub
@@ -737,6 +740,7 @@ Public Class ReconEarlyIncWizard
         SummaryForIncome.dgvLedger.Height = SummaryForIncome.dgvLedger.Height - 50
 
         SummaryForIncome.ShowDialog()
+        SummaryForIncome.Dispose()
 
     End Sub
 
