@@ -113,11 +113,11 @@ Public Class ReconEntry
     End Sub
 
     Private Sub txbCash_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txbCash.Leave
-        Call CheckEntries()
+        If Me.ActiveControl IsNot cbtCancel Then Call CheckEntries()
     End Sub
 
     Private Sub txbEarlyInc_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txbEarlyInc.Leave
-        Call CheckEntries()
+        If Me.ActiveControl IsNot cbtCancel Then Call CheckEntries()
     End Sub
 
     Private Sub txbCash_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txbCash.GotFocus
@@ -136,6 +136,7 @@ Public Class ReconEntry
             ' Only the text changes here; pblEarlyInc is set when CheckEntries next runs.
             txbEarlyInc.Text = Format(CDec(WizardFrm.txbTotalEarly.Text), "c")
         End If
+        WizardFrm.Dispose()
     End Sub
 
     Private Sub txbEarlyInc_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txbEarlyInc.DoubleClick
@@ -156,6 +157,7 @@ Public Class ReconEntry
                     ' currency when the box is left.
                     txb.Text = Format(Calc.AcceptedVal, "n")
                 End If
+                Calc.Dispose()
                 txb.SelectAll()
         End Select
     End Sub
