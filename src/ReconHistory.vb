@@ -153,8 +153,8 @@ Public Class ReconHistory
         Next
         For Each drwCurrentRow In HistTable.Rows
             If PasteText <> "" Then
-                ' Rows are separated by a bare carriage return, not CrLf.
-                PasteText = PasteText & ControlChars.Cr
+                ' Rows are separated by CrLf.
+                PasteText = PasteText & ControlChars.CrLf
             End If
             For i = FirstColumn To (LastColumn - 1)
                 If i <> FirstColumn Then
