@@ -5,6 +5,7 @@ Imports System.Drawing
 Public Class ReconTBB
 
     Private TBBTable As DataTable
+    Private BoldFont As Font
 
     Private Sub ReconTBB_Load(ByVal sender As System.Object, _
          ByVal e As System.EventArgs) Handles Me.Load
@@ -96,7 +97,7 @@ Public Class ReconTBB
                 TBBAmount = TBBReader.GetValue(2) * (BiWeeklyPre / 14)
                 PeriodEnd = TBBDate.AddDays(BiWeeklyPre)
                 PeriodDescr = "Period # " & Math.Floor(TBBDate.DayOfYear / 14)
-                ToolTip = Format(TBBDate.AddDays(-13), "M/d/yyyy") & "  <---->  " & Format(TBBDate, "M/d/yyyy")
+                ToolTip = Format(PeriodEnd.AddDays(-13), "M/d/yyyy") & "  <---->  " & Format(PeriodEnd, "M/d/yyyy")
 
             ElseIf Periodicity = "Semi-monthly" Then
                 'Figure out split days based on a week-based month & Divide month into 2 halves
@@ -176,7 +177,8 @@ Public Class ReconTBB
 
     Private Sub HighlightTotals()
         'highlight totals row
-        dgvRTBB.Rows(dgvRTBB.Rows.Count - 1).DefaultCellStyle.Font = New Font(dgvRTBB.Font, FontStyle.Bold)
+        If BoldFont Is Nothing Then BoldFont = New Font(dgvRTBB.Font, FontStyle.Bold)
+        dgvRTBB.Rows(dgvRTBB.Rows.Count - 1).DefaultCellStyle.Font = BoldFont
         dgvRTBB.Rows(dgvRTBB.Rows.Count - 1).DefaultCellStyle.BackColor = Color.LightGray
         ' Row 0 always exists, since the total row is added even when no category is read.
         dgvRTBB.CurrentCell = dgvRTBB("colTBBudg", 0)
@@ -196,7 +198,7 @@ Public Class ReconTBB
             dgvRTBB.CurrentCell.RowIndex < dgvRTBB.Rows.Count - 1 Then
 
             Dim strIncCatName As Integer = TBBTable.Rows(dgvRTBB.CurrentCell.RowIndex).Item("ID")
-            Dim ctgChangeForm As New CategChange
+            Using ctgChangeForm As New CategChange
             'Enter over field to change category info
             ctgChangeForm.GetInput(strIncCatName, "Allotment")
             ctgChangeForm.ShowDialog()
@@ -206,6 +208,7 @@ Public Class ReconTBB
                 HighlightTotals()
                 MsgBox("This screen has been refreshed to reflect your changes, but note that you will need to manually refresh the Reconciliation screens to see the effect of these changes on the full reconciliation" & vbLf & vbLf & "To do this, return to the main Reconciliation screen and click 'Refresh'.", MsgBoxStyle.Information, "Screen Refreshed")
             End If
+            End Using
         End If
 
     End Sub
