@@ -237,6 +237,7 @@ Public Class ReconUnbExp
                 NewForm = New TransChange
                 NewForm.GetInput(dgvRow)
                 NewForm.ShowDialog()
+                NewForm.Dispose()
 
             End If
         End If
