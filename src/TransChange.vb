@@ -571,9 +571,6 @@ Public Class TransChange
             Exit Sub
         End If
         Verified = chbVerified.Checked
-        If Verified <> origActVerf(PrimaryAct) Then
-            VerifChanged = True
-        End If
         Tracking = txbTracking.Text
 
         ActName = cmbAccount.SelectedItem
@@ -952,6 +949,9 @@ Public Class TransChange
                 RemoveTrCat(origIDCat(lp))
             End If
         Next
+        If Verified <> origActVerf(PrimaryAct) Then
+            VerifChanged = True
+        End If
         ' Cleared before Close so ClosingEvent does not ask about unsaved changes.
         newEntries = False
         Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -1330,7 +1330,7 @@ Public Class TransChange
         ' filled in again. Example: typed "Gro", completed to "Groceries", DescrMemory "Gro";
         ' deleting back to "Gro" or "Gr" leaves the text alone, but typing "Grx" searches again.
         If txbDescription.Text = "" Then
-        ElseIf DescrMemory Like txbDescription.Text & "*" Then
+        ElseIf DescrMemory IsNot Nothing AndAlso DescrMemory.StartsWith(txbDescription.Text, StringComparison.Ordinal) Then
         Else
             OriginalLength = txbDescription.Text.Length
             Dim AutoDescrip As String = txbDescription.Text
