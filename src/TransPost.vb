@@ -114,20 +114,23 @@ Public Class TransPost
         Dim commandObj As OleDbCommand = New OleDbCommand( _
             "SELECT Trans_ID, Description FROM Transactions", _
             PublicVariables.pblConnectionObject)
-        Dim readerObj As OleDbDataReader
+        Dim readerObj As OleDbDataReader = Nothing
         Dim drowTemp As DataRow
         ' The shared connection is opened and closed explicitly around the reader, so it must not
         ' already be open when the form loads.
         PublicVariables.pblConnectionObject.Open()
-        readerObj = commandObj.ExecuteReader()
-        Do While readerObj.Read
-            drowTemp = DescrTable.NewRow
-            drowTemp("TID") = readerObj.GetValue(0)
-            drowTemp("Dscr") = readerObj.GetString(1)
-            DescrTable.Rows.Add(drowTemp)
-        Loop
-        readerObj.Close()
-        PublicVariables.pblConnectionObject.Close()
+        Try
+            readerObj = commandObj.ExecuteReader()
+            Do While readerObj.Read
+                drowTemp = DescrTable.NewRow
+                drowTemp("TID") = readerObj.GetValue(0)
+                drowTemp("Dscr") = readerObj.GetString(1)
+                DescrTable.Rows.Add(drowTemp)
+            Loop
+        Finally
+            If readerObj IsNot Nothing Then readerObj.Close()
+            PublicVariables.pblConnectionObject.Close()
+        End Try
         DescrView = DescrTable.DefaultView
         ' Highest TID first, so when several descriptions match, type-ahead offers the one from
         ' the highest-numbered transaction. Rows added after a save join this view under the same
@@ -472,6 +475,7 @@ Public Class TransPost
                         (txbSubAmount5.Text = "" Or IsNumeric(txbSubAmount5.Text)) Then
                         ' Box 1 is not validated above because it is read-only and filled by
                         ' ChangeSubAmount. A blank box leaves 0 in tacid.
+                        ChangeSubAmount()
                         If txbSubAmount1.Text <> "" Then tacid(0) = CDec(txbSubAmount1.Text)
                         If txbSubAmount2.Text <> "" Then tacid(1) = CDec(txbSubAmount2.Text)
                         If txbSubAmount3.Text <> "" Then tacid(2) = CDec(txbSubAmount3.Text)
@@ -1148,7 +1152,7 @@ Public Class TransPost
     ''' </summary>
     Private Sub AnyChanges(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles cmbCategory.SelectedIndexChanged, cmbAccount.SelectedIndexChanged, _
-    txbDocDate.TextChanged, lblTracking.TextChanged
+    txbDocDate.TextChanged, txbTracking.TextChanged
         newEntries = True
     End Sub
 
@@ -1160,7 +1164,7 @@ Public Class TransPost
         ' Skips the lookup when the text is a prefix of the last typed prefix. For example,
         ' Backspace on the selected suggestion leaves "Gro" after "Gro" had been completed.
         ' Without this check the suggestion would reappear and could never be deleted.
-        If DescrMemory Like (txbDescription.Text & "*") Then Exit Sub
+        If InStr(DescrMemory, txbDescription.Text) = 1 Then Exit Sub
 
         'Type-ahead reporting
         Dim i As Integer = txbDescription.Text.Length
