@@ -121,6 +121,8 @@ Public Class UploadOFX_QIF
         ' account.
         If UploadTransTempl.DialogResult = DialogResult.OK Then Me.Close()
 
+        UploadTransTempl.Dispose()
+
     End Sub
 
     Private Sub cbtCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbtCancel.Click
