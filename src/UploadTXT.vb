@@ -70,6 +70,7 @@ Public Class UploadTXT
         If GetInput.DialogResult = System.Windows.Forms.DialogResult.OK Then
             Me.Close()
         End If
+        GetInput.Dispose()
     End Sub
 
     Private Sub cbtCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbtCancel.Click
