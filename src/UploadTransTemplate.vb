@@ -350,6 +350,7 @@ Public Class UploadTransTemplate
         Dim TmpRmb As Decimal
 
         FileReader = New StreamReader(Path_or_String)
+        Try
         Do While FileReader.Peek() >= 0
             lineNum += 1
             TmpLine = FileReader.ReadLine
@@ -551,6 +552,9 @@ Public Class UploadTransTemplate
             UploadTB.Rows.Add(TT)
 
         Loop
+        Finally
+            FileReader.Close()
+        End Try
 
     End Sub
 
@@ -567,6 +571,7 @@ Public Class UploadTransTemplate
         Dim TT As DataRow = Nothing
 
         FileReader = New StreamReader(Path_or_String)
+        Try
         Do While FileReader.Peek() >= 0
             lineNum += 1
             TmpLine = FileReader.ReadLine
@@ -575,10 +580,16 @@ Public Class UploadTransTemplate
                 RowOK = True
                 TmpLine = FileReader.ReadLine
             End If
+            If TmpLine = "" Then Continue Do
 
             If RowOK Then
                 TT = UploadTB.NewRow
                 RowOK = False
+            End If
+
+            If TT Is Nothing AndAlso "DPTN^".Contains(TmpLine.Substring(0, 1)) Then
+                InvalidFile("The file does not start with a header line.", lineNum)
+                Exit Sub
             End If
 
             Select Case TmpLine.Substring(0, 1)
@@ -643,6 +654,9 @@ Public Class UploadTransTemplate
             End Select
 
         Loop
+        Finally
+            FileReader.Close()
+        End Try
 
     End Sub
 
@@ -650,7 +664,9 @@ Public Class UploadTransTemplate
         Dim FileReader As StreamReader
 
         FileReader = New StreamReader(Path_or_String)
-        ParseOFX(FileReader.ReadToEnd)
+        Dim OFXText As String = FileReader.ReadToEnd
+        FileReader.Close()
+        ParseOFX(OFXText)
 
     End Sub
 
@@ -1004,7 +1020,7 @@ Public Class UploadTransTemplate
                         End If
                         ' The parts may not exceed the amount. For example, 100 - 30 - 80 = -10 is
                         ' rejected.
-                        If (ML.Item("TAmnt") - ML.Item("TRemb") - ML.Item("TAllc")) < 0 Then
+                        If (ML.Item("TRemb") <> 0 Or ML.Item("TAllc") <> 0) AndAlso (ML.Item("TAmnt") - ML.Item("TRemb") - ML.Item("TAllc")) < 0 Then
                             MsgBox("Invalid amounts in row number " & T & vbLf & "Income Allocation plus Loan Reimbursement cannot be greater than Transaction Amount", MsgBoxStyle.Critical, "Invalid data")
                             InvalidInput = True
                         End If
