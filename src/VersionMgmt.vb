@@ -594,6 +594,8 @@ Module VersionMgmt
         ResStream = HTTPupgrdRes.GetResponseStream()
         Dim ResReader As System.IO.StreamReader = New System.IO.StreamReader(ResStream)
         Dim LatestVers As String = ResReader.ReadToEnd()
+        ResReader.Close()
+        HTTPupgrdRes.Close()
         Dim VersSplit() As Char = ".-".ToCharArray()  'do NOT use an empty character array (as shown in documentation)
         Dim LVLst() As String = LatestVers.Split(VersSplit, 3)
         ' Major counts as 100, minor as 1 and patch as 0.01. For example, "2.3.1" gives 200 + 3 +
