@@ -165,7 +165,7 @@ Module OFXRoutines
 
             'start the connection
             'To Send An OFX Request, we need to POST the request message, to the FI_Url.
-            Dim PostByte() As Byte = Encoding.ASCII.GetBytes((sb.ToString))
+            Dim PostByte() As Byte = If(VerNum >= 200, Encoding.UTF8, Encoding.GetEncoding(1252)).GetBytes((sb.ToString))
             Dim httpReq As HttpWebRequest = HttpWebRequest.Create(ActRow("FI_Url"))
             httpReq.Method = "POST"
             httpReq.ContentType = "application/x-ofx"
