@@ -662,6 +662,7 @@ Public Class TransLedger
                             TrAmt.HeaderText & vbTab & TrAcct.HeaderText & vbTab & Trtrckng.HeaderText & vbTab & _
                             TrVrf.HeaderText & vbTab & TrCat.HeaderText & vbTab & TrType.HeaderText & vbTab & TrDel.HeaderText
 
+      If Not SortedView Is Nothing Then
       For Each R In SortedView
 
          ' Title is never empty here, so every data row starts on a new line.
@@ -707,6 +708,7 @@ Public Class TransLedger
          Next
 
       Next
+      End If
 
       Clipboard.SetDataObject(Title)
       MsgBox("Ledger has been copied to your system clipboard")
