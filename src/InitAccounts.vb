@@ -167,7 +167,7 @@ Public Class InitAccounts
         newAccount("Pref") = chbPreferred.Checked
         ' Clearing every existing Pref flag first means that, for rows added here, at most one row
         ' is preferred.
-        If chbPreferred.Checked = True Then
+        If chbPreferred.Checked = True And (txbBalance.Text = "" Or IsNumeric(txbBalance.Text)) Then
             Dim pref As DataRow
             For Each pref In AccountTable.Rows
                 pref("Pref") = False
