@@ -76,7 +76,7 @@ Public Class ReconAccounts
     ''' </summary>
     Private Sub ReconAccounts_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         'Changes font styling after form is activated and Back Color for last row (Totals)
-        dgvRActs.Rows(dgvRActs.Rows.Count - 1).DefaultCellStyle.Font = New Font(dgvRActs.Font, FontStyle.Bold)
+        If dgvRActs.Rows(dgvRActs.Rows.Count - 1).DefaultCellStyle.Font Is Nothing Then dgvRActs.Rows(dgvRActs.Rows.Count - 1).DefaultCellStyle.Font = New Font(dgvRActs.Font, FontStyle.Bold)
         dgvRActs.Rows(dgvRActs.Rows.Count - 1).DefaultCellStyle.BackColor = Color.PowderBlue
     End Sub
 
@@ -89,12 +89,12 @@ Public Class ReconAccounts
         Dim ActLedger As AccountLedger
 
         'Opens AccountLedger Form unless it is the last (Total) row
-        If ActTable.Rows.Count > 0 AndAlso (dgvRActs.CurrentCell.ColumnIndex >= 0 And dgvRActs.CurrentCell.ColumnIndex <= dgvRActs.Item("colBalance", 0).ColumnIndex And dgvRActs.CurrentCell.RowIndex < (dgvRActs.Rows.Count - 1)) Then
+        If ActTable.Rows.Count > 0 AndAlso (e.ColumnIndex >= 0 And e.ColumnIndex <= dgvRActs.Item("colBalance", 0).ColumnIndex And e.RowIndex >= 0 And e.RowIndex < (dgvRActs.Rows.Count - 1)) Then
 
             'Assign the values for ActID and ActName for the currently selected cell
-            ActID = ActTable.DefaultView.Item(dgvRActs.CurrentCell.RowIndex).Item("ID")
+            ActID = ActTable.DefaultView.Item(e.RowIndex).Item("ID")
             'Hack ActName by setting it equal to a bunch of blank space in a string and appending the account name from the gridview
-            ActName = "            " & ActTable.DefaultView.Item(dgvRActs.CurrentCell.RowIndex).Item("Name")
+            ActName = "            " & ActTable.DefaultView.Item(e.RowIndex).Item("Name")
 
             'Opens the Account Ledger passing the account type, account id, and account name
             ActLedger = New AccountLedger(ActType, ActID, ActName)

@@ -160,12 +160,12 @@ Public Class ReconUndistribInc
 
         If SortedView.Count > 0 Then
             ' The last row is the totals line and does not open the ledger.
-            If (dgvBvDInc.CurrentCell.ColumnIndex >= 0) And _
-            (dgvBvDInc.CurrentCell.ColumnIndex <= dgvBvDInc("colBalance", 0).ColumnIndex) And _
-            (dgvBvDInc.CurrentCell.RowIndex < (dgvBvDInc.Rows.Count - 1)) Then
+            If (e.ColumnIndex >= 0) And _
+            (e.ColumnIndex <= dgvBvDInc("colBalance", 0).ColumnIndex) And _
+            (e.RowIndex >= 0 And e.RowIndex < (dgvBvDInc.Rows.Count - 1)) Then
 
                 'Get date from line.
-                datDate = CDate(SortedView(dgvBvDInc.CurrentCell.RowIndex).Item("Dt"))
+                datDate = CDate(SortedView(e.RowIndex).Item("Dt"))
 
                 'Set parameters.
                 pblTransFrom = 0
