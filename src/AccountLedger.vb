@@ -363,6 +363,7 @@ Public Class AccountLedger
                            "overwritten if you save verifications on this ledger before refreshing.", _
                            MsgBoxStyle.Information, Title:="Verification status note")
                 End If
+                ChgTransForm.Dispose()
             End If
         End If
 

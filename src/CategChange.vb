@@ -225,6 +225,7 @@ Public Class CategChange
     If Calc.DialogResult = System.Windows.Forms.DialogResult.OK Then
       txbPerAllot.Text = Format(Calc.AcceptedVal, "c")
     End If
+    Calc.Dispose()
     txbPerAllot.Focus()
   End Sub
 

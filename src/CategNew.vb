@@ -159,6 +159,7 @@ Public Class CategNew
         If Calculo.DialogResult = Windows.Forms.DialogResult.OK Then
             txbPerAllot.Text = Format(Calculo.AcceptedVal, "c")
         End If
+        Calculo.Dispose()
         txbPerAllot.Focus()
     End Sub
 

@@ -565,6 +565,7 @@ Public Class ReconEarlyIncWizard
                 If MyCal.DialogResult = System.Windows.Forms.DialogResult.OK Then
                     ctl.Text = Format(MyCal.AcceptedVal, "c")
                 End If
+                MyCal.Dispose()
                 ctl.Focus()
 
         End Select

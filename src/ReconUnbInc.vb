@@ -195,6 +195,7 @@ Public Class ReconUnbInc
             NewForm = New TransChange
             NewForm.GetInput(dgvLedger.Item("TrID", e.RowIndex).Value)
             NewForm.ShowDialog()
+            NewForm.Dispose()
         End If
     End Sub
 

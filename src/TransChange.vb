@@ -1522,6 +1522,7 @@ Public Class TransChange
             ' recomputes the splits and allocation.
             txbAmount.Text = (Format(AmtCalc.AcceptedVal, "c"))
         End If
+        AmtCalc.Dispose()
         txbAmount.Focus()
     End Sub
 

@@ -643,6 +643,7 @@ Public Class TransLedger
          ChanTran = New TransChange
          ChanTran.GetInput(TID)
          ChanTran.ShowDialog()
+         ChanTran.Dispose()
 
       End If
 

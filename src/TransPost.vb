@@ -1214,6 +1214,7 @@ Public Class TransPost
             ' row 1 and the allocation.
             txbAmount.Text = Format(cfom.AcceptedVal, "c")
         End If
+        cfom.Dispose()
         txbAmount.Focus()
     End Sub
 
