@@ -542,9 +542,9 @@ Public Class AccountLedger
         Dim HistRowView As DataRowView
         For Each HistRowView In SortedView
             Dim ix As Integer
-            ' The header is never empty, so every data row is preceded by a CR.
+            ' The header is never empty, so every data row is preceded by a CRLF.
             If ClipBoardString <> "" Then
-                ClipBoardString = ClipBoardString & vbCr
+                ClipBoardString = ClipBoardString & vbCrLf
             End If
             For ix = 0 To SortedView.Table.Columns.Count - 1
                 'skips col 10 (account transaction ID)

@@ -309,8 +309,8 @@ Public Class CategoryLedger
 
         If Not SortedView Is Nothing Then
         For Each DRV2 In SortedView
-            ' The heading line is never empty, so every data row is preceded by a Cr (not CrLf).
-            If sLine <> "" Then sLine &= ControlChars.Cr
+            ' The heading line is never empty, so every data row is preceded by a CrLf.
+            If sLine <> "" Then sLine &= ControlChars.CrLf
             ' Columns are read by table position, not grid order. Currency positions 3, 5 and 6
             ' assume TExp is fourth and that BAlloc and Balance, added last, land at 5 and 6. A
             ' different column set from CategoryExpenses would shift them.

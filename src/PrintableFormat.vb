@@ -583,7 +583,7 @@ Public Class PrintableFormat
     ''' </summary>
     Private Sub cbtBudCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Const Tab As String = ControlChars.Tab
-        Const Ret As String = ControlChars.Cr
+        Const Ret As String = ControlChars.CrLf
         Dim DataForCB As String
         For A As Integer = 0 To ExpTitles.GetUpperBound(0)
             If A <> 0 Then DataForCB += Tab
@@ -662,7 +662,7 @@ Public Class PrintableFormat
     ''' </summary>
     Private Sub cbtHistCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Const Tab As String = ControlChars.Tab
-        Const Ret As String = ControlChars.Cr
+        Const Ret As String = ControlChars.CrLf
         Dim CatTxt As String = "Category" & Tab & "Total Expenses"
         For Each Row As DataRowView In SortedView
             CatTxt &= Ret & Row.Item("Nm") & Tab & Format(Row.Item("Tot"), "c")

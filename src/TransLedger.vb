@@ -668,7 +668,7 @@ Public Class TransLedger
 
          ' Title is never empty here, so every data row starts on a new line.
          If Not Title = "" Then
-            Title = Title & vbCr
+            Title = Title & vbCrLf
          End If
 
          For ColCount = 0 To SortedView.Table.Columns.Count - 1

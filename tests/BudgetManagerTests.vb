@@ -266,8 +266,8 @@ Public Class BudgetManagerTests
             App.Click(Printable, App.Ui(Printable, Function() Printable.pnlToolbar.Controls.OfType(Of Button).Single(Function(b) b.Text = "Copy")))
             Assert.Contains("copied to your system clipboard", App.Ok())
             Dim Copied As String = App.Ui(Printable, Function() Clipboard.GetText())
-            Assert.Contains(vbCr & "Groceries" & vbTab & "0.00" & vbTab & "0.00" & vbTab & Format(Left, "n") & vbTab & "100.00" & vbTab & "Weekly" & vbTab & "100.00", Copied)
-            Assert.Contains(vbCr & "Salary" & vbTab & vbTab & "0.00" & vbTab & vbTab & "2,000.00" & vbTab & "Monthly", Copied)
+            Assert.Contains(vbCrLf & "Groceries" & vbTab & "0.00" & vbTab & "0.00" & vbTab & Format(Left, "n") & vbTab & "100.00" & vbTab & "Weekly" & vbTab & "100.00", Copied)
+            Assert.Contains(vbCrLf & "Salary" & vbTab & vbTab & "0.00" & vbTab & vbTab & "2,000.00" & vbTab & "Monthly", Copied)
         End Using
     End Sub
 
@@ -299,7 +299,7 @@ Public Class BudgetManagerTests
             Assert.Equal({Drawing.Color.Aqua.ToArgb, Drawing.Color.Aqua.ToArgb, Drawing.Color.Green.ToArgb}, Pie.Select(Function(c) c.ToArgb))
             App.Click(Report, App.Ui(Report, Function() Report.pnlToolbar.Controls.OfType(Of Button).Single(Function(b) b.Text = "Copy Table")))
             Assert.Contains("copied to your system clipboard", App.Ok())
-            Assert.Equal("Category" & vbTab & "Total Expenses" & vbCr & "Groceries" & vbTab & "$30.00" & vbCr & "Rent" & vbTab & "$10.00" & vbCr & "Fun" & vbTab & "$0.00",
+            Assert.Equal("Category" & vbTab & "Total Expenses" & vbCrLf & "Groceries" & vbTab & "$30.00" & vbCrLf & "Rent" & vbTab & "$10.00" & vbCrLf & "Fun" & vbTab & "$0.00",
                          App.Ui(Report, Function() Clipboard.GetText()))
         End Using
     End Sub
