@@ -419,8 +419,11 @@ Partial Public Class BudgetManager
             Cmmd.Parameters.AddWithValue("@Modified", Today).OleDbType = OleDbType.Date
             Cmmd.Parameters.AddWithValue("@CatIncID", SelectedCat).OleDbType = OleDbType.Integer
             pblConnectionObject.Open()
-            Cmmd.ExecuteNonQuery()
-            pblConnectionObject.Close()
+            Try
+                Cmmd.ExecuteNonQuery()
+            Finally
+                pblConnectionObject.Close()
+            End Try
 
         Else
 

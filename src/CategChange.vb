@@ -150,8 +150,11 @@ Public Class CategChange
           Dim UpdateCom As New OleDbCommand("UPDATE Categories SET IsPreferred = False WHERE IsPreferred = True AND Type = @Type", pblConnectionObject)
           UpdateCom.Parameters.AddWithValue("@Type", Type)
           pblConnectionObject.Open()
-          UpdateCom.ExecuteNonQuery()
-          pblConnectionObject.Close()
+          Try
+            UpdateCom.ExecuteNonQuery()
+          Finally
+            pblConnectionObject.Close()
+          End Try
         End If
       Else
         IsPreferred = False
