@@ -92,6 +92,9 @@ Public Class BankTests
             Dim Manager As AcctManager = OpenManager(App)
             SetUpSync(App, Manager, Manager.dgvChecking, Checking, Secret, 0)
             SetUpSync(App, Manager, Manager.dgvCredit, Card, Secret, 1)
+            ' Edited again without a bank from the list, the card keeps its bank's OFX version.
+            SetUpSync(App, Manager, Manager.dgvCredit, Card, Secret, -1)
+            Assert.Equal({"200"}, Row("SELECT OFX_Vers FROM Accounts WHERE OFX_Account = @p0", Card))
             StartAutoSync(App, Manager)
             Dim Grid As UploadTransTemplate = NextImport(App, Nothing)
             Assert.Equal({"Fuel station|-60.25|", "Cafe|-15.00|105"}, App.Ui(Grid, Function() Grid.dgvTemplate.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("colDescription").Value & "|" & CDec(r.Cells("colAmount").Value).ToString("0.00") & "|" & r.Cells("colTracking").Value).ToArray))
@@ -222,14 +225,14 @@ Public Class BankTests
         Return Sync
     End Function
 
-    ''' <summary>Account Manager, Change on the first account of a list, Add (or Edit) AutoSync with a bank from the list; saved.</summary>
+    ''' <summary>Account Manager, Change on the first account of a list, Add (or Edit) AutoSync with a bank from the list (none when Bank is -1); saved.</summary>
     Private Shared Sub SetUpSync(ByVal App As AppDriver, ByVal Manager As AcctManager, ByVal List As DataGridView, ByVal Account As String, ByVal Password As String, ByVal Bank As Integer)
         Pick(App, Manager, List)
         App.Click(Manager, Manager.cbtChangeAcct)
         Dim Change As AcctChange = App.WaitForm(Of AcctChange)()
         App.Click(Change, Change.cbtAutoSync)
         Dim Sync As AcctSync = SyncSetup(App)
-        SelectBank(App, GetFI(App, Sync), Bank)
+        If Bank >= 0 Then SelectBank(App, GetFI(App, Sync), Bank)
         FillSync(App, Sync, Account, Password)
         App.Click(Sync, Sync.cbtSave)
         Closed(App, Sync)

@@ -116,6 +116,13 @@ Public Class BudgetManagerTests
             WaitBuilt(App, Mgr, Function() CategoryButton(Mgr, "Insurance") IsNot Nothing, "Insurance listed")
             Assert.Equal({"0.00", "520.00", "Yearly", "9.97", "car and home"}, Texts(App, Mgr, "Insurance"))
             Assert.Equal({"Expense", "True", "20"}, Sql("SELECT Type, LowBal_Alert, LowBal FROM Categories WHERE Name = 'Insurance'").Single.Select(Function(v) Convert.ToString(v)))
+            ' Its history holds nothing yet: Copy copies the headings alone.
+            App.Ui(Mgr, Sub() CategoryButton(Mgr, "Insurance").Checked = True)
+            App.Click(Mgr, Mgr.tsbHistory)
+            Dim Empty As CategoryLedger = App.Loaded(Of CategoryLedger)()
+            App.Click(Empty, Empty.tsbCopy)
+            Assert.Equal("Ledger has been copied to your system clipboard", App.Ok())
+            App.Ui(Empty, Sub() Empty.Close())
 
             ' Change from the menu: a name in use is refused; then name, notes, allotment, period, and no alert.
             App.Ui(Mgr, Sub() CategoryButton(Mgr, "Insurance").Checked = True)

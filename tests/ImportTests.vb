@@ -147,11 +147,32 @@ Public Class ImportTests
         Using App As AppDriver = Budget.Open()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             Dim FilePath As String = WriteFile("bank.qif", "!Type:Bank",
-                "D" & Day1.ToString("M/d/yyyy"), "T-20.00", "PGrocer", "N101", "^",
+                "D" & Day1.ToString("M/d/yyyy"), "T-20.00", "PGrocer", "N101", "^", "",
                 "D" & Day2.ToString("M/d/yyyy"), "T500.00", "PPaycheck", "^",
                 "D" & Day3.ToString("M/d/yyyy"), "T-15.50", "PCinema", "N102", "^")
             Post(App, Main, Import(App, Main, Main.mnuQIF, FilePath))
             Again(App, Main, Main.mnuQIF, FilePath)
+        End Using
+    End Sub
+
+    ''' <summary>A negative amount made Income in the grid is an income reversal: posted once the question is answered Yes.</summary>
+    <Fact>
+    Public Sub NegativeIncomeIsPostedOnceConfirmed()
+        If AppDriver.InParent() Then Return
+        Using App As AppDriver = Budget.Open()
+            Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            Dim Grid As UploadTransTemplate = Import(App, Main, Main.mnuQIF, WriteFile("reversal.qif", "!Type:Bank", "D" & Day1.ToString("M/d/yyyy"), "T-500.00", "PPaycheck reversal", "^"))
+            App.Ui(Grid, Sub()
+                             Grid.dgvTemplate.CurrentCell = Grid.dgvTemplate(Grid.colType.Index, 0)
+                             Grid.dgvTemplate.BeginEdit(False)
+                             DirectCast(Grid.dgvTemplate.EditingControl, ComboBox).SelectedItem = "Income"
+                             Grid.dgvTemplate.EndEdit()
+                         End Sub)
+            App.Click(Grid, Grid.cbtUpload)
+            Assert.StartsWith("Are you sure you want to post negative incomes", App.Answer("Yes"))
+            Assert.Equal("Import complete", App.Ok())
+            App.WaitGone(Of UploadTransTemplate)()
+            Assert.Equal(Budget.Checking1 - 500D, TransactionTests.Db(TransactionTests.ActSum, "Main Checking"))
         End Using
     End Sub
 

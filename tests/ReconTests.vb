@@ -18,6 +18,15 @@ Public Class ReconTests
         Using App As AppDriver = OpenBudget()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             Dim Entry As ReconEntry = OpenEntry(App, Main)
+            ' Cancel clicked with the mouse from an edited box keeps the cash as it was, and asks nothing.
+            Dim Cash As String = App.Text(Entry, Entry.txbCash)
+            For Each Typed As String In {"500", "abc"}
+                TypeIn(App, Entry, Entry.txbCash, Typed)
+                App.MouseClick(Entry, Entry.cbtCancel)
+                App.WaitGone(Of ReconEntry)()
+                Entry = OpenEntry(App, Main)
+                Assert.Equal(Cash, App.Text(Entry, Entry.txbCash))
+            Next
             TypeIn(App, Entry, Entry.txbCash, "abc")
             App.Click(Entry, Entry.cbtContinue)
             Assert.Equal("Cash must be a numeric value.", App.Ok())

@@ -153,6 +153,12 @@ Public Class TransactionTests
         Using App As AppDriver = Budget.Open()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             Dim Post As TransPost = OpenPost(App, Main)
+            ' A "[" typed where a completion was taken back is kept as typed.
+            App.MouseClick(Post, Post.txbDescription)
+            For Each K As String In {"i", "n", "BackSpace", "BackSpace", "bracketleft"}
+                App.Key(Post, K)
+            Next
+            Assert.Equal("I[", App.Text(Post, Post.txbDescription))
             App.Type(Post, Post.txbAmount, "abc")
             App.Type(Post, Post.txbDescription, "Market")
             App.Click(Post, Post.cbtSave)
@@ -222,13 +228,22 @@ Public Class TransactionTests
             Dim ID As Decimal = Db(LastID)
             App.Click(Main, Main.mnuChangeTran)
             Dim Entry As ChangeTransIDEntry = App.Loaded(Of ChangeTransIDEntry)()
-            App.Type(Entry, Entry.txbTransID, "abc")
-            App.Click(Entry, Entry.cbtOK)
-            Assert.Equal("You must enter a numeric transaction ID", App.Ok())
+            For Each Bad As String In {"abc", "99999999999"}
+                App.Type(Entry, Entry.txbTransID, Bad)
+                App.Click(Entry, Entry.cbtOK)
+                Assert.Equal("You must enter a numeric transaction ID", App.Ok())
+            Next
             App.Type(Entry, Entry.txbTransID, ID.ToString)
             App.Click(Entry, Entry.cbtOK)
             Dim Change As TransChange = App.Loaded(Of TransChange)()
             Assert.Equal("$40.00", App.Text(Change, Change.txbAmount))
+            App.Type(Change, Change.txbDescription, "")
+            App.MouseClick(Change, Change.txbDescription)
+            For Each K As String In {"m", "a", "BackSpace", "BackSpace", "bracketleft"}
+                App.Key(Change, K)
+            Next
+            Assert.Equal("M[", App.Text(Change, Change.txbDescription))
+            App.Type(Change, Change.txbDescription, "Market")
             Fill(App, Change, Change.txbAmount, "60")
             Fill(App, Change, Change.txbDocDate, Today.AddDays(-3).ToString("M/d/yyyy"))
             Pick(App, Change, Change.cmbAccount, "Savings")

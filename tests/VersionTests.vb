@@ -59,11 +59,9 @@ Public Class VersionTests
         Return App.Ui(Form, Function() Box.Focused)
     End Function
 
-    ''' <summary>Transactions > Post: an expense from an account to a category.</summary>
-    Private Shared Sub PostExpense(ByVal App As AppDriver, ByVal Day As Date, ByVal Description As String, ByVal Account As String, ByVal Amount As Decimal, ByVal Category As String)
-        Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-        App.Click(Main, Main.mnuPostTran)
-        Dim Post As TransPost = App.Loaded(Of TransPost)()
+    ''' <summary>Transactions > Post: an expense from an account to a category; the hint that contains Hint, when given, answered first.</summary>
+    Private Shared Sub PostExpense(ByVal App As AppDriver, ByVal Day As Date, ByVal Description As String, ByVal Account As String, ByVal Amount As Decimal, ByVal Category As String, Optional ByVal Hint As String = "")
+        Dim Post As TransPost = TransactionTests.OpenPost(App, App.WaitForm(Of MainScreen)(), Hint)
         Dim Pick = Sub(Box As ComboBox, Item As String) Box.SelectedIndex = Box.Items.Cast(Of String).ToList.FindIndex(Function(s) s.StartsWith(Item))
         App.Ui(Post, Sub()
                          Post.txbDocDate.Text = Format(Day, "M/d/yyyy")
@@ -150,6 +148,9 @@ Public Class VersionTests
             WaitOpened(App, "Second")
             Assert.Equal(Kept, Totals(App))
             Assert.True(File.Exists(Path.Combine(AppDriver.UserConfigDir, "Second.mdb")))
+            ' What is posted now goes into the new version, not the first.
+            PostExpense(App, Today, "Market", "Main Checking", 25, "Groceries", "Welcome")
+            Assert.Equal(1L, DatabaseTests.Query(Path.Combine(AppDriver.UserConfigDir, "Second.mdb"), "SELECT COUNT(*) FROM Transactions WHERE Description = 'Market'"))
             Assert.Equal("Second", ReadSettingsFile("DefaultVersion", "", 2, UserConfigFile))
         End Using
     End Sub
