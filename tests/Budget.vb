@@ -38,8 +38,11 @@ Public NotInheritable Class Budget
         App.Click(Welcome, Welcome.cbtContinue)
     End Sub
 
-    ''' <summary>The nine steps of Initialize with two checking accounts, a credit account, cash, two income and three expense categories.</summary>
-    Public Shared Sub Wizard(ByVal App As AppDriver, ByVal BudgetName As String)
+    ''' <summary>
+    ''' The nine steps of Initialize with two checking accounts, a credit account, cash, two income and three expense
+    ''' categories; with BadAllocation, a word is first typed as an income allocation.
+    ''' </summary>
+    Public Shared Sub Wizard(ByVal App As AppDriver, ByVal BudgetName As String, Optional ByVal BadAllocation As Boolean = False)
         Dim Setup As Initialize = App.WaitForm(Of Initialize)()
         App.Click(Setup, Setup.cbtNext)
         Dim Step1 As InitAccounts = App.WaitForm(Of InitAccounts)()
@@ -60,6 +63,21 @@ Public NotInheritable Class Budget
         AddCategory(App, Step7, "Fun", 50, "Weekly")
         Dim Step8 As InitAllocate = NextStep(Of InitAllocate)(App, Setup, Step7)
         Dim Boxes As List(Of TextBox) = App.Ui(Step8, Function() Step8.pnlCategories.Controls.OfType(Of TextBox).ToList)
+        If BadAllocation Then
+            ' The totals show ERROR until the word is mended, also after an expense box is left, and Next stays.
+            ' Leaving the word's box checks it again: the focus moves to an expense box without waiting there.
+            App.Ui(Step8, Sub() Boxes(0).Focus())
+            App.Type(Step8, Boxes(0), "abc")
+            App.Post(Step8, Sub() Boxes(2).Focus())
+            Assert.Equal("Allocation amounts must be numeric values", App.Ok())
+            App.Type(Step8, Boxes(2), "150")
+            App.Key(Step8, "Return")
+            Assert.Equal("ERROR", App.Text(Step8, Step8.txbAllocated))
+            App.Activate(Setup)
+            App.Click(Setup, Setup.cbtNext)
+            App.Idle(Setup)
+            Assert.False(App.IsOpen(Of InitName))
+        End If
         For Each Entry In {"500", "0", "150", "300", "0"}.Zip(Boxes, Function(Amount, Box) New With {Amount, Box})
             App.Type(Step8, Entry.Box, Entry.Amount)
             App.Blur(Step8, Entry.Box)

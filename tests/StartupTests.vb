@@ -48,7 +48,7 @@ Public Class StartupTests
             App.WaitUntil(Function() App.Text(Welcome, Welcome.lblHelp) = Introduction, "the introduction again")
             App.Ui(Welcome, Sub() Welcome.chbDontShow.Checked = True)
             App.Click(Welcome, Welcome.cbtContinue)
-            Budget.Wizard(App, Budget.Name)
+            Budget.Wizard(App, Budget.Name, True)
             Assert.Contains("reconcile", App.Answer("No"))
             App.WaitForm(Of BeginPrompt)()
             Assert.Equal(Budget.Owner, Setting("UserName"))
