@@ -345,7 +345,7 @@ Public Class AccountLedger
 
     End Sub
 
-    Private Sub dgvLedger_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
+    Private Sub dgvLedger_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
                                             Handles dgvLedger.CellDoubleClick
         'handles a doubleclick to select a row for the change transaction dialog
         If HistTable.Rows.Count > 0 Then

@@ -275,7 +275,7 @@ Public Class CategoryLedger
         End Select
     End Sub
 
-    Private Sub dgvLedger_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvLedger.CellDoubleClick
+    Private Sub dgvLedger_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvLedger.CellDoubleClick
         'cancel double-click if no transactions or if on last two columns
         If HistTable.Rows.Count > 0 AndAlso ((dgvLedger.CurrentCell.ColumnIndex >= 0) And (dgvLedger.CurrentCell.ColumnIndex <= dgvLedger.Item("TrAccount", 0).ColumnIndex)) Then
             'cancel if this row is not a transaction (eg an allocation)

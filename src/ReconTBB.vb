@@ -192,7 +192,7 @@ Public Class ReconTBB
         Next
     End Sub
 
-    Private Sub dgvRTBB_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvRTBB.CellDoubleClick
+    Private Sub dgvRTBB_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvRTBB.CellDoubleClick
         ' Only data rows open the editor; the total row has no ID.
         If dgvRTBB.CurrentCell.ColumnIndex >= 0 And dgvRTBB.CurrentCell.ColumnIndex <= dgvRTBB("colPeriodEnd", 0).ColumnIndex And _
             dgvRTBB.CurrentCell.RowIndex < dgvRTBB.Rows.Count - 1 Then

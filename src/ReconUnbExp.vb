@@ -221,7 +221,7 @@ Public Class ReconUnbExp
         End If
     End Sub
 
-    Private Sub dgvLedger_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvLedger.CellDoubleClick
+    Private Sub dgvLedger_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvLedger.CellDoubleClick
         'makes it so that double-clicking on any cell other than totals
         'opens up a form to modify a previous transaction
         Dim NewForm As TransChange

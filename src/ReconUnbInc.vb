@@ -187,7 +187,7 @@ Public Class ReconUnbInc
         FormatTotals()
     End Sub
 
-    Private Sub dgvLedger_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvLedger.CellDoubleClick
+    Private Sub dgvLedger_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvLedger.CellDoubleClick
         'double-clicking a receipt opens it in TransChange; allotment and summary rows have no transaction number
         Dim NewForm As TransChange
 

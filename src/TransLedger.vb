@@ -630,7 +630,7 @@ Public Class TransLedger
 
    End Sub
 
-   Private Sub dgvLedger_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvLedger.CellDoubleClick
+   Private Sub dgvLedger_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvLedger.CellDoubleClick
       'if a transaction is clicked on, transfer to Transaction Change screen
 
       Dim TID As Integer
