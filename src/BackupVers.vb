@@ -1,6 +1,6 @@
 Public Class BackupVers
 
-    Private Sub CopyVers_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BackupVers_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         txbOrigVers.Text = pblVersionName
         ' The default backup folder is the folder holding the current budget file, as listed in
         ' the user config.

@@ -17,7 +17,7 @@ Public Class CategoryLedger
         SelCatType = CatType
     End Sub
 
-    Private Sub BudgetLedger_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub CategoryLedger_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'form is not opened via 'showdialog' so ensure it comes to focus on screen
         Me.BringToFront()
 
@@ -232,7 +232,7 @@ Public Class CategoryLedger
         Me.Cursor = Cursors.Default()
     End Sub
 
-    Private Sub BudgetLedger_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub CategoryLedger_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Saved under "BL", the same key Load reads back.
         PublicRoutines.SaveWinSettings("BL", PublicVariables.pblVersionName, Me.WindowState.ToString, Me.Location.X.ToString, Me.Location.Y.ToString, Me.Width.ToString, Me.Height.ToString, "")
     End Sub

@@ -17,7 +17,7 @@ Public Class InitAccounts
     End Sub
 
 
-    Private Sub InitChecking_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub InitAccounts_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Set labels and tooltips according to account type being initiated; 
         'Label choices can be initial checking or credit accounts; initial payables, or initial receivables
 

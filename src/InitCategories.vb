@@ -23,7 +23,7 @@ Public Class InitCategories
         TotInc = Inc
     End Sub
 
-    Private Sub InitChecking_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub InitCategories_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cmbPeriodicity.Items.AddRange(pblPeriods)
         ClearFields()
         UpdateList()

@@ -610,7 +610,7 @@ Public Class ReconEarlyIncWizard
 
     End Sub
 
-    Private Sub cbtCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbtClose.Click
+    Private Sub cbtClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbtClose.Click
 
         Me.DialogResult() = System.Windows.Forms.DialogResult.Cancel
         Me.Close()

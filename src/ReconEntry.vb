@@ -128,7 +128,7 @@ Public Class ReconEntry
         txbEarlyInc.SelectAll()
     End Sub
 
-    Private Sub cbtDtEarlyInc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbtEIWizard.Click
+    Private Sub cbtEIWizard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbtEIWizard.Click
         Dim WizardFrm As New ReconEarlyIncWizard
 
         WizardFrm.ShowDialog()
@@ -141,7 +141,7 @@ Public Class ReconEntry
 
     Private Sub txbEarlyInc_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txbEarlyInc.DoubleClick
         ' The wizard handler does not use its arguments, so Nothing is passed for both.
-        Call cbtDtEarlyInc_Click(Nothing, Nothing)
+        Call cbtEIWizard_Click(Nothing, Nothing)
     End Sub
 
     Private Sub txb_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txbCash.KeyDown, txbEarlyInc.KeyDown

@@ -458,7 +458,7 @@ Public Class ReconMain
         MinimumSize = New System.Drawing.Size(MinimumSize.Width + 29, 0)
         cbtShowHelp.Visible = False
     End Sub
-    Private Sub cbtHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbtUsrManual.Click
+    Private Sub cbtUsrManual_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbtUsrManual.Click
         Dim UserHelpWindow As New HelpView("UserManual", "8. Reconciling")
         UserHelpWindow.MdiParent = Form.ActiveForm : UserHelpWindow.Show()
     End Sub
