@@ -222,7 +222,6 @@ Public Class AccountLedger
         SortedView.Sort = "TDate, TID"
 
         'run through sorted view to calculate balance figures
-        Dim RunCount As Integer = HistTable.Rows.Count - 1
         Dim ActRunBalance As Decimal = 0
         Dim StmtRunBalance As Decimal = 0
         Dim StillVerfTracking As Boolean = True

@@ -31,47 +31,47 @@ Public Class AcctChange
         ' CloseConnection makes the Close of the reader below also close the shared connection.
         ' Open throws if that connection is already open, so every later Open in this form depends
         ' on it being closed here.
-        Dim pblReaderType As OleDbDataReader = sqlActType.ExecuteReader(CommandBehavior.CloseConnection)
+        Dim ActReader As OleDbDataReader = sqlActType.ExecuteReader(CommandBehavior.CloseConnection)
 
         ' GetString and GetBoolean throw on a database null, so these columns must hold values,
         ' even empty text. If no row matches, the fields keep their defaults and AutoSync stays
         ' False.
-        While pblReaderType.Read
-            OrigName = pblReaderType.GetString(0)
+        While ActReader.Read
+            OrigName = ActReader.GetString(0)
             txbAcctName.Text = OrigName
-            txbAcctNum.Text = pblReaderType.GetString(1)
-            txbAcctNotes.Text = pblReaderType.GetString(2)
-            txbAcctType.Text = pblReaderType.GetString(3)
-            If pblReaderType.GetBoolean(4) = True Then '............Default 'preferred' = False
+            txbAcctNum.Text = ActReader.GetString(1)
+            txbAcctNotes.Text = ActReader.GetString(2)
+            txbAcctType.Text = ActReader.GetString(3)
+            If ActReader.GetBoolean(4) = True Then '............Default 'preferred' = False
                 chbPreferred.Checked = True
             Else
                 chbPreferred.Checked = False
             End If
 
-            If pblReaderType.GetBoolean(5) = True Then '............Default 'archive' =  False
+            If ActReader.GetBoolean(5) = True Then '............Default 'archive' =  False
                 chbArchived.Checked = True
             Else
                 chbArchived.Checked = False
             End If
 
-            If pblReaderType.GetBoolean(6) = True Then
-                txbLowBalance.Text = Format(pblReaderType.GetValue(7), "c")
+            If ActReader.GetBoolean(6) = True Then
+                txbLowBalance.Text = Format(ActReader.GetValue(7), "c")
                 tips.SetToolTip(txbLowBalance, "Set to blank to remove alert")
             End If
 
-            If pblReaderType.GetBoolean(8) = True Then
+            If ActReader.GetBoolean(8) = True Then
                 ' Autosync available
-                FI_Org = pblReaderType.GetString(9)
-                FI_ID = pblReaderType.GetString(10)
-                FI_Url = pblReaderType.GetString(11)
-                OFX_Routing = pblReaderType.GetString(12)
-                OFX_Account = pblReaderType.GetString(13)
-                OFX_ActType = pblReaderType.GetString(14)
-                OFX_Vers = pblReaderType.GetString(15)
-                OFX_UserID = pblReaderType.GetString(16)
+                FI_Org = ActReader.GetString(9)
+                FI_ID = ActReader.GetString(10)
+                FI_Url = ActReader.GetString(11)
+                OFX_Routing = ActReader.GetString(12)
+                OFX_Account = ActReader.GetString(13)
+                OFX_ActType = ActReader.GetString(14)
+                OFX_Vers = ActReader.GetString(15)
+                OFX_UserID = ActReader.GetString(16)
                 ' The password is kept decrypted only in memory and goes through OFXEncrypt again
                 ' on save, even when it is empty.
-                OFX_Psw = OFXDecrypt(pblReaderType.GetString(17))
+                OFX_Psw = OFXDecrypt(ActReader.GetString(17))
                 AutoSync = True
                 cbtAutoSync.Text = "Edit AutoSync"
             Else
@@ -90,7 +90,7 @@ Public Class AcctChange
 
         End While
 
-        pblReaderType.Close()
+        ActReader.Close()
 
         ' Low-balance alerts apply only to Checking accounts.
         If txbAcctType.Text <> "Checking" Then

@@ -9,14 +9,14 @@ Public Class ReconUndistribInc
         Dim cmdBvDInc, cmdBvDExp As OleDbCommand
         Dim rdr As OleDbDataReader
         Dim rowTmp As DataRow
-        Dim pblDS As New DataTable("BvDTB")
-        Dim dcDate As DataColumn = pblDS.Columns.Add("Dt", Type.GetType("System.DateTime"))
-        Dim dcBud As DataColumn = pblDS.Columns.Add("Bud", Type.GetType("System.Decimal"))
-        Dim dcDist As DataColumn = pblDS.Columns.Add("Dist", Type.GetType("System.Decimal"))
-        Dim dcBal As DataColumn = pblDS.Columns.Add("Bal", Type.GetType("System.Decimal"))
+        Dim BvDTable As New DataTable("BvDTB")
+        BvDTable.Columns.Add("Dt", Type.GetType("System.DateTime"))
+        BvDTable.Columns.Add("Bud", Type.GetType("System.Decimal"))
+        BvDTable.Columns.Add("Dist", Type.GetType("System.Decimal"))
+        BvDTable.Columns.Add("Bal", Type.GetType("System.Decimal"))
         Dim decBud, decDist, decInd As Decimal
         Dim dvRowTmp As DataRowView
-        Dim NewBud, NewDist, NewBal, decBudTot, decDistTot As Decimal
+        Dim decBudTot, decDistTot As Decimal
         Dim datTmp As Date
 
         'Open database connection.
@@ -31,10 +31,10 @@ Public Class ReconUndistribInc
         While rdr.Read
             ' Dates whose sum is zero get no row.
             If rdr.GetValue(1) <> 0 Then
-                rowTmp = pblDS.NewRow
+                rowTmp = BvDTable.NewRow
                 rowTmp("Dt") = rdr.GetDateTime(0)
                 rowTmp("Bud") = rdr.GetValue(1)
-                pblDS.Rows.Add(rowTmp)
+                BvDTable.Rows.Add(rowTmp)
             End If
         End While
 
@@ -49,10 +49,10 @@ Public Class ReconUndistribInc
 
         While rdr.Read
             If rdr.GetValue(1) <> 0 Then
-                rowTmp = pblDS.NewRow
+                rowTmp = BvDTable.NewRow
                 rowTmp("Dt") = rdr.GetDateTime(0)
                 rowTmp("Dist") = rdr.GetValue(1)
-                pblDS.Rows.Add(rowTmp)
+                BvDTable.Rows.Add(rowTmp)
             End If
         End While
 
@@ -62,7 +62,7 @@ Public Class ReconUndistribInc
         'Close database connection.
         pblConnectionObject.Close()
 
-        SortedView = New DataView(pblDS)
+        SortedView = New DataView(BvDTable)
         ' Same-date rows must sit next to each other for the merge below.
         SortedView.Sort = "Dt, Bud DESC"
 
@@ -113,19 +113,19 @@ Public Class ReconUndistribInc
         Next
 
         'Create totals.
-        If pblDS.Compute("Sum(Bud)", "Dt>#1/1/0001#") Is DBNull.Value Then decBudTot = 0 _
-        Else decBudTot = pblDS.Compute("Sum(Bud)", "Dt>#1/1/0001#")
-        If pblDS.Compute("Sum(Dist)", "Dt>#1/1/0001#") Is DBNull.Value Then decDistTot = 0 _
-        Else decDistTot = pblDS.Compute("Sum(dist)", "Dt>#1/1/0001#")
+        If BvDTable.Compute("Sum(Bud)", "Dt>#1/1/0001#") Is DBNull.Value Then decBudTot = 0 _
+        Else decBudTot = BvDTable.Compute("Sum(Bud)", "Dt>#1/1/0001#")
+        If BvDTable.Compute("Sum(Dist)", "Dt>#1/1/0001#") Is DBNull.Value Then decDistTot = 0 _
+        Else decDistTot = BvDTable.Compute("Sum(dist)", "Dt>#1/1/0001#")
 
-        rowTmp = pblDS.NewRow
+        rowTmp = BvDTable.NewRow
         ' Dated one day after the last line so that, sorted by Dt, the totals row always ends up
         ' last. With no data rows this is tomorrow.
         rowTmp("Dt") = CDate(datTmp.AddDays(1))
         rowTmp("Bud") = decBudTot
         rowTmp("Dist") = decDistTot
         rowTmp("Bal") = decInd
-        pblDS.Rows.Add(rowTmp)
+        BvDTable.Rows.Add(rowTmp)
 
         dgvBvDInc.AutoGenerateColumns = False
 
