@@ -6,7 +6,7 @@ Public Class OFXBankRequest
 
     Private Sub cbtSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbtSend.Click
         If txbBankName.Text = "" Or txbState.Text = "" Or txbEmail.Text = "" Then
-            MsgBox("You must fill in the bank name, bank branch state, and your e-mail.", 16, "Incomplete information")
+            MsgBox("You must fill in the bank name, bank branch state, and your e-mail.", MsgBoxStyle.Critical, "Incomplete information")
             Exit Sub
         Else
             Dim delimit() As Char = "@".ToCharArray()
@@ -15,11 +15,11 @@ Public Class OFXBankRequest
             If txbEmail.Text.Contains(delimit) = True Then
                 lines = txbEmail.Text.Split(delimit, 2)
                 If lines(1).Contains(".") = False Then
-                    MsgBox("Please enter your e-mail in the correct format", 16, "Invalid e-mail")
+                    MsgBox("Please enter your e-mail in the correct format", MsgBoxStyle.Critical, "Invalid e-mail")
                     Exit Sub
                 End If
             Else
-                MsgBox("Please enter your e-mail in the correct format", 16, "Invalid e-mail")
+                MsgBox("Please enter your e-mail in the correct format", MsgBoxStyle.Critical, "Invalid e-mail")
                 Exit Sub
             End If
 
@@ -49,7 +49,7 @@ Public Class OFXBankRequest
                 ' A non-success HTTP status also throws here and lands in the Catch.
                 requestResponse = SendRequest.GetResponse()
             Catch ex As Exception
-                MsgBox("3D Budget was unable to send your request through the internet.  You must be connected to the internet to report a missing bank.  You can also contact us through our Support page at http://www.finance-app.example/support.shtml.", 16, "No internet connection found")
+                MsgBox("3D Budget was unable to send your request through the internet.  You must be connected to the internet to report a missing bank.  You can also contact us through our Support page at http://www.finance-app.example/support.shtml.", MsgBoxStyle.Critical, "No internet connection found")
                 Me.Close()
                 Exit Sub
             End Try
@@ -64,12 +64,12 @@ Public Class OFXBankRequest
             ' Only an exact "Success" body counts; anything else leaves the dialog open so the
             ' user can retry.
             If requestResult = "Success" Then
-                MsgBox("Your request has been sent.  We will contact you by e-mail when the server has been updated.", 64, "Success")
+                MsgBox("Your request has been sent.  We will contact you by e-mail when the server has been updated.", MsgBoxStyle.Information, "Success")
                 ' The caller sees OK only on this path.
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 Me.Close()
             Else
-                MsgBox("Due to connection issues, your request has not been properly sent.  Please contact us directly through our Support page at http://www.finance-app.example/support.shtml", 16, "Action failed")
+                MsgBox("Due to connection issues, your request has not been properly sent.  Please contact us directly through our Support page at http://www.finance-app.example/support.shtml", MsgBoxStyle.Critical, "Action failed")
             End If
         End If
     End Sub
