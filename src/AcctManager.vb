@@ -402,7 +402,7 @@ Public Class AcctManager
 
         ' WindowState is stored by enum name, the same text the load step matches ("Normal",
         ' "Maximized").
-        SaveWinSettings("AM", pblVersionName, CType(Me.WindowState, FormWindowState).ToString, Me.Location.X.ToString, Me.Location.Y.ToString, Me.Width.ToString, Me.Height.ToString, "")
+        SaveWinSettings("AM", pblVersionName, Me.WindowState.ToString, Me.Location.X.ToString, Me.Location.Y.ToString, Me.Width.ToString, Me.Height.ToString, "")
 
     End Sub
 

@@ -699,7 +699,7 @@ Partial Public Class BudgetManager
                 Else
                     dynlblCurAvl(Idx).ForeColor = Color.Black
                 End If
-                CAv = CDec(CAv + AdjustedAvl)
+                CAv = CAv + AdjustedAvl
             End With
         Next
         ' Compute over a table with no rows gives DBNull, which CDec cannot convert. Only rows

@@ -321,7 +321,7 @@ Public Class CategoryLedger
                 Else
                     Select Case c
                         Case 3, 5, 6
-                            s = Format(CDec(DRV2.Item(c)), "c").ToString
+                            s = Format(CDec(DRV2.Item(c)), "c")
                         Case Else
                             s = CStr(DRV2.Item(c))
                     End Select

@@ -60,21 +60,21 @@ Public Class CategoryStats
             Case "Weekly"
                 ' Steps back whole weeks only, so the partial week at the start is dropped. E.g.
                 ' 17 days since StDate: Floor(17/7)*7 = 14, so the start is Today minus 14 days.
-                dtStartDate = CDate(Today.AddDays(-1 * Math.Floor(NumDays / 7) * 7))
+                dtStartDate = Today.AddDays(-1 * Math.Floor(NumDays / 7) * 7)
                 TimePeriod = Today.Subtract(dtStartDate).Days / 7
             Case "Biweekly"
-                dtStartDate = CDate(Today.AddDays(-1 * Math.Floor(NumDays / 14) * 14))
+                dtStartDate = Today.AddDays(-1 * Math.Floor(NumDays / 14) * 14)
                 TimePeriod = Today.Subtract(dtStartDate).Days / 14
             Case "Semi-monthly"
                 ' A period here is 365.25/24 ≈ 15.22 days, rounded to whole days. E.g. 40 days:
                 ' Floor(40/15.22) = 2, 2*15.22 ≈ 30.4, so the start is Today minus 30 days.
-                dtStartDate = CDate(Today.AddDays(-1 * Math.Round(Math.Floor(NumDays / (365.25 / 24)) * (365.25 / 24))))
+                dtStartDate = Today.AddDays(-1 * Math.Round(Math.Floor(NumDays / (365.25 / 24)) * (365.25 / 24)))
                 TimePeriod = Today.Subtract(dtStartDate).Days / (365.25 / 24)
             Case "Monthly"
-                dtStartDate = CDate(Today.AddDays(-1 * Math.Round(Math.Floor(NumDays / (365.25 / 12)) * (365.25 / 12))))
+                dtStartDate = Today.AddDays(-1 * Math.Round(Math.Floor(NumDays / (365.25 / 12)) * (365.25 / 12)))
                 TimePeriod = Today.Subtract(dtStartDate).Days / (365.25 / 12)
             Case "Yearly"
-                dtStartDate = CDate(Today.AddDays(-1 * Math.Round(Math.Floor(NumDays / 365.25) * 365.25)))
+                dtStartDate = Today.AddDays(-1 * Math.Round(Math.Floor(NumDays / 365.25) * 365.25))
                 TimePeriod = Today.Subtract(dtStartDate).Days / 365.25
         End Select
 

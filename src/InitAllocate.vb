@@ -199,13 +199,13 @@ Public Class InitAllocate
         Avail = ChkAvail + RcvAvail + CshAvail - CrdBal - DbtBal - TBBudgeted
         txbFunds.Text = Format(Avail, "c")
 
-        ChkStr = Format(ChkAvail, "c").ToString 'Four funds that go into available amount
-        RcvStr = Format(RcvAvail, "c").ToString
-        CshStr = Format(CshAvail, "c").ToString
-        CrdStr = Format(CrdBal, "c").ToString
-        DbtStr = Format(DbtBal, "c").ToString
-        BudgStr = Format(TBBudgeted, "c").ToString  'Subtract one fund
-        AvalStr = Format(Avail, "c").ToString  'The difference between funds and budget
+        ChkStr = Format(ChkAvail, "c") 'Four funds that go into available amount
+        RcvStr = Format(RcvAvail, "c")
+        CshStr = Format(CshAvail, "c")
+        CrdStr = Format(CrdBal, "c")
+        DbtStr = Format(DbtBal, "c")
+        BudgStr = Format(TBBudgeted, "c")  'Subtract one fund
+        AvalStr = Format(Avail, "c")  'The difference between funds and budget
 
         longest = CInt(Math.Max(ChkStr.Length, Math.Max(RcvStr.Length, _
                     Math.Max(CshStr.Length, Math.Max(CrdStr.Length, _

@@ -93,18 +93,18 @@ Public Class ReconAction
                         ' The income fix is the opposite of Diff, so it cancels the expense. With
                         ' Diff = 25, the expense is 25 and the allotment is -25, described as
                         ' negative income.
-                        Exp1 = Format(Diff, "c").ToString
-                        Exp2 = "$" & Format(Diff * -1, "n").ToString & " (negative " & Format(Diff, "c").ToString & ")"
+                        Exp1 = Format(Diff, "c")
+                        Exp2 = "$" & Format(Diff * -1, "n") & " (negative " & Format(Diff, "c") & ")"
                         Exp3 = "negative "
                     Case Is < 0
                         ' Negative amounts are built from "n" with a literal "$" and also spelled
                         ' out in words, so the sign is unambiguous.
-                        Exp1 = "$" & Format(Diff, "n").ToString & " (negative " & Format(Diff * -1, "c").ToString & ")"
-                        Exp2 = Format(Diff * -1, "c").ToString & " (positive " & Format(Diff * -1, "c").ToString & ")"
+                        Exp1 = "$" & Format(Diff, "n") & " (negative " & Format(Diff * -1, "c") & ")"
+                        Exp2 = Format(Diff * -1, "c") & " (positive " & Format(Diff * -1, "c") & ")"
                         Exp3 = ""
                     Case 0
-                        Exp1 = Format(Diff, "c").ToString
-                        Exp2 = Format(Diff, "c").ToString
+                        Exp1 = Format(Diff, "c")
+                        Exp2 = Format(Diff, "c")
                         Exp3 = ""
                 End Select
                 rtbInstructions.AppendText("You have New Unbudgeted Expenses of ")
@@ -128,9 +128,9 @@ Public Class ReconAction
                 Text = "Adjusting Unbudgeted Income"
                 ' Zero takes the plain currency branch.
                 If Diff >= 0 Then
-                    Exp1 = Format(Diff, "c").ToString
+                    Exp1 = Format(Diff, "c")
                 Else
-                    Exp1 = "$" & Format(Diff, "n").ToString & " (negative " & Format(Diff * -1, "c").ToString & ")"
+                    Exp1 = "$" & Format(Diff, "n") & " (negative " & Format(Diff * -1, "c") & ")"
                 End If
                 rtbInstructions.AppendText("You have New Unbudgeted Income of ")
                 rtbInstructions.SelectionFont = New Font(rtbInstructions.Font, FontStyle.Bold)

@@ -536,7 +536,7 @@ Public Class ReconEarlyIncWizard
 
     Private Sub KeyOps(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 
-        Dim ctl As TextBox = CType(CType(sender, Control), TextBox)
+        Dim ctl As TextBox = CType(sender, TextBox)
         Dim MyCal As Calculator
 
         Select Case e.KeyCode

@@ -145,7 +145,7 @@ Public Class ReconEntry
     End Sub
 
     Private Sub txb_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txbCash.KeyDown, txbEarlyInc.KeyDown
-        Dim txb As TextBox = CType(CType(sender, Control), TextBox)
+        Dim txb As TextBox = CType(sender, TextBox)
         Dim Calc As Calculator
 
         Select Case e.KeyCode

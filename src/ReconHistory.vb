@@ -167,7 +167,7 @@ Public Class ReconHistory
                         Case Is >= 2
                             ' This uses the current culture, e.g. 1234.5 copies as "1,234.50" and
                             ' -5 as "-5.00", not as the grid's "(5.00)".
-                            PasteCell = Format(CDec(drwCurrentRow.Item(i)), "n").ToString
+                            PasteCell = Format(CDec(drwCurrentRow.Item(i)), "n")
                         Case Else
                             ' Date and Last Trans # are converted to strings in the current
                             ' culture, not with the grid's M/d/yyyy format.

@@ -375,9 +375,9 @@ Public Class ReconMain
     ''' displayed figure changed, the new warnings are shown and the user must confirm.
     ''' </summary>
     Private Sub cbtSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cbtSave.Click
-        Dim CurrentValues As String = txbMissed.Text.ToString & txbNewUnbudExp.Text.ToString & txbNewUnbudInc.Text.ToString & txbFree.Text.ToString
+        Dim CurrentValues As String = txbMissed.Text & txbNewUnbudExp.Text & txbNewUnbudInc.Text & txbFree.Text
         RefreshRecon()
-        If CurrentValues <> txbMissed.Text.ToString & txbNewUnbudExp.Text.ToString & txbNewUnbudInc.Text.ToString & txbFree.Text.ToString Then
+        If CurrentValues <> txbMissed.Text & txbNewUnbudExp.Text & txbNewUnbudInc.Text & txbFree.Text Then
             DisplayWarnings()
             Dim OK As MsgBoxResult = MsgBox("Screen refreshed.  Confirm Save.", MsgBoxStyle.OkCancel, "Confirm save")
             If OK = MsgBoxResult.Cancel Then Exit Sub

@@ -121,7 +121,7 @@ Public Class ReconUndistribInc
         rowTmp = BvDTable.NewRow
         ' Dated one day after the last line so that, sorted by Dt, the totals row always ends up
         ' last. With no data rows this is tomorrow.
-        rowTmp("Dt") = CDate(datTmp.AddDays(1))
+        rowTmp("Dt") = datTmp.AddDays(1)
         rowTmp("Bud") = decBudTot
         rowTmp("Dist") = decDistTot
         rowTmp("Bal") = decInd

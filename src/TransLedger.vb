@@ -697,7 +697,7 @@ Public Class TransLedger
                   ' Column 3 is the amount, copied in currency format to match the grid's "C2"
                   ' display.
                   Case 3
-                     CS = Format(CDec(R(ColCount)), "c").ToString
+                     CS = Format(CDec(R(ColCount)), "c")
                   Case Else
                      CS = CStr(R(ColCount))
 
