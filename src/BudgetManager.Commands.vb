@@ -135,7 +135,7 @@ Partial Public Class BudgetManager
         End If
     End Sub
 
-    Private Sub tsbPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbPrintCopy.Click
+    Private Sub tsbPrintCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbPrintCopy.Click
         ' Pull unsaved textbox entries in and recompute first, so the printout matches what is on
         ' screen.
         GetAdjustments()
@@ -321,7 +321,7 @@ Partial Public Class BudgetManager
         End If
     End Sub
 
-    Private Sub tmuOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmuSortCat.Click
+    Private Sub tmuSortCat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmuSortCat.Click
         CancelAction = False
         CheckUnsavedAdj()
         If CancelAction = True Then

@@ -84,7 +84,7 @@ Public Class OFXBankList
         Close()
     End Sub
 
-    Private Sub lbBanks_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lsbBanks.DoubleClick
+    Private Sub lsbBanks_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lsbBanks.DoubleClick
         cbtSelect_Click(Nothing, Nothing)
     End Sub
 End Class
