@@ -287,33 +287,33 @@ Partial Public Class BudgetManager
 
         ' The sender is the control that just got focus; its parent panel tells which grid to
         ' scroll vertically.
-        Dim incScroll As Control = CType(sender, Control)
+        Dim FocusedCtl As Control = CType(sender, Control)
 
-        If incScroll.Parent Is pnlExpCatData Then
+        If FocusedCtl.Parent Is pnlExpCatData Then
             'Determine how much to move in the specified dimension
-            If incScroll.Location.Y + incScroll.Height > dExpPaneTall + VScrollExp.Value Then
+            If FocusedCtl.Location.Y + FocusedCtl.Height > dExpPaneTall + VScrollExp.Value Then
                 'Determine the vertical change
-                dChange = incScroll.Location.Y + incScroll.Height + 1 - dExpPaneTall - VScrollExp.Value
+                dChange = FocusedCtl.Location.Y + FocusedCtl.Height + 1 - dExpPaneTall - VScrollExp.Value
                 DoVScrollExp(dChange)
                 ' The panels are moved first and Value is then set by the same amount, so the bar
                 ' position and the panel offset stay equal.
                 VScrollExp.Value = VScrollExp.Value + dChange
-            ElseIf incScroll.Location.Y < VScrollExp.Value Then
+            ElseIf FocusedCtl.Location.Y < VScrollExp.Value Then
                 'Determine the vertical change
-                dChange = incScroll.Location.Y - VScrollExp.Value
+                dChange = FocusedCtl.Location.Y - VScrollExp.Value
                 DoVScrollExp(dChange)
                 VScrollExp.Value = VScrollExp.Value + dChange
             End If
-        ElseIf incScroll.Parent Is pnlIncCatData Then
+        ElseIf FocusedCtl.Parent Is pnlIncCatData Then
             'Determine how much to move in the specified dimension
-            If incScroll.Location.Y + incScroll.Height > dIncPaneTall + VScrollInc.Value Then
+            If FocusedCtl.Location.Y + FocusedCtl.Height > dIncPaneTall + VScrollInc.Value Then
                 'Determine the vertical change
-                dChange = incScroll.Location.Y + incScroll.Height + 1 - dIncPaneTall - VScrollInc.Value
+                dChange = FocusedCtl.Location.Y + FocusedCtl.Height + 1 - dIncPaneTall - VScrollInc.Value
                 DoVScrollInc(dChange)
                 VScrollInc.Value = VScrollInc.Value + dChange
-            ElseIf incScroll.Location.Y < VScrollInc.Value Then
+            ElseIf FocusedCtl.Location.Y < VScrollInc.Value Then
                 'Determine the vertical change
-                dChange = incScroll.Location.Y - VScrollInc.Value
+                dChange = FocusedCtl.Location.Y - VScrollInc.Value
                 DoVScrollInc(dChange)
                 VScrollInc.Value = VScrollInc.Value + dChange
             End If
@@ -321,15 +321,15 @@ Partial Public Class BudgetManager
 
         ' The horizontal check always uses the expense pane width and bar, even for income
         ' controls, because DoHScroll moves both grids and the two horizontal bars are kept equal.
-        If incScroll.Location.X + incScroll.Width > dExpPaneWide + HScrollExp.Value Then
+        If FocusedCtl.Location.X + FocusedCtl.Width > dExpPaneWide + HScrollExp.Value Then
             'Determine the horizontal change
-            dChange = incScroll.Location.X + incScroll.Width + 1 - dExpPaneWide - HScrollExp.Value
+            dChange = FocusedCtl.Location.X + FocusedCtl.Width + 1 - dExpPaneWide - HScrollExp.Value
             DoHScroll(dChange)
             HScrollExp.Value = HScrollExp.Value + dChange
             HScrollInc.Value = HScrollExp.Value
-        ElseIf incScroll.Location.X < HScrollExp.Value Then
+        ElseIf FocusedCtl.Location.X < HScrollExp.Value Then
             'Determine the horizontal change
-            dChange = incScroll.Location.X - HScrollExp.Value
+            dChange = FocusedCtl.Location.X - HScrollExp.Value
             DoHScroll(dChange)
             HScrollExp.Value = HScrollExp.Value + dChange
             HScrollInc.Value = HScrollExp.Value

@@ -296,13 +296,13 @@ Public Class TransPost
         Dim TransID As Int32 = PublicRoutines.GetNewID("Transactions")
         Dim CategoryID As Int32 = PublicRoutines.GetNewID("Trans_Category")
         Dim AccountID As Int32 = PublicRoutines.GetNewID("Trans_Account")
-        Dim Iam As String
+        Dim TransType As String
         If rbtExpense.Checked Then
-            Iam = "Expense"
+            TransType = "Expense"
         ElseIf rbtIncome.Checked Then
-            Iam = "Income"
+            TransType = "Income"
         ElseIf rbtTransfer.Checked Then
-            Iam = "Transfer"
+            TransType = "Transfer"
         Else
             MsgBox("No transaction type selected", , "Invalid operation")
             Exit Sub
@@ -351,10 +351,10 @@ Public Class TransPost
         If tamt < 0 And PublicVariables.pblWarnNegExp = True Then
             ' This runs before the size check below, so an oversized negative amount shows this
             ' warning first.
-            Dim frmcne As New CheckNegExp
-            frmcne.GetInput(Iam)
-            frmcne.ShowDialog()
-            If frmcne.DialogResult = DialogResult.No Then
+            Dim NegExpForm As New CheckNegExp
+            NegExpForm.GetInput(TransType)
+            NegExpForm.ShowDialog()
+            If NegExpForm.DialogResult = DialogResult.No Then
                 'user chose not to follow through with posting
                 txbAmount.Focus()
                 Exit Sub
@@ -383,7 +383,7 @@ Public Class TransPost
         ' Load.
         tactid = CInt(AccountList(cmbAccount.SelectedIndex, 0))
         tactsid = AccountList(cmbAccount.SelectedIndex, 2)
-        Select Case Iam
+        Select Case TransType
             Case "Expense"
                 'select debts or savings by default
                 tcatbid = PublicVariables.pblOtherDebtActID
@@ -406,13 +406,13 @@ Public Class TransPost
                         End If
                         ' tcatbid, still the Other Debt account here, is the dialog's starting
                         ' choice. Cancel aborts the save before anything is posted.
-                        Dim fdbw As New DebtPaymentAccount(tcatbid)
-                        fdbw.ShowDialog()
-                        If fdbw.DialogResult = DialogResult.Cancel Then Exit Sub
-                        tcatbid = fdbw.PayToActID
+                        Dim DebtForm As New DebtPaymentAccount(tcatbid)
+                        DebtForm.ShowDialog()
+                        If DebtForm.DialogResult = DialogResult.Cancel Then Exit Sub
+                        tcatbid = DebtForm.PayToActID
                     End If
                     'Do the regular single entry simple expense
-                    PublicRoutines.PostTr(TransID, Iam, tdoc, tdscr, "")
+                    PublicRoutines.PostTr(TransID, TransType, tdoc, tdscr, "")
                     ' The paying account gets -tamt and the category +tamt. A negative amount (a
                     ' refund) therefore puts money back in the account and reduces the category.
                     PublicRoutines.PostAc(AccountID, TransID, tactid, -tamt, trac2, tveri, 1)
@@ -457,13 +457,13 @@ Public Class TransPost
                                     Exit Sub
                                 End If
                             End If
-                            Dim fdbw As New DebtPaymentAccount(tcatbid)
-                            fdbw.ShowDialog()
-                            If fdbw.DialogResult = DialogResult.Cancel Then
+                            Dim DebtForm As New DebtPaymentAccount(tcatbid)
+                            DebtForm.ShowDialog()
+                            If DebtForm.DialogResult = DialogResult.Cancel Then
                                 Exit Sub
                             Else
                                 debtTrack = True
-                                tcatbid = fdbw.PayToActID
+                                tcatbid = DebtForm.PayToActID
                             End If
                         End If
                     Next
@@ -488,7 +488,7 @@ Public Class TransPost
                     End If
                     ' Posting starts only after every row check has passed, so a rejected split
                     ' writes nothing.
-                    PublicRoutines.PostTr(TransID, Iam, tdoc, tdscr, "")
+                    PublicRoutines.PostTr(TransID, TransType, tdoc, tdscr, "")
                     PublicRoutines.PostAc(AccountID, TransID, tactid, -tamt, trac2, tveri, 1)
 
                     'Post the category and account info
@@ -593,7 +593,7 @@ Public Class TransPost
                 End If
 
                 'Post the transaction in 3 tables accordingly
-                PublicRoutines.PostTr(TransID, Iam, tdoc, tdscr, "")
+                PublicRoutines.PostTr(TransID, TransType, tdoc, tdscr, "")
                 ' The account receives the full amount, the income category gets the amount less
                 ' the reimbursement, and receivables gets the reimbursement. Example: 1000 with a
                 ' 200 reimbursement posts account +1000, income category 800, receivables +200.
@@ -615,7 +615,7 @@ Public Class TransPost
                 End If
 
                 'post transaction to database
-                PublicRoutines.PostTr(TransID, Iam, tdoc, tdscr, "")
+                PublicRoutines.PostTr(TransID, TransType, tdoc, tdscr, "")
                 ' Transfers post no category line. The source gets -tamt and the target gets +tamt
                 ' under the next account ID.
                 PublicRoutines.PostAc(AccountID, TransID, tactid, -tamt, trac2, tveri, 1)
