@@ -50,13 +50,7 @@ Public Class ImportTests
         Assert.Equal({"Grocer", "Paycheck", "Cinema"}, Column(App, Grid, Grid.colDescription))
         Assert.Equal({"Expense", "Income", "Expense"}, Column(App, Grid, Grid.colType))
         For Each Entry In {New With {.Row = 0, .Category = "Groceries"}, New With {.Row = 2, .Category = "Fun"}}
-            ' As the user does: into the cell (it opens its list), choose, leave the cell.
-            App.Ui(Grid, Sub()
-                             Grid.dgvTemplate.CurrentCell = Grid.dgvTemplate(Grid.colCategory.Index, Entry.Row)
-                             Grid.dgvTemplate.BeginEdit(False)
-                             DirectCast(Grid.dgvTemplate.EditingControl, ComboBox).SelectedItem = Entry.Category
-                             Grid.dgvTemplate.EndEdit()
-                         End Sub)
+            Choose(App, Grid, Grid.colCategory, Entry.Row, Entry.Category)
         Next
         App.Click(Grid, Grid.cbtUpload)
         Assert.Equal("Import complete", App.Ok())
@@ -65,6 +59,16 @@ Public Class ImportTests
         Assert.Equal(Budget.Checking1 - 20D + 500D - 15.5D, TransactionTests.Db(TransactionTests.ActSum, "Main Checking"))
         Assert.Equal({20D, 15.5D}, {"Groceries", "Fun"}.Select(Function(c) TransactionTests.Db(TransactionTests.CatSum, c)))
         Assert.Equal("$4,464.50 $300.00 $414.50", TransactionTests.Totals(App, Main))
+    End Sub
+
+    ''' <summary>Chooses an item in a list cell as the user does: into the cell (it opens its list), choose, leave the cell.</summary>
+    Private Shared Sub Choose(ByVal App As AppDriver, ByVal Grid As UploadTransTemplate, ByVal Col As DataGridViewColumn, ByVal Row As Integer, ByVal Item As String)
+        App.Ui(Grid, Sub()
+                         Grid.dgvTemplate.CurrentCell = Grid.dgvTemplate(Col.Index, Row)
+                         Grid.dgvTemplate.BeginEdit(False)
+                         DirectCast(Grid.dgvTemplate.EditingControl, ComboBox).SelectedItem = Item
+                         Grid.dgvTemplate.EndEdit()
+                     End Sub)
     End Sub
 
     ''' <summary>The same file again: the numbered expenses are dropped, the income is kept but marked Skip.</summary>
@@ -162,12 +166,7 @@ Public Class ImportTests
         Using App As AppDriver = Budget.Open()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             Dim Grid As UploadTransTemplate = Import(App, Main, Main.mnuQIF, WriteFile("reversal.qif", "!Type:Bank", "D" & Day1.ToString("M/d/yyyy"), "T-500.00", "PPaycheck reversal", "^"))
-            App.Ui(Grid, Sub()
-                             Grid.dgvTemplate.CurrentCell = Grid.dgvTemplate(Grid.colType.Index, 0)
-                             Grid.dgvTemplate.BeginEdit(False)
-                             DirectCast(Grid.dgvTemplate.EditingControl, ComboBox).SelectedItem = "Income"
-                             Grid.dgvTemplate.EndEdit()
-                         End Sub)
+            Choose(App, Grid, Grid.colType, 0, "Income")
             App.Click(Grid, Grid.cbtUpload)
             Assert.StartsWith("Are you sure you want to post negative incomes", App.Answer("Yes"))
             Assert.Equal("Import complete", App.Ok())
