@@ -31,7 +31,7 @@ Public Class ChangeTransIDEntry
         'Make sure data entry is OK
         '-----------------------------------------------------
 
-        If IsNumeric(txbTransID.Text) AndAlso Math.Round(CDbl(txbTransID.Text)) >= Integer.MinValue AndAlso Math.Round(CDbl(txbTransID.Text)) <= Integer.MaxValue Then
+        If IsTransID(txbTransID.Text) Then
             ' The text is converted to Integer on assignment, so a fractional entry that passes
             ' IsNumeric is rounded, e.g. 12.6 becomes 13.
             TID = txbTransID.Text

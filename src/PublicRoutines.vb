@@ -138,6 +138,21 @@ Module PublicRoutines
 
     End Sub
 
+    ''' <summary>Removes a panel's run-time controls and disposes them, so their window handles do not pile up on each rebuild.</summary>
+    Sub ClearAndDisposeControls(ByVal pnl As System.Windows.Forms.Control)
+        Dim removed(pnl.Controls.Count - 1) As System.Windows.Forms.Control
+        pnl.Controls.CopyTo(removed, 0)
+        pnl.Controls.Clear()
+        For Each ctl As System.Windows.Forms.Control In removed
+            ctl.Dispose()
+        Next
+    End Sub
+
+    ''' <summary>True when the text is a number that CInt takes, as a transaction ID must be.</summary>
+    Public Function IsTransID(ByVal Text As String) As Boolean
+        Return IsNumeric(Text) AndAlso Math.Round(CDbl(Text)) >= Integer.MinValue AndAlso Math.Round(CDbl(Text)) <= Integer.MaxValue
+    End Function
+
     Public Function ChangeTransaction(ByVal TransID As Integer) As Boolean
         '*************************************************
         'Purpose:  Edit a transaction

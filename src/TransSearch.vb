@@ -225,7 +225,7 @@ Public Class TransSearch
 
 	Private Sub txbTransFrom_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txbTransFrom.Leave
 
-		If txbTransFrom.Text <> "" And Not (IsNumeric(txbTransFrom.Text) AndAlso Math.Round(CDbl(txbTransFrom.Text)) >= Integer.MinValue AndAlso Math.Round(CDbl(txbTransFrom.Text)) <= Integer.MaxValue) Then
+		If txbTransFrom.Text <> "" And Not IsTransID(txbTransFrom.Text) Then
 			MsgBox("You must enter a numeric transaction number.", , "Invalid entry")
 			txbTransFrom.Focus()
 		End If
@@ -240,7 +240,7 @@ Public Class TransSearch
 
 	Private Sub txbTransTo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txbTransTo.Leave
 
-		If txbTransTo.Text <> "" And Not (IsNumeric(txbTransTo.Text) AndAlso Math.Round(CDbl(txbTransTo.Text)) >= Integer.MinValue AndAlso Math.Round(CDbl(txbTransTo.Text)) <= Integer.MaxValue) Then
+		If txbTransTo.Text <> "" And Not IsTransID(txbTransTo.Text) Then
 			MsgBox("You must enter a numeric transaction number.", , "Invalid entry")
 			txbTransTo.Focus()
 		End If
