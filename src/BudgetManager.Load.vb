@@ -203,13 +203,4 @@ Partial Public Class BudgetManager
 
     End Sub
 
-    Private Sub ClearAndDisposeControls(ByVal pnl As System.Windows.Forms.Control)
-        Dim removed(pnl.Controls.Count - 1) As System.Windows.Forms.Control
-        pnl.Controls.CopyTo(removed, 0)
-        pnl.Controls.Clear()
-        For Each ctl As System.Windows.Forms.Control In removed
-            ctl.Dispose()
-        Next
-    End Sub
-
 End Class

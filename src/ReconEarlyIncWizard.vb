@@ -48,10 +48,7 @@ Public Class ReconEarlyIncWizard
 
     Private Sub RemoveDynamicControls()
 
-        For I As Integer = pnlMain.Controls.Count - 1 To 0 Step -1
-            pnlMain.Controls(I).Dispose()
-        Next
-        pnlMain.Controls.Clear()
+        ClearAndDisposeControls(pnlMain)
 
     End Sub
 
