@@ -505,8 +505,10 @@ Public Class TransLedger
 
       pblConnectionObject.Close()
 
-      ' With no results, a read-only notice is laid over the grid, and SortedView is not
-      ' reassigned.
+      ' With no results, a read-only notice is laid over the grid, and the grid and SortedView
+      ' let go of an earlier refresh's rows. The notice of an earlier refresh is taken away first,
+      ' as in the other ledgers.
+      dgvLedger.Controls.Clear()
       If TransTable.Rows.Count <= 0 Then
 
          'no results fit criteria
@@ -520,6 +522,9 @@ Public Class TransLedger
          txtMsg.BackColor = Color.Gold
          txtMsg.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
          txtMsg.ReadOnly = True
+
+         SortedView = Nothing
+         dgvLedger.DataSource = Nothing
 
          dgvLedger.Controls.Add(txtMsg)
       Else

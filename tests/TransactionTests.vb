@@ -350,12 +350,19 @@ Public Class TransactionTests
         If AppDriver.InParent() Then Return
         Using App As AppDriver = Budget.Open()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
+            Dim Found As List(Of String) = Nothing
+            ' Nothing found yet: the notice, and Copy copies the headings alone.
+            Dim Ledger As TransLedger = Search(App, Main, Main.mnuDocSrch, Sub(f) f.txbDescFrom.Text = "Old market", Found)
+            Assert.Empty(Found)
+            CopyFinds(App, Ledger, 0)
             Dim Post As TransPost = OpenPost(App, Main)
             Fill(App, Post, Post.txbDocDate, Today.AddDays(-10).ToString("M/d/yyyy"))
             Save(App, Post, "Main Checking", "Groceries", "12.34", "Old market")
             ClosePost(App, Post)
-            Dim Found As List(Of String) = Nothing
-            Dim Ledger As TransLedger = Search(App, Main, Main.mnuDocSrch, Sub(f)
+            Dim ID As Decimal = Db(LastID)
+            ' Refresh lists the posting, and takes the notice away.
+            Refresh(App, Ledger, 1)
+            Ledger = Search(App, Ledger, Ledger.tsbSearch, Sub(f)
                                                                                 f.txbDateFrom.Text = Today.AddDays(-15).ToString("M/d/yyyy")
                                                                                 f.txbDateTo.Text = Today.AddDays(-5).ToString("M/d/yyyy")
                                                                             End Sub, Found)
@@ -375,8 +382,33 @@ Public Class TransactionTests
             Assert.Equal({"Initial Balance - Credit"}, Found)
             Ledger = Search(App, Ledger, Ledger.tsbSearch, Sub(f) f.cmbType.Text = "Expense", Found)
             Assert.Equal({"Old market", "Initial Balance - Credit"}, Found)
+            ' Renamed, it no longer matches: Refresh empties the grid and shows the notice once, and Copy copies no row.
+            Ledger = Search(App, Ledger, Ledger.tsbSearch, Sub(f) f.txbDescFrom.Text = "Old market", Found)
+            Dim Change As TransChange = OpenChange(App, Main, ID)
+            App.Type(Change, Change.txbDescription, "New market")
+            App.Click(Change, Change.cbtSave)
+            App.WaitGone(Of TransChange)()
+            Refresh(App, Ledger, 0)
+            Refresh(App, Ledger, 0)
+            CopyFinds(App, Ledger, 0)
         End Using
     End Sub
+
+    ''' <summary>Clicks Refresh; waits for the rows, then checks that the no-match notice is shown only when there are none.</summary>
+    Private Shared Sub Refresh(ByVal App As AppDriver, ByVal Ledger As TransLedger, ByVal Rows As Integer)
+        App.Click(Ledger, Ledger.tsbRefresh)
+        App.WaitUntil(Function() App.Ui(Ledger, Function() Ledger.dgvLedger.Rows.Count) = Rows, Rows & " rows")
+        Assert.Equal(If(Rows = 0, 1, 0), App.Ui(Ledger, Function() Ledger.dgvLedger.Controls.OfType(Of TextBox).Count(Function(t) t.Text = "No items match the search criteria.")))
+    End Sub
+
+    ''' <summary>Copies the ledger; checks the number of rows copied below the headings and returns the text.</summary>
+    Private Shared Function CopyFinds(ByVal App As AppDriver, ByVal Ledger As TransLedger, ByVal Rows As Integer) As String
+        App.Click(Ledger, Ledger.tsbCopy)
+        Assert.Equal("Ledger has been copied to your system clipboard", App.Ok())
+        Dim Copied As String = App.Ui(Ledger, Function() Clipboard.GetText)
+        Assert.Equal(Rows + 1, Copied.Split(ControlChars.Cr).Length)
+        Return Copied
+    End Function
 
     <Fact>
     Public Sub LedgerCopiesOpensTransactionsAndListsAllotments()
@@ -385,10 +417,7 @@ Public Class TransactionTests
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
             Dim Found As List(Of String) = Nothing
             Dim Ledger As TransLedger = Search(App, Main, Main.mnuDocSrch, Sub(f) f.cmbType.Text = "Expense", Found)
-            App.Click(Ledger, Ledger.tsbCopy)
-            Assert.Equal("Ledger has been copied to your system clipboard", App.Ok())
-            Dim Copied As String = App.Ui(Ledger, Function() Clipboard.GetText)
-            Assert.Equal(2, Copied.Split(ControlChars.Cr).Length)
+            Dim Copied As String = CopyFinds(App, Ledger, 1)
             Assert.Contains("Initial Balance - Credit" & vbTab & "($300.00)" & vbTab & "Visa", Copied)
             DoubleClick(App, Ledger, 0, True)
             Dim Change As TransChange = App.Loaded(Of TransChange)()
