@@ -8,7 +8,7 @@ Public Class OFXBankList
 
     Private Sub OFXBankList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim PostString As Byte() = System.Text.Encoding.ASCII.GetBytes("&auth=from3d")
-        Dim WReq As Net.HttpWebRequest = System.Net.WebRequest.Create("http://www.bankservice.example/cgi-bin/ReturnBankInfo.cgi")
+        Dim WReq As Net.HttpWebRequest = System.Net.WebRequest.Create("https://www.bankservice.example/cgi-bin/ReturnBankInfo.cgi")
         WReq.Method = "POST"
         WReq.ContentType = "application/x-www-form-urlencoded"
         WReq.ContentLength = PostString.Length

@@ -35,7 +35,7 @@ Public Class OFXBankRequest
             ' cannot start a new form field, and its output is plain ASCII.
             Dim byteData As Byte() = textEncoding.GetBytes("&auth=YOUR_AUTH_TOKEN&sender=bankrequest&email=" + Uri.EscapeDataString(txbEmail.Text) + "&bankname=" + Uri.EscapeDataString(txbBankName.Text) + "&state=" + Uri.EscapeDataString(txbState.Text) + "&other=" + Uri.EscapeDataString(txbOther.Text))
 
-            SendRequest = HttpWebRequest.Create("http://www.finance-app.example/cgi-bin/Request.cgi")
+            SendRequest = HttpWebRequest.Create("https://www.finance-app.example/cgi-bin/Request.cgi")
             SendRequest.Method = "POST"
             SendRequest.ContentType = "application/x-www-form-urlencoded"
             ' This must equal the number of bytes written to the request stream below.

@@ -2,7 +2,7 @@
 # (". stubs/env.sh"): it makes the HTTPS certificate when missing, trusts it for Mono, starts the stub server in the
 # background on loopback, and exports the settings below together with http_proxy, no_proxy and BROWSER.
 # stub_stop stops the server. Nothing is built here: dotnet build -c Release stubs/server/StubServer.vbproj.
-#   STUB_HTTP_PORT   (18080) proxy port; http://www.bankservice.example/... and http://www.finance-app.example/...
+#   STUB_HTTP_PORT   (18080) proxy port; https://www.bankservice.example/... and https://www.finance-app.example/...
 #   STUB_OFX_PORT    (18443) the OFX bank at STUB_OFX_URL=https://localhost:$STUB_OFX_PORT/ofx
 #   STUB_STATE_DIR   (stubs/server/run) certificate, server.log, and the files below
 #   STUB_BANK_DATA   ($STUB_STATE_DIR/bank.txt, copied from stubs/server/bank.txt when missing; the bank writes to it)
@@ -27,7 +27,7 @@ mkdir -p "$STUB_STATE_DIR"
 if [ ! -f "$STUB_CERT_P12" ]; then
   # A subject of its own: Mono's store names a certificate by its subject's hash, and cert-sync would drop this one
   # together with an earlier run's of the same subject.
-  openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=localhost/O=Stub bank $(date +%s%N)" -addext subjectAltName=DNS:localhost \
+  openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=localhost/O=Stub bank $(date +%s%N)" -addext subjectAltName=DNS:localhost,DNS:www.bankservice.example,DNS:www.finance-app.example \
     -keyout "$STUB_STATE_DIR/localhost.key" -out "$STUB_STATE_DIR/localhost.pem" 2>/dev/null
   # Mono 6.8 cannot read OpenSSL 3's default PKCS#12 ciphers.
   openssl pkcs12 -export -in "$STUB_STATE_DIR/localhost.pem" -inkey "$STUB_STATE_DIR/localhost.key" -passout pass: \

@@ -1,9 +1,9 @@
 ' Stand-in for the outside servers and the web browser that the program calls, so that they work on loopback:
 ' - It is an HTTP proxy on 127.0.0.1:STUB_HTTP_PORT, which the program reaches through http_proxy. Through it, it
-'   stands in for two services: the bank-list service http://www.bankservice.example/cgi-bin/ReturnBankInfo.cgi
-'   (OFXBankList.vb), with its list taken from STUB_BANK_LIST, and the missing-bank report service
-'   http://www.finance-app.example/cgi-bin/Request.cgi (OFXBankRequest.vb), which appends each report to
-'   STUB_REPORT_LOG.
+'   stands in for two services over HTTPS (a CONNECT tunnel, answered with the same certificate): the bank-list
+'   service https://www.bankservice.example/cgi-bin/ReturnBankInfo.cgi (OFXBankList.vb), with its list taken from
+'   STUB_BANK_LIST, and the missing-bank report service https://www.finance-app.example/cgi-bin/Request.cgi
+'   (OFXBankRequest.vb), which appends each report to STUB_REPORT_LOG.
 ' - It is a bank's OFX server over HTTPS at https://localhost:STUB_OFX_PORT/ofx. It serves the statement download
 '   (OFXRoutines.AutoSync) and the password change (OFXNewPsw.vb). Users, accounts and transactions come from
 '   STUB_BANK_DATA.
@@ -24,6 +24,8 @@ Module StubServer
     Private ReadOnly BankLock As New Object
     ' True while building an OFX 2.x answer (closed elements). Only used under BankLock.
     Private Xml As Boolean
+    ' The certificate of the services reached through the proxy's tunnels.
+    Private Tunnel As X509Certificate2
 
     Function Setting(ByVal name As String) As String
         Dim value As String = Environment.GetEnvironmentVariable(name)
@@ -37,6 +39,7 @@ Module StubServer
             Return
         End If
         Dim cert As New X509Certificate2(Setting("STUB_CERT_P12"), "")
+        Tunnel = cert
         Dim web As New TcpListener(IPAddress.Loopback, CInt(Setting("STUB_HTTP_PORT")))
         Dim ofx As New TcpListener(IPAddress.Loopback, CInt(Setting("STUB_OFX_PORT")))
         web.Start()
@@ -67,8 +70,18 @@ Module StubServer
                 End If
                 Dim head As String = ReadHead(s)
                 If head = "" Then Exit Sub ' a port probe that sent nothing
+                ' A request inside a proxy's CONNECT tunnel names only its path: the tunnel's host goes in front of it.
+                Dim site As String = ""
+                If cert Is Nothing AndAlso head.StartsWith("CONNECT ") Then
+                    site = "https://" & head.Split(" "c)(1).Split(":"c)(0)
+                    Send(s, "HTTP/1.1 200 Connection established" & vbCrLf & vbCrLf)
+                    Dim ssl As New SslStream(s)
+                    ssl.AuthenticateAsServer(Tunnel, False, SslProtocols.Tls12, False)
+                    s = ssl
+                    head = ReadHead(s)
+                End If
                 Dim lines() As String = head.Split(New String() {vbCrLf}, StringSplitOptions.None)
-                Dim target As String = lines(0).Split(" "c)(1)
+                Dim target As String = site & lines(0).Split(" "c)(1)
                 Dim length As Integer = 0
                 For Each line As String In lines
                     Dim pair() As String = line.Split(New Char() {":"c}, 2)
@@ -85,9 +98,9 @@ Module StubServer
                 Loop
                 Dim request As String = Encoding.ASCII.GetString(body, 0, got)
                 Dim status As String = "200 OK", type As String = "text/plain", reply As String
-                If cert Is Nothing And target = "http://www.bankservice.example/cgi-bin/ReturnBankInfo.cgi" Then
+                If cert Is Nothing And target = "https://www.bankservice.example/cgi-bin/ReturnBankInfo.cgi" Then
                     reply = BankList()
-                ElseIf cert Is Nothing And target = "http://www.finance-app.example/cgi-bin/Request.cgi" Then
+                ElseIf cert Is Nothing And target = "https://www.finance-app.example/cgi-bin/Request.cgi" Then
                     reply = Report(request)
                 ElseIf cert IsNot Nothing And target = "/ofx" Then
                     type = "application/x-ofx"
