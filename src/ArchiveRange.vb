@@ -227,6 +227,9 @@ Public Class ArchiveRange
         Dim FileWrite As System.IO.StreamWriter = Nothing
         Try
         FileWrite = New System.IO.StreamWriter(FileName, False)
+        ' The reads and deletes below run in one database transaction, committed once they are all done.
+        ' An error before then leaves every row in place: closing the connection rolls it back.
+        Dim Archiving As OleDb.OleDbTransaction = pblConnectionObject.BeginTransaction()
         Dim Line As String
         'Write column headings for all fields in the transaction record, account record and category record
         Dim Columns As String() = {"Trans ID", "Type", "Date", "Description", "Amount", "Account", _
@@ -243,25 +246,25 @@ Public Class ArchiveRange
         FileWrite.WriteLine(Line)
 
         'Set up command to find all transactions prior to archive date
-        Dim GetTrans As New OleDb.OleDbCommand("SELECT Trans_ID FROM Transactions WHERE TrDate < @TrDate ORDER BY TrDate, Trans_ID", pblConnectionObject)
+        Dim GetTrans As New OleDb.OleDbCommand("SELECT Trans_ID FROM Transactions WHERE TrDate < @TrDate ORDER BY TrDate, Trans_ID", pblConnectionObject, Archiving)
 
-        Dim GetTransRec As New OleDb.OleDbCommand("SELECT Type, TrDate, Description, IsDeleted FROM Transactions WHERE Trans_ID = @TrID", pblConnectionObject)
+        Dim GetTransRec As New OleDb.OleDbCommand("SELECT Type, TrDate, Description, IsDeleted FROM Transactions WHERE Trans_ID = @TrID", pblConnectionObject, Archiving)
         Dim GetTransAcctRec As New OleDb.OleDbCommand _
             ("SELECT Amount, Act_ID, CheckNum FROM Trans_Account " _
-            & "WHERE Trans_ID = @TrID", pblConnectionObject)
+            & "WHERE Trans_ID = @TrID", pblConnectionObject, Archiving)
         Dim GetTransCatRec As New OleDb.OleDbCommand _
             ("SELECT Amount, CatInc_ID FROM Trans_Category " _
-            & "WHERE Trans_ID = @TrID", pblConnectionObject)
+            & "WHERE Trans_ID = @TrID", pblConnectionObject, Archiving)
 
         Dim DeleteTrans As New OleDb.OleDbCommand _
             ("DELETE FROM Transactions WHERE " _
-            & "Trans_ID = @TrID", pblConnectionObject)
+            & "Trans_ID = @TrID", pblConnectionObject, Archiving)
         Dim DeleteTransAct As New OleDb.OleDbCommand _
             ("DELETE FROM Trans_Account WHERE " _
-            & "Trans_ID = @TrID", pblConnectionObject)
+            & "Trans_ID = @TrID", pblConnectionObject, Archiving)
         Dim DeleteTransCat As New OleDb.OleDbCommand _
             ("DELETE FROM Trans_Category WHERE " _
-            & "Trans_ID = @TrID", pblConnectionObject)
+            & "Trans_ID = @TrID", pblConnectionObject, Archiving)
 
         Dim AcctCount, CatCount As Integer
         With GetTrans.Parameters
@@ -406,7 +409,7 @@ Public Class ArchiveRange
         'Delete Allotments
         Dim DeleteAllot As New OleDb.OleDbCommand _
                 ("DELETE FROM Allotments WHERE " _
-                & "AlDate < @AlDate", pblConnectionObject)
+                & "AlDate < @AlDate", pblConnectionObject, Archiving)
         With DeleteAllot.Parameters
             .AddWithValue("@AlDate", ArchiveTo).OleDbType = OleDb.OleDbType.Date
         End With
@@ -417,7 +420,7 @@ Public Class ArchiveRange
         'Delete Reconciliations based on user selection
         If UnbudgetedToo Then
             Dim GetLastR As New OleDb.OleDbCommand _
-                ("SELECT MAX(Recon_ID) AS LastRecon FROM Reconciliations WHERE ReconDate < @RDate", pblConnectionObject)
+                ("SELECT MAX(Recon_ID) AS LastRecon FROM Reconciliations WHERE ReconDate < @RDate", pblConnectionObject, Archiving)
             With GetLastR.Parameters
                 .AddWithValue("@RDate", ArchiveTo).OleDbType = OleDb.OleDbType.Date
             End With
@@ -429,9 +432,9 @@ Public Class ArchiveRange
             Else
                 'First get the number of unbudgeted credits and income prior to the new first reconciliation
                 Dim GetUnbudgetedInc As New OleDb.OleDbCommand _
-                ("SELECT SUM(NewUnbudgetedInc) FROM Reconciliations WHERE Recon_ID <= @LastR", pblConnectionObject)
+                ("SELECT SUM(NewUnbudgetedInc) FROM Reconciliations WHERE Recon_ID <= @LastR", pblConnectionObject, Archiving)
                 Dim GetUnbudgetedCred As New OleDb.OleDbCommand _
-                    ("SELECT SUM(NewUnbudgetedCred) FROM Reconciliations WHERE Recon_ID <= @LastR", pblConnectionObject)
+                    ("SELECT SUM(NewUnbudgetedCred) FROM Reconciliations WHERE Recon_ID <= @LastR", pblConnectionObject, Archiving)
                 With GetUnbudgetedInc.Parameters
                     .AddWithValue("@LastR", CInt(LastRecon)).OleDbType = OleDb.OleDbType.Integer
                 End With
@@ -446,7 +449,7 @@ Public Class ArchiveRange
                 'Stored NewUnbudgetedInc and NewUnbudgetedCred: Each reconciliation record stores the number of current new unbudgeted incomes and credits
                 'Update the stored NewUnbudgetedInc and NewUnbudgetedCred columns to account for the prior un-budgeted transactions that will be deleted
                 Dim UpdateUnbudgeted As New OleDb.OleDbCommand _
-                    ("UPDATE Reconciliations SET NewUnbudgetedInc = @UnbInc, NewUnbudgetedCred = @UnbCred WHERE Recon_ID = @LastR", pblConnectionObject)
+                    ("UPDATE Reconciliations SET NewUnbudgetedInc = @UnbInc, NewUnbudgetedCred = @UnbCred WHERE Recon_ID = @LastR", pblConnectionObject, Archiving)
                 With UpdateUnbudgeted.Parameters
                     .AddWithValue("@UnbInc", UnbudgetedIncome).OleDbType = OleDb.OleDbType.Currency
                     .AddWithValue("@UnbCred", UnbudgetedCredits).OleDbType = OleDb.OleDbType.Currency
@@ -457,7 +460,7 @@ Public Class ArchiveRange
                 'Now delete the reconciliation records
                 Dim DeleteReconID As New OleDb.OleDbCommand _
                         ("DELETE FROM Reconciliations WHERE " _
-                        & "Recon_ID < @LastR", pblConnectionObject)
+                        & "Recon_ID < @LastR", pblConnectionObject, Archiving)
                 With DeleteReconID.Parameters
                     .AddWithValue("@LastR", CInt(LastRecon)).OleDbType = OleDb.OleDbType.Integer
                 End With
@@ -465,6 +468,7 @@ Public Class ArchiveRange
             End If
         End If
         pbrArchProgress.Increment(5)
+        Archiving.Commit()
         ' The closing entries below are built only from the arrays captured earlier, not from the
         ' database.
         Finally
