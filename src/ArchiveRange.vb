@@ -226,7 +226,7 @@ Public Class ArchiveRange
         ' FileName (True for an existing file, False for a new file)
         Dim FileWrite As System.IO.StreamWriter = Nothing
         Try
-        FileWrite = New System.IO.StreamWriter(FileName, False)
+        FileWrite = New System.IO.StreamWriter(FileName, True)
         ' The reads and deletes below run in one database transaction, committed once they are all done.
         ' An error before then leaves every row in place: closing the connection rolls it back.
         Dim Archiving As OleDb.OleDbTransaction = pblConnectionObject.BeginTransaction()
@@ -343,11 +343,12 @@ Public Class ArchiveRange
                         End If
                         Line += Chr(9) & Format(Readr.GetValue(0), "c")
                         Line += Chr(9) & Categories(Array.IndexOf(CatIncID, Readr.GetValue(1)), 1)
-                        ' The first account's line is written only here, joined to the first
-                        ' category. A transaction with no category rows produces no first line.
+                        ' The first account's line is written here, joined to the first category,
+                        ' or below for a transaction with no category rows, such as a transfer.
                         FileWrite.WriteLine(Line)
                     Loop
                     Readr.Close()
+                    If CatCount = 0 Then FileWrite.WriteLine(Line & Chr(9) & Chr(9))
 
                     'This calculates the number of lines needed for this transaction based on number of accounts and number of categories
                     'Catcount accounts for the first line, since that line has both account and category info

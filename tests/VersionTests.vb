@@ -60,15 +60,17 @@ Public Class VersionTests
     End Function
 
     ''' <summary>Transactions > Post: an expense from an account to a category; the hint that contains Hint, when given, answered first.</summary>
-    Private Shared Sub PostExpense(ByVal App As AppDriver, ByVal Day As Date, ByVal Description As String, ByVal Account As String, ByVal Amount As Decimal, ByVal Category As String, Optional ByVal Hint As String = "")
+    ''' <summary>Posts an expense; with Transfer given, a transfer to that account instead of the category.</summary>
+    Private Shared Sub PostExpense(ByVal App As AppDriver, ByVal Day As Date, ByVal Description As String, ByVal Account As String, ByVal Amount As Decimal, ByVal Category As String, Optional ByVal Hint As String = "", Optional ByVal Transfer As String = "")
         Dim Post As TransPost = TransactionTests.OpenPost(App, App.WaitForm(Of MainScreen)(), Hint)
         Dim Pick = Sub(Box As ComboBox, Item As String) Box.SelectedIndex = Box.Items.Cast(Of String).ToList.FindIndex(Function(s) s.StartsWith(Item))
         App.Ui(Post, Sub()
+                         If Transfer <> "" Then Post.rbtTransfer.PerformClick()
                          Post.txbDocDate.Text = Format(Day, "M/d/yyyy")
                          Pick(Post.cmbAccount, Account)
                          Post.txbAmount.Text = Amount.ToString
                          Post.txbDescription.Text = Description
-                         Pick(Post.cmbCategory, Category)
+                         If Transfer <> "" Then Pick(Post.cmbTrgtAcct, Transfer) Else Pick(Post.cmbCategory, Category)
                      End Sub)
         App.Click(Post, Post.cbtSave)
         App.WaitUntil(Function() App.Text(Post, Post.txbDescription) = "", "the transaction posted")
@@ -319,26 +321,35 @@ Public Class VersionTests
             PostExpense(App, Today.AddDays(-60), "Lent to Sam", "Main Checking", 40, "Loan")
             PostExpense(App, Today.AddDays(-45), "Old rent", "Savings", 20, "Rent")
             PostExpense(App, Today.AddDays(-5), "New market", "Main Checking", 5, "Groceries")
+            PostExpense(App, Today.AddDays(-50), "To savings", "Main Checking", 25, "", Transfer:="Savings")
             ' Reconciliations are saved with today's date only: two older ones go in the file.
             DatabaseTests.Query(Budget.FilePath, "INSERT INTO Reconciliations (Recon_ID, ReconDate, NewUnbudgetedInc, NewUnbudgetedCred, LastTransID) VALUES (1001, @p0, 5, 1, 1004), (1002, @p1, 7, 2, 1005)", Day(-90), Day(-40))
             Dim Before As String = Balances()
             Dim Main As MainScreen = App.WaitForm(Of MainScreen)()
-            App.Click(Main, Main.mnuArchive)
-            Dim Form As ArchiveRange = App.Loaded(Of ArchiveRange)()
-            App.Type(Form, Form.txbDate, Format(Cutoff, "M/d/yyyy"))
-            App.Ui(Form, Sub() Form.chbRecon.Checked = True)
-            App.Click(Form, Form.cbtOK)
-            Assert.StartsWith("Are you sure you want to permanently archive all documents before " & Format(Cutoff, "M/d/yyyy"), App.Answer("Yes"))
-            Assert.StartsWith("All transactions prior to " & Format(Cutoff, "M/d/yyyy") & " in budget version " & Budget.Name, App.Ok())
-            App.WaitGone(Of ArchiveRange)()
-            Assert.Equal(Before, Balances())
+            ' Archived twice to the same date: the second run's lines (the first run's closing entries) follow the first's.
+            For Each Recon As Boolean In {True, False}
+                App.Click(Main, Main.mnuArchive)
+                Dim Form As ArchiveRange = App.Loaded(Of ArchiveRange)()
+                App.Type(Form, Form.txbDate, Format(Cutoff, "M/d/yyyy"))
+                App.Ui(Form, Sub() Form.chbRecon.Checked = Recon)
+                App.Click(Form, Form.cbtOK)
+                Assert.StartsWith("Are you sure you want to permanently archive all documents before " & Format(Cutoff, "M/d/yyyy"), App.Answer("Yes"))
+                Assert.StartsWith("All transactions prior to " & Format(Cutoff, "M/d/yyyy") & " in budget version " & Budget.Name, App.Ok())
+                App.WaitGone(Of ArchiveRange)()
+                Assert.Equal(Before, Balances())
+            Next
         End Using
         Dim Lines As String() = File.ReadAllLines(Path.Combine(AppDriver.UserConfigDir, "Budget_" & Budget.Name & "_archive_to_" & Format(Cutoff, "yyyy-M-d") & ".txt"))
-        Dim Old As String = Format(Today.AddDays(-60), "M/d/yyyy")
-        Assert.Equal({"Trans ID" & vbTab & "Type" & vbTab & "Date" & vbTab & "Description" & vbTab & "Amount" & vbTab & "Account" & vbTab & "Tracking" & vbTab & "Cat Amount" & vbTab & "Category",
+        Dim Old As String = Format(Today.AddDays(-60), "M/d/yyyy"), Moved As String = Format(Today.AddDays(-50), "M/d/yyyy")
+        Dim Heading As String = "Trans ID" & vbTab & "Type" & vbTab & "Date" & vbTab & "Description" & vbTab & "Amount" & vbTab & "Account" & vbTab & "Tracking" & vbTab & "Cat Amount" & vbTab & "Category"
+        Assert.Equal({Heading,
                       String.Join(vbTab, "1005", "Expense", Old, "Lent to Sam", Format(-40D, "c"), "Main Checking", "", Format(40D, "c"), "Loan"),
                       String.Join(vbTab, "1005", "Expense", Old, "Lent to Sam", Format(-40D, "c"), "Receivables", "", "", ""),
-                      String.Join(vbTab, "1006", "Expense", Format(Today.AddDays(-45), "M/d/yyyy"), "Old rent", Format(-20D, "c"), "Savings", "", Format(20D, "c"), "Rent")}, Lines)
+                      String.Join(vbTab, "1008", "Transfer", Moved, "To savings", Format(-25D, "c"), "Main Checking", "", "", ""),
+                      String.Join(vbTab, "1008", "Transfer", Moved, "To savings", Format(25D, "c"), "Savings", "", "", ""),
+                      String.Join(vbTab, "1006", "Expense", Format(Today.AddDays(-45), "M/d/yyyy"), "Old rent", Format(-20D, "c"), "Savings", "", Format(20D, "c"), "Rent"),
+                      Heading}, Lines.Take(7))
+        Assert.Contains(Lines.Skip(7), Function(l) l.Contains(vbTab & "Archived balance - Main Checking" & vbTab))
         Assert.Equal("1007", DatabaseTests.Query(Budget.FilePath, "SELECT group_concat(Trans_ID) FROM Transactions WHERE Description NOT LIKE 'Archived%' AND Trans_ID > 1004"))
         Assert.Equal(Day(-31), DatabaseTests.Query(Budget.FilePath, "SELECT group_concat(DISTINCT TrDate) FROM Transactions WHERE Description LIKE 'Archived%'"))
         Assert.Equal("1002:12:3", DatabaseTests.Query(Budget.FilePath, "SELECT group_concat(Recon_ID || ':' || NewUnbudgetedInc || ':' || NewUnbudgetedCred) FROM Reconciliations"))
