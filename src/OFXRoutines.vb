@@ -195,6 +195,10 @@ Module OFXRoutines
 
             'test to see if we got an OFX-formated response (If we want to be more elaborate, we could serialize or reencode the XML and schema validate it.)
             Dim GoodData As String = GetStatus(ResponseString).TrimEnd
+            ' Signed on, the bank can still refuse the statement request (2003 for an unknown account). Its status is
+            ' the response's second CODE, after the sign-on's.
+            Dim Codes() As String = Split(ResponseString, "<CODE>", , CompareMethod.Binary)
+            If GoodData = "0" AndAlso Codes.GetUpperBound(0) >= 2 Then GoodData = Codes(2).Substring(0, Math.Max(0, Codes(2).IndexOf("<"))).TrimEnd
             If GoodData = "0" Then
                 'Good Data
                 Dim GetTransForm As New UploadTransTemplate

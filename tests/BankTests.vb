@@ -134,6 +134,13 @@ Public Class BankTests
             SetUpSync(App, Manager, Manager.dgvChecking, Checking, "wrong99", 0)
             StartAutoSync(App, Manager)
             Assert.Contains("Invalid User ID and/or password for Main Checking", App.Ok())
+            ' Signed on, but no such account at the bank: an error, with nothing to import and the last sync kept.
+            Dim LastSync As String() = Row("SELECT LastSync FROM Accounts WHERE AutoSync = 1")
+            SetUpSync(App, Manager, Manager.dgvChecking, "999", Secret, 0)
+            StartAutoSync(App, Manager)
+            Assert.StartsWith("Unspecified error for Main Checking", App.Ok())
+            Assert.False(App.IsOpen(Of UploadTransTemplate)())
+            Assert.Equal(LastSync, Row("SELECT LastSync FROM Accounts WHERE AutoSync = 1"))
             SetUpSync(App, Manager, Manager.dgvChecking, Checking, "", 0)
             StartAutoSync(App, Manager)
             Dim Prompt As OFXPasswordEntry = App.WaitForm(Of OFXPasswordEntry)()
