@@ -63,11 +63,7 @@ Module StubServer
         Try
             Using client
                 Dim s As Stream = client.GetStream()
-                If cert IsNot Nothing Then
-                    Dim ssl As New SslStream(s)
-                    ssl.AuthenticateAsServer(cert, False, SslProtocols.Tls12, False)
-                    s = ssl
-                End If
+                If cert IsNot Nothing Then s = Tls(s, cert)
                 Dim head As String = ReadHead(s)
                 If head = "" Then Exit Sub ' a port probe that sent nothing
                 ' A request inside a proxy's CONNECT tunnel names only its path: the tunnel's host goes in front of it.
@@ -75,9 +71,7 @@ Module StubServer
                 If cert Is Nothing AndAlso head.StartsWith("CONNECT ") Then
                     site = "https://" & head.Split(" "c)(1).Split(":"c)(0)
                     Send(s, "HTTP/1.1 200 Connection established" & vbCrLf & vbCrLf)
-                    Dim ssl As New SslStream(s)
-                    ssl.AuthenticateAsServer(Tunnel, False, SslProtocols.Tls12, False)
-                    s = ssl
+                    s = Tls(s, Tunnel)
                     head = ReadHead(s)
                 End If
                 Dim lines() As String = head.Split(New String() {vbCrLf}, StringSplitOptions.None)
@@ -120,6 +114,13 @@ Module StubServer
             Console.Error.WriteLine("StubServer: " & ex.Message)
         End Try
     End Sub
+
+    ' The server's side of TLS over the connection, with the certificate.
+    Function Tls(ByVal s As Stream, ByVal cert As X509Certificate2) As Stream
+        Dim ssl As New SslStream(s)
+        ssl.AuthenticateAsServer(cert, False, SslProtocols.Tls12, False)
+        Return ssl
+    End Function
 
     ' The request line and headers, up to the blank line; "" when the client closed without sending anything.
     Function ReadHead(ByVal s As Stream) As String
