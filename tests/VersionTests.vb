@@ -59,8 +59,7 @@ Public Class VersionTests
         Return App.Ui(Form, Function() Box.Focused)
     End Function
 
-    ''' <summary>Transactions > Post: an expense from an account to a category; the hint that contains Hint, when given, answered first.</summary>
-    ''' <summary>Posts an expense; with Transfer given, a transfer to that account instead of the category.</summary>
+    ''' <summary>Transactions > Post: an expense from an account to a category, or with Transfer given a transfer to that account; the hint that contains Hint, when given, answered first.</summary>
     Private Shared Sub PostExpense(ByVal App As AppDriver, ByVal Day As Date, ByVal Description As String, ByVal Account As String, ByVal Amount As Decimal, ByVal Category As String, Optional ByVal Hint As String = "", Optional ByVal Transfer As String = "")
         Dim Post As TransPost = TransactionTests.OpenPost(App, App.WaitForm(Of MainScreen)(), Hint)
         Dim Pick = Sub(Box As ComboBox, Item As String) Box.SelectedIndex = Box.Items.Cast(Of String).ToList.FindIndex(Function(s) s.StartsWith(Item))
